@@ -1,0 +1,43 @@
+Partial Public NotInheritable Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents OptionRadio1 As RadioButton
+    Private WithEvents OptionRadio2 As RadioButton
+    Private WithEvents OptionRadio3 As RadioButton
+    Private WithEvents OptionRadio4 As RadioButton
+    Private WithEvents OptionRadio5 As RadioButton
+    Private WithEvents OptionRadio6 As RadioButton
+    Private WithEvents OptionRadio7 As RadioButton
+    Private WithEvents OptionRadio8 As RadioButton
+    Private WithEvents OptionRadio9 As System.Windows.Forms.RadioButton
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents SearchTextBox As TextBox
+    Private WithEvents MainTabs As System.Windows.Forms.TabControl
+    Friend WithEvents GroupSection1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection4 As System.Windows.Forms.GroupBox
+    Private WithEvents GroupSection5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection9 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection11 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupSection12 As System.Windows.Forms.GroupBox
+    Friend WithEvents ActionButton1 As Button
+    Friend WithEvents ActionButton2 As System.Windows.Forms.Button
+    Friend WithEvents OptionCheck1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupSection13 As System.Windows.Forms.GroupBox
+    Friend WithEvents OptionCheck2 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupSection14 As System.Windows.Forms.GroupBox
+    Friend WithEvents ActionButton3 As System.Windows.Forms.Button
+    Friend WithEvents OptionCheck3 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheck4 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheck5 As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionCheck6 As System.Windows.Forms.CheckBox
+    Friend WithEvents PreviewImage1 As PictureBox
+    Friend WithEvents PreviewImage2 As PictureBox
+    Friend WithEvents InputTextBox As Windows.Forms.TextBox
+    Friend WithEvents HelpLabel As Windows.Forms.Label
+End Class
