@@ -72,6 +72,7 @@ Partial Public Class FrmSlidingDisplay
             Else
                 frmMaster.gCallIsBeingReported = True
                 SystemTimer = New Timers.Timer()
+                SystemTimer.SynchronizingObject = Me
                 ' Each one-second tick takes one from gSliderWillStayOpenForThisManySeconds; with
                 ' 10, the window closes on about the tenth tick.
                 SystemTimer.Interval = 1000

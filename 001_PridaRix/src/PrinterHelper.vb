@@ -4,6 +4,13 @@
 ''' </summary>
 Public Class PrinterHelper
 
+    ''' <summary>
+    ''' Where a heading stands: its value is the field it is drawn in.
+    ''' </summary>
+    Public Enum eHPos
+        Center
+    End Enum
+
     'Class Variables
     Private m_g As System.Drawing.Graphics
     Private m_yPos As Single

@@ -53,7 +53,7 @@ Public Class frmConfirmExit
 
         ' The box starts ticked, so the prompt stays on unless the user clears it.
         SharedData.gConfirmShutDown = cbAskAgain.Checked
-        modUserPreferences.SavePreference("Shutdown.Ask", SharedData.gConfirmShutDown, True)
+        modUserPreferences.SetPreference("Shutdown.Ask", SharedData.gConfirmShutDown, True)
 
         ' Hidden for both answers, not only on Exit.
         frmMaster.frmMain.Hide()

@@ -90,7 +90,7 @@ Public Class frmDirectoryAddEdit
                 ' The chosen folder is stored as a preference and used as the start folder next
                 ' time.
                 gLastPlaceLookedForPicture = FindPath(File)
-                SavePreference("Picture.Directory", gLastPlaceLookedForPicture, True)
+                SetPreference("Picture.Directory", gLastPlaceLookedForPicture, True)
                 Dim bm As New Bitmap(File) 'get the file 
                 Percent = bm.Height
                 If bm.Height > bm.Width Then

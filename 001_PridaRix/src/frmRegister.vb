@@ -81,7 +81,7 @@ Public Class frmRegister
             gLicenceeName = Strings.Right(strMB, Len(strMB) - 13)
 
             'PUT ENCRYPTED PASSCODE INTO PREFERENCES
-            SavePreference("Reg.Code", gRegistrationCode, True)
+            SetPreference("Reg.Code", gRegistrationCode, True)
             'PUT ENCRYPTED PASSCODE INTO REGISTRY
             SaveSetting("PridaRix", "Registration", "RCode", gRegistrationCode)
 

@@ -173,89 +173,89 @@ Partial Public Class frmSettings
     Try
 
       'Register keys
-      SavePreference("Reg.Code", gRegistrationCode, True)
+      SetPreference("Reg.Code", gRegistrationCode, True)
 
       'Startup keys
-      SavePreference("Startup.Startup", gStartup, True)
-      SavePreference("Startup.Splash", gSplash, True)
+      SetPreference("Startup.Startup", gStartup, True)
+      SetPreference("Startup.Splash", gSplash, True)
 
       'Shutdown keys
-      SavePreference("Shutdown.Ask", gConfirmShutDown, True)
+      SetPreference("Shutdown.Ask", gConfirmShutDown, True)
 
       'Slider keys
-      SavePreference("Slider.SliderReport", gReportSlider, True)
-      SavePreference("Slider.SliderReportFrom", gReportSliderFrom, True)
-      SavePreference("Slider.SliderReportDirection", gReportSliderDirection, True)
-      SavePreference("Slider.SliderFontStyle", gSliderFontStyle, True)
-      SavePreference("Slider.SliderFont", gSliderFontColour, True)
-      SavePreference("Slider.SliderBackground", gSliderBackgroundColour, True)
-      SavePreference("Slider.SliderPanel", gSliderPanelColour, True)
-      SavePreference("Slider.DefaultPicture", gDefaultPicture, True)
-      SavePreference("Slider.SliderIncludePicture", gSliderIncludePicture, True)
-      SavePreference("Slider.SliderTransparency", gSliderTransparency, True)
+      SetPreference("Slider.SliderReport", gReportSlider, True)
+      SetPreference("Slider.SliderReportFrom", gReportSliderFrom, True)
+      SetPreference("Slider.SliderReportDirection", gReportSliderDirection, True)
+      SetPreference("Slider.SliderFontStyle", gSliderFontStyle, True)
+      SetPreference("Slider.SliderFont", gSliderFontColour, True)
+      SetPreference("Slider.SliderBackground", gSliderBackgroundColour, True)
+      SetPreference("Slider.SliderPanel", gSliderPanelColour, True)
+      SetPreference("Slider.DefaultPicture", gDefaultPicture, True)
+      SetPreference("Slider.SliderIncludePicture", gSliderIncludePicture, True)
+      SetPreference("Slider.SliderTransparency", gSliderTransparency, True)
 
       'Email keys
-      SavePreference("Email.ReportCallViaEmail", gReportCallViaEmail, True)
-      SavePreference("Email.EmailFrom", gEmailFrom, True)
-      SavePreference("Email.EmailDisplayName", gEmailDisplayName, True)
-      SavePreference("Email.EmailTo", gEmailTo, True)
-      SavePreference("Email.EmailPriority", gEmailPriority, True)
-      SavePreference("Email.ServerRequiresAuthentication", gServerRequireAuthentication, True)
-      SavePreference("Email.EmailSMTP", gEmailSMTP, True)
-      SavePreference("Email.EmailUserID", gEmailUserID, True)
+      SetPreference("Email.ReportCallViaEmail", gReportCallViaEmail, True)
+      SetPreference("Email.EmailFrom", gEmailFrom, True)
+      SetPreference("Email.EmailDisplayName", gEmailDisplayName, True)
+      SetPreference("Email.EmailTo", gEmailTo, True)
+      SetPreference("Email.EmailPriority", gEmailPriority, True)
+      SetPreference("Email.ServerRequiresAuthentication", gServerRequireAuthentication, True)
+      SetPreference("Email.EmailSMTP", gEmailSMTP, True)
+      SetPreference("Email.EmailUserID", gEmailUserID, True)
       ' Only a mask of the same length is stored here, for example "secret" becomes "******".
-      SavePreference("Email.EmailPassword", StrDup(Len(gEmailPassword), "*"), True)
+      SetPreference("Email.EmailPassword", StrDup(Len(gEmailPassword), "*"), True)
       ' The encrypted form goes under "Modem.Init", which is the key LoadFromRegister decrypts.
-      SavePreference("Modem.Init", EncryptDecrypt("Encrypt", gEmailPassword), True)
+      SetPreference("Modem.Init", EncryptDecrypt("Encrypt", gEmailPassword), True)
 
-      SavePreference("Email.NumberFlag", gEMailNumberFlag, True)
-      SavePreference("Email.NameFlag", gEMailNameFlag, True)
-      SavePreference("Email.DateTimeFlag", gEMailDateandTimeFlag, True)
-      SavePreference("Email.SubjectOnlyFlag", gEMailSubjectOnlyFlag, True)
+      SetPreference("Email.NumberFlag", gEMailNumberFlag, True)
+      SetPreference("Email.NameFlag", gEMailNameFlag, True)
+      SetPreference("Email.DateTimeFlag", gEMailDateandTimeFlag, True)
+      SetPreference("Email.SubjectOnlyFlag", gEMailSubjectOnlyFlag, True)
 
       'Sounds keys
-      SavePreference("Sound.Ring", gRing, True)
-      SavePreference("Sound.RingWait", gRingWait, True)
+      SetPreference("Sound.Ring", gRing, True)
+      SetPreference("Sound.RingWait", gRingWait, True)
 
       'Announce keys
-      SavePreference("Announce.Announce", gAnnounce, True)
-      SavePreference("Announce.Text", gAnnounceText, True)
+      SetPreference("Announce.Announce", gAnnounce, True)
+      SetPreference("Announce.Text", gAnnounceText, True)
 
       'Call Blocking keys
-      SavePreference("CallBlock.Enabled", gCallBlocking, True)
-      SavePreference("CallBlock.AutoHangup", gCallBlockingAutoHangup, True)
-      SavePreference("CallBlock.ShowDisplay", gCallBlockingSurpressDisplay, True)
-      SavePreference("CallBlock.SendEMail", gCallBlockingSurpressEMail, True)
-      SavePreference("CallBlock.Ring", gCallBlockingSurpressRing, True)
-      SavePreference("CallBlock.Announce", gCallBlockingSurpressAnnounce, True)
+      SetPreference("CallBlock.Enabled", gCallBlocking, True)
+      SetPreference("CallBlock.AutoHangup", gCallBlockingAutoHangup, True)
+      SetPreference("CallBlock.ShowDisplay", gCallBlockingSurpressDisplay, True)
+      SetPreference("CallBlock.SendEMail", gCallBlockingSurpressEMail, True)
+      SetPreference("CallBlock.Ring", gCallBlockingSurpressRing, True)
+      SetPreference("CallBlock.Announce", gCallBlockingSurpressAnnounce, True)
 
       'Modem keys
-      SavePreference("Modem.TAPIName", gTAPIModemName, True)
-      SavePreference("Modem.UseTAPI", gUseTAPI, True)
-      SavePreference("Modem.UseComPort", gUseComPort, True)
-      SavePreference("Modem.UseNoModem", gUseNoModem, True)
-      SavePreference("Modem.COMPortName", gCOMPortModemName, True)
-      SavePreference("Modem.ATCommand", gATCommand, True)
-      SavePreference("Modem.TagDate", gModemTagDate, True)
-      SavePreference("Modem.TagTime", gModemTagTime, True)
-      SavePreference("Modem.TagName", gModemTagName, True)
-      SavePreference("Modem.TagNumber", gModemTagNumber, True)
-      SavePreference("Modem.TagMessage", gModemTagMessage, True)
+      SetPreference("Modem.TAPIName", gTAPIModemName, True)
+      SetPreference("Modem.UseTAPI", gUseTAPI, True)
+      SetPreference("Modem.UseComPort", gUseComPort, True)
+      SetPreference("Modem.UseNoModem", gUseNoModem, True)
+      SetPreference("Modem.COMPortName", gCOMPortModemName, True)
+      SetPreference("Modem.ATCommand", gATCommand, True)
+      SetPreference("Modem.TagDate", gModemTagDate, True)
+      SetPreference("Modem.TagTime", gModemTagTime, True)
+      SetPreference("Modem.TagName", gModemTagName, True)
+      SetPreference("Modem.TagNumber", gModemTagNumber, True)
+      SetPreference("Modem.TagMessage", gModemTagMessage, True)
 
       'Dialout keys
-      SavePreference("Dialout.Allowed", gDialOut, True)
-      SavePreference("Dialout.AutoScrub", gAutoScrub, True)
+      SetPreference("Dialout.Allowed", gDialOut, True)
+      SetPreference("Dialout.AutoScrub", gAutoScrub, True)
 
       'Logging keys
-      SavePreference("SessionLog.SessionLog", gSessionLog, True)
-      SavePreference("AppLog.ReportStartStop", gReportStartStop, True)
-      SavePreference("AppLog.ReportErrors", gReportErrors, True)
-      SavePreference("AppLog.ReportCallsEMails", gReportCallsEMails, True)
+      SetPreference("SessionLog.SessionLog", gSessionLog, True)
+      SetPreference("AppLog.ReportStartStop", gReportStartStop, True)
+      SetPreference("AppLog.ReportErrors", gReportErrors, True)
+      SetPreference("AppLog.ReportCallsEMails", gReportCallsEMails, True)
 
       'Database preference
-      SavePreference("Database.Path", gDatabasePathName, True)
-      SavePreference("Database.BackupPath", gDatabaseBackupPathName, True)
-      SavePreference("Database.BackupBoth", gBackupBoth, True)
+      SetPreference("Database.Path", gDatabasePathName, True)
+      SetPreference("Database.BackupPath", gDatabaseBackupPathName, True)
+      SetPreference("Database.BackupBoth", gBackupBoth, True)
 
       ' This is called only after every key above has been set.
       Call SavePreferences("")

@@ -274,7 +274,7 @@ Partial Public Class frmSettings
 				PictureToCall = OpenFileDialog1.FileName
 
 				gLastPlaceLookedForPicture = FindPath(PictureToCall)
-				SavePreference("Picture.Directory", gLastPlaceLookedForPicture, True)
+				SetPreference("Picture.Directory", gLastPlaceLookedForPicture, True)
 				' The thumbnail's longer side is scaled to 100 pixels and the aspect ratio is
 				' kept. For example, 400x200 gives a scale of 0.25 and a 100x50 thumbnail. CInt
 				' rounds to the nearest whole number.

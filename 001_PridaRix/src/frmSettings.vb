@@ -46,7 +46,7 @@ Partial Public Class frmSettings
             Call ShortCut("Add")
             Call AutoSetModem()
             ' Stored so the next start takes the other branch.
-            Call SavePreference("Initial.Execution", False, True)
+            Call SetPreference("Initial.Execution", False, True)
             ' Cleared as well so that opening this form again in the same session does not repeat
             ' the first run setup.
             gFirstTimeProgramHasRun = False
@@ -62,7 +62,7 @@ Partial Public Class frmSettings
         ' The current time is passed as the fallback. Only when that same value comes back is it
         ' stored, so a date saved on an earlier run is never overwritten.
         If CDate(GetPreference("Initial.Date", rightNow)) = rightNow Then
-            Call SavePreference("Initial.Date", rightNow, True)
+            Call SetPreference("Initial.Date", rightNow, True)
         End If
 
         ' Set last, after any first run modem setup, so only the group for the modem mode in use

@@ -28,60 +28,60 @@ Module modFormPositioning
                     '-- True, forces an immediate settings file write
                     If PridaRix.frmMaster.frmAbout Is Nothing OrElse PridaRix.frmMaster.frmAbout.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmAbout.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmAbout.Location, True)
                     End If
 
                 Case "frmConfirmExit"
                     If PridaRix.frmMaster.frmConfirmExit Is Nothing OrElse PridaRix.frmMaster.frmConfirmExit.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmConfirmExit.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmConfirmExit.Location, True)
                     End If
 
                 Case "frmMain"
                     If PridaRix.frmMaster.frmMain Is Nothing OrElse PridaRix.frmMaster.frmMain.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmMain.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmMain.Location, True)
                     End If
                 Case "frmSessionLog"
                     If PridaRix.frmMaster.frmSessionLog Is Nothing OrElse PridaRix.frmMaster.frmSessionLog.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmSessionLog.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmSessionLog.Location, True)
                     End If
                 Case "frmSettings"
                     If PridaRix.frmMaster.frmSettings Is Nothing OrElse PridaRix.frmMaster.frmSettings.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmSettings.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmSettings.Location, True)
                     End If
                 Case "frmPasswordEntry"
                     If PridaRix.frmMaster.frmPasswordEntry Is Nothing OrElse PridaRix.frmMaster.frmPasswordEntry.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmPasswordEntry.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmPasswordEntry.Location, True)
                     End If
                 Case "frmViewWindowsLog"
                     If PridaRix.frmMaster.frmViewWindowsLog Is Nothing OrElse PridaRix.frmMaster.frmViewWindowsLog.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmViewWindowsLog.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmViewWindowsLog.Location, True)
                     End If
                 Case "frmHistory"
                     If PridaRix.frmMaster.frmHistory Is Nothing OrElse PridaRix.frmMaster.frmHistory.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmHistory.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmHistory.Location, True)
                     End If
                 Case "frmDirectory"
                     If PridaRix.frmMaster.frmDirectory Is Nothing OrElse PridaRix.frmMaster.frmDirectory.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmDirectory.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmDirectory.Location, True)
 
                     End If
                 Case "frmDirectoryAddEdit"
                     If PridaRix.frmMaster.frmDirectoryAddEdit Is Nothing OrElse PridaRix.frmMaster.frmDirectoryAddEdit.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmDirectoryAddEdit.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmDirectoryAddEdit.Location, True)
                     End If
                 Case "frmDialOut"
                     If PridaRix.frmMaster.frmDialOut Is Nothing OrElse PridaRix.frmMaster.frmDialOut.IsDisposed Then
                     Else
-                        modUserPreferences.SavePreference((KeyName), PridaRix.frmMaster.frmDialOut.Location, True)
+                        modUserPreferences.SetPreference((KeyName), PridaRix.frmMaster.frmDialOut.Location, True)
                     End If
                 Case Else
             End Select

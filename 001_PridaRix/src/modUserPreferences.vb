@@ -87,7 +87,7 @@ Public NotInheritable Class modUserPreferences
 				lobj_Data = aobj_Def
 			End If
 		Catch ex As Exception
-			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
 
 			' return the default value
 			lobj_Data = aobj_Def
@@ -175,7 +175,7 @@ Public NotInheritable Class modUserPreferences
 				End If
 			End If
 		Catch ex As Exception
-			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
 
 		End Try
 	End Sub
@@ -189,7 +189,7 @@ Public NotInheritable Class modUserPreferences
 			End If
 
 		Catch ex As Exception
-			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
 
 		End Try
 	End Sub
@@ -198,7 +198,7 @@ Public NotInheritable Class modUserPreferences
 		SyncLock s_lock
 			Dim ipData As PersistData()
 			Dim nIndex As Integer
-			Dim stringSettingsPath As String = AppUtilities.gs_upreferences
+			Dim stringSettingsPath As String = gPreferencesPathandFileName
 			Try
 				PreferenceTable = New Hashtable
 				If AppUtilities.WaitForFileAccess(stringSettingsPath, 500, 100) Then
@@ -230,10 +230,18 @@ Public NotInheritable Class modUserPreferences
 				If ex.Message.ToString = "Application settings directory has not yet been assigned a value." Then
 					AppUtilities.SetupSettingsPaths()
 				Else
-					AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+					DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
 				End If
 			End Try
 		End SyncLock
+	End Sub
+
+	''' <summary>
+	''' Reads the preferences again from the file, as_FilePath or the preferences file when empty.
+	''' </summary>
+	Public Shared Sub FetchPreferences(ByVal as_FilePath As String)
+		If as_FilePath <> String.Empty Then gPreferencesPathandFileName = as_FilePath
+		LoadPreferences()
 	End Sub
 
 	<DebuggerStepThrough()>
@@ -254,7 +262,7 @@ Public NotInheritable Class modUserPreferences
 				End If
 
 				If as_FilePath = String.Empty Then
-					as_FilePath = AppUtilities.gs_upreferences
+					as_FilePath = gPreferencesPathandFileName
 				End If
 
 				nIndex = 0
@@ -313,7 +321,7 @@ Public NotInheritable Class modUserPreferences
 				Catch
 				End Try
 			Catch ex As Exception
-				AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+				DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
 
 			End Try
 		End If

@@ -837,5 +837,17 @@ namespace VelteVik {
         public void Dispose() {
             System.GC.SuppressFinalize(this);
         }
+        
+        // The events of IKDImageEvents_Event, each carried by its add_ and remove_ method above.
+        event IKDImageEvents_OnZoomChangeEventHandler IKDImageEvents_Event.OnZoomChange { add { add_OnZoomChange(value); } remove { remove_OnZoomChange(value); } }
+        event IKDImageEvents_OnSelectionChangeEventHandler IKDImageEvents_Event.OnSelectionChange { add { add_OnSelectionChange(value); } remove { remove_OnSelectionChange(value); } }
+        event IKDImageEvents_OnImageMouseMoveEventHandler IKDImageEvents_Event.OnImageMouseMove { add { add_OnImageMouseMove(value); } remove { remove_OnImageMouseMove(value); } }
+        event IKDImageEvents_OnImageMouseDownEventHandler IKDImageEvents_Event.OnImageMouseDown { add { add_OnImageMouseDown(value); } remove { remove_OnImageMouseDown(value); } }
+        event IKDImageEvents_OnImageMouseUpEventHandler IKDImageEvents_Event.OnImageMouseUp { add { add_OnImageMouseUp(value); } remove { remove_OnImageMouseUp(value); } }
+        event IKDImageEvents_OnEditChangeEventHandler IKDImageEvents_Event.OnEditChange { add { add_OnEditChange(value); } remove { remove_OnEditChange(value); } }
+        event IKDImageEvents_OnMouseActionAutoChangeEventHandler IKDImageEvents_Event.OnMouseActionAutoChange { add { add_OnMouseActionAutoChange(value); } remove { remove_OnMouseActionAutoChange(value); } }
+        event IKDImageEvents_OnScannerPageAcquiredEventHandler IKDImageEvents_Event.OnScannerPageAcquired { add { add_OnScannerPageAcquired(value); } remove { remove_OnScannerPageAcquired(value); } }
+        event IKDImageEvents_OnPictureChangeEventHandler IKDImageEvents_Event.OnPictureChange { add { add_OnPictureChange(value); } remove { remove_OnPictureChange(value); } }
+        event IKDImageEvents_OnCustomMouseActionEventHandler IKDImageEvents_Event.OnCustomMouseAction { add { add_OnCustomMouseAction(value); } remove { remove_OnCustomMouseAction(value); } }
     }
 }

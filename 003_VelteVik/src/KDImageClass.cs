@@ -289,5 +289,15 @@ namespace VelteVik
         [DispId(250)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string PrintGetPrinterName([In] int PrinterIndex);
+        public virtual extern event IKDImageEvents_OnZoomChangeEventHandler OnZoomChange;
+        public virtual extern event IKDImageEvents_OnSelectionChangeEventHandler OnSelectionChange;
+        public virtual extern event IKDImageEvents_OnImageMouseMoveEventHandler OnImageMouseMove;
+        public virtual extern event IKDImageEvents_OnImageMouseDownEventHandler OnImageMouseDown;
+        public virtual extern event IKDImageEvents_OnImageMouseUpEventHandler OnImageMouseUp;
+        public virtual extern event IKDImageEvents_OnEditChangeEventHandler OnEditChange;
+        public virtual extern event IKDImageEvents_OnMouseActionAutoChangeEventHandler OnMouseActionAutoChange;
+        public virtual extern event IKDImageEvents_OnScannerPageAcquiredEventHandler OnScannerPageAcquired;
+        public virtual extern event IKDImageEvents_OnPictureChangeEventHandler OnPictureChange;
+        public virtual extern event IKDImageEvents_OnCustomMouseActionEventHandler OnCustomMouseAction;
     }
 }

@@ -49,9 +49,12 @@ namespace HHCTRLLib {
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("HHCTRLLib._HHCtrlEvents\0\0")]
     public class HHCtrlClass : IHHCtrl, HHCtrl, _HHCtrlEvents_Event {
+        // The name Click belongs to the event here, so the Click method is reached through IHHCtrl.
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(5)]
-        public virtual extern void Click();
+        extern void IHHCtrl.Click();
+        
+        public virtual extern event _HHCtrlEvents_ClickEventHandler Click;
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(9)]
@@ -127,7 +130,9 @@ namespace HHCTRLLib {
     public class OldHHCtrl1Class : IHHCtrl, OldHHCtrl1, _HHCtrlEvents_Event {
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(5)]
-        public virtual extern void Click();
+        extern void IHHCtrl.Click();
+        
+        public virtual extern event _HHCtrlEvents_ClickEventHandler Click;
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(9)]
@@ -162,7 +167,9 @@ namespace HHCTRLLib {
     public class OldHHCtrl2Class : IHHCtrl, OldHHCtrl2, _HHCtrlEvents_Event {
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(5)]
-        public virtual extern void Click();
+        extern void IHHCtrl.Click();
+        
+        public virtual extern event _HHCtrlEvents_ClickEventHandler Click;
         
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(9)]

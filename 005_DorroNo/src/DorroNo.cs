@@ -112,6 +112,10 @@ namespace DorroNo
         /// </summary>
         [DispId(0xc9), MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern int FaxSendFromMemory([In] int KDPhoneControl, [In] int MemoryPointer, [In] int MemorySize, [In] int PageBegin, [In] int PageEnd);
+        public virtual extern event IKDFaxEvents_OnFaxStateEventHandler OnFaxState;
+        public virtual extern event IKDFaxEvents_OnPageProgressEventHandler OnPageProgress;
+        public virtual extern event IKDFaxEvents_OnControlEventsEventHandler OnControlEvents;
+        public virtual extern event IKDFaxEvents_OnTiffFaxPageReceivedEventHandler OnTiffFaxPageReceived;
     }
 
     [ComImport, ComSourceInterfaces("DorroNo.IKDListenEvents\0\0"), TypeLibType(0x26), ClassInterface(ClassInterfaceType.None), Guid("AE22A6CB-E805-4F05-A5E7-985515678053")]
@@ -140,5 +144,9 @@ namespace DorroNo
         public virtual extern int RecoDigitsStart([In] int DeviceID, [In, MarshalAs(UnmanagedType.BStr)] string Digits);
         [DispId(0xca), MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern int RecGetDevName([In] int DevID, [Out, In, MarshalAs(UnmanagedType.BStr)] ref string Name);
+        public virtual extern event IKDListenEvents_OnRecognitionEventHandler OnRecognition;
+        public virtual extern event IKDListenEvents_OnListenStateEventHandler OnListenState;
+        public virtual extern event IKDListenEvents_OnVUMeterEventHandler OnVUMeter;
+        public virtual extern event IKDListenEvents_OnControlEventsEventHandler OnControlEvents;
     }
 }

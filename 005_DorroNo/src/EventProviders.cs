@@ -103,7 +103,7 @@ namespace DorroNo
         {
             // Runs the finalizer's cleanup at once. SuppressFinalize then keeps the collector from
             // running it a second time.
-            Finalize();
+            typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }
@@ -325,7 +325,7 @@ namespace DorroNo
         public void Dispose()
         {
             // Runs the cleanup now. SuppressFinalize keeps it from running again.
-            Finalize();
+            typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }
@@ -543,7 +543,7 @@ namespace DorroNo
         public void Dispose()
         {
             // Runs the cleanup now. SuppressFinalize keeps it from running again.
-            Finalize();
+            typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }

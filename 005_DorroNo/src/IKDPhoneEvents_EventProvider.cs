@@ -1271,7 +1271,7 @@ namespace DorroNo
 			/// </summary>
 			public void Dispose()
 			{
-				Finalize();
+				typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
 				GC.SuppressFinalize(this);
 
 			}

@@ -401,7 +401,7 @@ namespace DorroNo {
         ///        <see cref='DorroNo.IKDWaveEditorEvents_EventProvider'/> class.
         ///</summary>
         public void Dispose() {
-            Finalize();
+            typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             System.GC.SuppressFinalize(this);
         }
     }

@@ -323,7 +323,7 @@ namespace DorroNo
 		{
 			// Runs the finalizer body now. SuppressFinalize then keeps the garbage collector from
 			// running it a second time.
-			this.Finalize();
+			typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
 			System.GC.SuppressFinalize(this);
 		}
 	}
@@ -634,7 +634,7 @@ namespace DorroNo
 		{
 			// Calls the finalizer body directly. The following SuppressFinalize stops it from
 			// running again on collection.
-			this.Finalize();
+			typeof(System.Object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
 			System.GC.SuppressFinalize(this);
 		}
 	}

@@ -72,6 +72,7 @@ namespace DorroNo {
         [System.Runtime.InteropServices.DispIdAttribute(202)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern int PlayGetDevName ([System.Runtime.InteropServices.In()] int DevID, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]ref string Name);
+        public virtual extern event IKDSpeakEvents_OnSpeakStateEventHandler OnSpeakState;
     }
 
     /// <summary>
@@ -250,6 +251,18 @@ namespace DorroNo {
         [System.Runtime.InteropServices.DispIdAttribute(252)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern int TonesGet ([System.Runtime.InteropServices.In()] int ToneIndex, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref int RefNum, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]ref string ToneName, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref int Frequency1, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref int Frequency2, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref int PeriodOn, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref int PeriodOff, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()]ref bool UseInVoiceDetection);
+        public virtual extern event IKDVoiceEvents_OnSoundStateEventHandler OnSoundState;
+        public virtual extern event IKDVoiceEvents_OnTimerPlayEventHandler OnTimerPlay;
+        public virtual extern event IKDVoiceEvents_OnTimerRecEventHandler OnTimerRec;
+        public virtual extern event IKDVoiceEvents_OnSilenceDetectedEventHandler OnSilenceDetected;
+        public virtual extern event IKDVoiceEvents_OnVUMeterEventHandler OnVUMeter;
+        public virtual extern event IKDVoiceEvents_OnControlEventsEventHandler OnControlEvents;
+        public virtual extern event IKDVoiceEvents_OnBeforeFileOpenEventHandler OnBeforeFileOpen;
+        public virtual extern event IKDVoiceEvents_OnDTMFDetectedEventHandler OnDTMFDetected;
+        public virtual extern event IKDVoiceEvents_OnCustomToneDetectedEventHandler OnCustomToneDetected;
+        public virtual extern event IKDVoiceEvents_OnVoiceDetectedEventHandler OnVoiceDetected;
+        public virtual extern event IKDVoiceEvents_OnAudioDataAfterReadEventHandler OnAudioDataAfterRead;
+        public virtual extern event IKDVoiceEvents_OnAudioDataBeforeWriteEventHandler OnAudioDataBeforeWrite;
     }
 
     /// <summary>
@@ -310,6 +323,13 @@ namespace DorroNo {
         [System.Runtime.InteropServices.DispIdAttribute(12)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern int MixWithFile ([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.In()] int InsertedFileVol, [System.Runtime.InteropServices.In()] bool Repeatedly);
+        public virtual extern event IKDWaveEditorEvents_OnPositionChangeEventHandler OnPositionChange;
+        public virtual extern event IKDWaveEditorEvents_OnPositionMinChangeEventHandler OnPositionMinChange;
+        public virtual extern event IKDWaveEditorEvents_OnPositionMaxChangeEventHandler OnPositionMaxChange;
+        public virtual extern event IKDWaveEditorEvents_OnSelectionChangeEventHandler OnSelectionChange;
+        public virtual extern event IKDWaveEditorEvents_OnEditChangeEventHandler OnEditChange;
+        public virtual extern event IKDWaveEditorEvents_OnControlEventsEventHandler OnControlEvents;
+        public virtual extern event IKDWaveEditorEvents_OnAudioDataAfterReadEventHandler OnAudioDataAfterRead;
     }
 
     /// <summary>
