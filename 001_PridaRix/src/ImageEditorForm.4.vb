@@ -316,7 +316,7 @@ Partial Public NotInheritable Class ImageEditorForm
                         ' Export to the directory that will be used to modify
 
                         If x = 1 Then
-                            count = Me.GetImageEditor().FileSave(AppUtilities.RecentFileName, VelteVik.TxPictureType.picTIFF)
+                            count = Me.GetImageEditor().FileSave(AppUtilities.RecentFileName, VelteVik.TxPictureType.ptTIFF)
                         Else
                             ' Adds this page to the saved tiff
                             count = Me.GetImageEditor().TIFFIncludePage(AppUtilities.RecentFileName, x)

@@ -180,9 +180,9 @@ Public NotInheritable Class PageStampForm
             If Dpi200Radio.Checked = True Then
                 ' Only the last argument follows the resolution choice, 200 or 100. The size and
                 ' the other values stay fixed.
-                result = ImageEditor.FileNew(1728, 800, TxColorCount.pcc2, 200, 200)
+                result = ImageEditor.FileNew(1728, 800, TxColorCount.ccBlackWhite, 200, 200)
             Else
-                result = ImageEditor.FileNew(1728, 800, TxColorCount.pcc2, 200, 100)
+                result = ImageEditor.FileNew(1728, 800, TxColorCount.ccBlackWhite, 200, 100)
             End If
 
             If result Then WriteLog("imageEdit error = " & ImageEditor.GetErrorMsg(result), True, False)
@@ -198,7 +198,7 @@ Public NotInheritable Class PageStampForm
             ' box below spans 150 to 270.
             Dim intVertSingleSpace As Integer = ImageEditor.TextCalcFontHeight + intVerticalSpacing
 
-            ImageEditor.DrawFillMode = TxFillMode.fmHollow
+            ImageEditor.DrawFillMode = TxFillMode.fmTransparent
             ImageEditor.DrawRectangle(intHorizCoordinate - intVerticalSpacing, intVerticalOffset - intVerticalSpacing, intMemosHorizCoor + intVerticalSpacing, intVerticalOffset + intVertSingleSpace * 2 + intVerticalSpacing)
 
             writeNextMemoItem(intHorizCoordinate, intVerticalOffset, "Cust. Ref.:  ", NameTextBox.Text)
@@ -247,7 +247,7 @@ Public NotInheritable Class PageStampForm
             WriteLog("imageEdit.FileOpen Error = " + ImageEditor.GetErrorMsg(status), True, False)
         End If
 
-        ImageEditor.ZoomToFit(TxFitMode.zfmBestfit)
+        ImageEditor.ZoomToFit(TxFitMode.fmFitToPage)
 
     End Sub
 
