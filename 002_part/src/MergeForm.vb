@@ -258,7 +258,7 @@ Public NotInheritable Class MergeForm
         c.Open()
         Dim cQuery As New OleDbCommand("DELETE * FROM " & strDoorType & "", c)
         cQuery.ExecuteNonQuery()
-        cQuery.CommandText = "" & strDoorType & "" & strDestination & "" & strDoorType & ""
+        cQuery.CommandText = "INSERT INTO " & strDoorType & " SELECT * FROM [" & strDestination & "]." & strDoorType & ""
         cQuery.ExecuteNonQuery()
 
         c.Close() : c.Dispose()
@@ -269,11 +269,11 @@ Public NotInheritable Class MergeForm
         c.Open()
         Dim cQuery As New OleDbCommand("DELETE * FROM " & strDoorType & "", c)
         cQuery.ExecuteNonQuery()
-        cQuery.CommandText = "" & strDoorType & "" & strOriginal & "" & strDoorType & ""
+        cQuery.CommandText = "INSERT INTO " & strDoorType & " SELECT * FROM [" & strOriginal & "]." & strDoorType & ""
         cQuery.ExecuteNonQuery()
-        cQuery.CommandText = "" & strDoorType & "" & strDoorType & "" & strKey & "" & strDoorType & "" & strKey & "" & strDestination & "" & strDoorType & ""
+        cQuery.CommandText = "DELETE * FROM " & strDoorType & " WHERE " & strDoorType & "." & strKey & " IN (SELECT " & strDoorType & "." & strKey & " FROM [" & strDestination & "]." & strDoorType & ")"
         cQuery.ExecuteNonQuery()
-        cQuery.CommandText = "" & strDoorType & "" & strDestination & "" & strDoorType & ""
+        cQuery.CommandText = "INSERT INTO " & strDoorType & " SELECT * FROM [" & strDestination & "]." & strDoorType & ""
         cQuery.ExecuteNonQuery()
 
         c.Close() : c.Dispose()
@@ -282,17 +282,17 @@ Public NotInheritable Class MergeForm
     Private Sub MergeTable(ByVal strDestination As String, ByVal strOriginal As String, ByVal strTemp As String, ByVal strDoorType As String, ByVal strKey As String, ByVal intRefreshType As Integer)
         Dim c As OleDbConnection = New OleDbConnection(strProvider & strTemp)
         c.Open()
-        Dim cQuery As New OleDbCommand("", c)
+        Dim cQuery As New OleDbCommand("BEGIN TRANSACTION", c)
         cQuery.ExecuteNonQuery()
         cQuery = New OleDbCommand("DELETE * FROM " & strDoorType & "", c)
         cQuery.ExecuteNonQuery()
-        cQuery = New OleDbCommand("" & strDoorType & "" & strKey & "", c)
+        cQuery = New OleDbCommand("ALTER TABLE " & strDoorType & " ALTER COLUMN " & strKey & " COUNTER(1, 1)", c)
         cQuery.ExecuteNonQuery()
-        cQuery = New OleDbCommand("", c)
+        cQuery = New OleDbCommand("DELETE * FROM RecordMerge", c)
         cQuery.ExecuteNonQuery()
-        cQuery = New OleDbCommand("", c)
+        cQuery = New OleDbCommand("DELETE * FROM RecordMerge1", c)
         cQuery.ExecuteNonQuery()
-        cQuery = New OleDbCommand("", c)
+        cQuery = New OleDbCommand("COMMIT TRANSACTION", c)
         cQuery.ExecuteNonQuery()
         c.Close() : c.Dispose()
 
@@ -387,7 +387,7 @@ Public NotInheritable Class MergeForm
         Dim intFind As Integer
         Dim intId As Integer
         Dim cQryOri As OleDbCommand
-        Dim strSql As String = "" & strDatabase & "" & strDoorType & ""
+        Dim strSql As String = "SELECT CENTER_ID, Udate, Createdate, Name, Disabled, Hidden FROM [" & strDatabase & "]." & strDoorType & ""
 
         cOri = New OleDbConnection(strProvider & strDatabase)
         cQryOri = New OleDbCommand(strSql, cOri)
@@ -534,7 +534,7 @@ Public NotInheritable Class MergeForm
         Dim rOri As OleDbDataReader = Nothing
         Dim cOri, cTemp As OleDbConnection
         Dim cQryOri As OleDbCommand
-        Dim strSql As String = "" & strSourceDB & "" & strDoorType & ""
+        Dim strSql As String = "SELECT CENTER_ID FROM [" & strSourceDB & "]." & strDoorType & ""
 
         cOri = New OleDbConnection(strProvider & strSourceDB)
         cQryOri = New OleDbCommand(strSql, cOri)
@@ -543,7 +543,7 @@ Public NotInheritable Class MergeForm
         Dim strTempConnection As String = FileHelper.HeaderText & strTemp
         cTemp = New OleDbConnection(strTempConnection)
         cTemp.Open()
-        Dim cQryTemp As New OleDbCommand("", cTemp)
+        Dim cQryTemp As New OleDbCommand("BEGIN TRANSACTION", cTemp)
         cQryTemp.ExecuteNonQuery()
 
         Try
@@ -574,7 +574,7 @@ Public NotInheritable Class MergeForm
             End If
         End Try
 
-        cQryTemp = New OleDbCommand("", cTemp)
+        cQryTemp = New OleDbCommand("COMMIT TRANSACTION", cTemp)
         cQryTemp.ExecuteNonQuery()
         cTemp.Close()
     End Sub
@@ -585,7 +585,7 @@ Public NotInheritable Class MergeForm
             ' An empty Location is replaced by the fixed text "Halfweg".
             If kopie.Location.Length = 0 Then kopie.Location = "Halfweg"
 
-            Dim sColumn As String = ""
+            Dim sColumn As String = "INSERT INTO Center (ID, Udate, Createdate, Name, Disabled, [Exists], Hidden, Dirty, Image_String, Ti, Image, IntPhoto, Pw) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
             ' Image data is kept only when IsHidden, StoredText and Payload are all set. Otherwise
             ' all three are cleared together.
@@ -594,8 +594,8 @@ Public NotInheritable Class MergeForm
                 kopie.IsHidden = False
                 kopie.StoredText = String.Empty
                 kopie.Payload = Nothing
-                sColumn = sColumn.Replace(",Pw", String.Empty)
-                sColumn = sColumn.Replace(",?,?,?,?,?,?,?,?,?)", String.Empty)
+                sColumn = sColumn.Replace(" Image,", String.Empty)
+                sColumn = sColumn.Replace(", ?)", ")")
             End If
 
             ' RetryCount is kept only when IsComplete is True and RetryCount is not 0. Otherwise
@@ -603,8 +603,8 @@ Public NotInheritable Class MergeForm
             If Not kopie.IsComplete OrElse kopie.RetryCount = 0 Then
                 kopie.RetryCount = 0
                 kopie.IsComplete = False
-                sColumn = sColumn.Replace(",ID,", String.Empty)
-                sColumn = sColumn.Replace("?,,?,?,?,?,?,?", String.Empty)
+                sColumn = sColumn.Replace(" IntPhoto,", String.Empty)
+                sColumn = sColumn.Replace(", ?)", ")")
             End If
 
             Dim cRwdrCommand As New OleDbCommand(sColumn, bron)
@@ -654,7 +654,7 @@ Public NotInheritable Class MergeForm
             Dim reader As OleDbDataReader = Nothing
             Dim conn As OleDbConnection
             Dim cmd As OleDbCommand
-            Dim strSql As String = "" & strId
+            Dim strSql As String = "SELECT * FROM Center WHERE CENTER_ID = " & strId
 
             conn = New OleDbConnection(strConnection)
             cmd = New OleDbCommand(strSql, conn)
@@ -747,14 +747,14 @@ Public NotInheritable Class MergeForm
         Dim intId, intNewId As Integer
         Dim objImage As Object
         Dim cmd As OleDbCommand
-        Dim strSql As String = "" & strFilePath & "" & strTable & "1"
+        Dim strSql As String = "SELECT CENTER_ID FROM [" & strFilePath & "]." & strTable & "1"
 
         cQuery = New OleDbConnection(strSourceConnection)
         cmd = New OleDbCommand(strSql, cQuery)
         strTempConnection = FileHelper.HeaderText & strTemp
         cTemp = New OleDbConnection(strTempConnection)
         cTemp.Open()
-        Dim cQryTemp As New OleDbCommand("", cTemp)
+        Dim cQryTemp As New OleDbCommand("DELETE * FROM RecordMerge1", cTemp)
         cQryTemp.ExecuteNonQuery()
 
         Try
@@ -782,7 +782,7 @@ Public NotInheritable Class MergeForm
             End If
         End Try
 
-        cQryTemp = New OleDbCommand("", cTemp)
+        cQryTemp = New OleDbCommand("INSERT INTO RecordMerge1 (CENTER_ID) SELECT CENTER_ID FROM Center WHERE Image IS NOT NULL", cTemp)
         cQryTemp.ExecuteNonQuery()
         cTemp.Close() : cTemp.Dispose()
     End Sub
@@ -798,8 +798,8 @@ Public NotInheritable Class MergeForm
             connTempdb.Open()
 
             Dim cmdUpdate As New OleDbCommand(strQuery, connTempdb)
-            cmdUpdate.Parameters.Add("image_Id", OleDbType.Integer).Value = intID
             cmdUpdate.Parameters.Add("Image", OleDbType.Binary).Value = objPhoto
+            cmdUpdate.Parameters.Add("image_Id", OleDbType.Integer).Value = intID
 
             cmdUpdate.ExecuteNonQuery()
 
@@ -833,7 +833,7 @@ Public NotInheritable Class MergeForm
                 connPhoto.Open()
                 reader = cmdPhoto.ExecuteReader(CommandBehavior.CloseConnection)
                 reader.Read()
-                If Not IsDBNull(reader.GetValue(1)) Then returnVal = CType(reader.GetValue(1), Byte())
+                If Not IsDBNull(reader.GetValue(0)) Then returnVal = CType(reader.GetValue(0), Byte())
             Catch ex As Exception
             Finally
                 If reader IsNot Nothing Then

@@ -220,9 +220,11 @@ Namespace Global.System.Data.OleDb
         ' Jet's SQL in SQLite's words: "DELETE * FROM" drops the "*"; LEFT(x, n) is substr(x, 1, n);
         ' a table in another file, [C:\x\Other.mdb].Table, is read from that file attached to this
         ' connection; each @name or ? outside quotes is bound to the next parameter added, as Jet
-        ' binds by position and not by name.
+        ' binds by position and not by name. ALTER TABLE t ALTER COLUMN k COUNTER(s, 1) sets the next
+        ' AutoNumber of t (an AUTOINCREMENT key) to s.
         Private Function Build() As Mono.Data.Sqlite.SqliteCommand
             Dim sql As String = Text.RegularExpressions.Regex.Replace(CommandText, "\bDELETE\s+\*\s+FROM\b", "DELETE FROM", Text.RegularExpressions.RegexOptions.IgnoreCase)
+            sql = Text.RegularExpressions.Regex.Replace(sql, "^\s*ALTER\s+TABLE\s+(\w+)\s+ALTER\s+COLUMN\s+\w+\s+COUNTER\s*\(\s*(\d+)\s*,\s*1\s*\)\s*$", "UPDATE sqlite_sequence SET seq = $2 - 1 WHERE name = '$1'", Text.RegularExpressions.RegexOptions.IgnoreCase)
             sql = Text.RegularExpressions.Regex.Replace(sql, "\bLEFT\s*\(([^,()]+),", "substr($1, 1,", Text.RegularExpressions.RegexOptions.IgnoreCase)
             sql = Text.RegularExpressions.Regex.Replace(sql, "\[([^\]]+\.(mdb|accdb))\]\.", AddressOf Attach, Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim command As New Mono.Data.Sqlite.SqliteCommand(_connection.Inner)
