@@ -73,7 +73,6 @@ Partial Public Class frmConfirmExit
         Me.AcceptButton = Me.btnExit
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.btnContinue
-        Me.ClientSize = New System.Drawing.Size(292, 238)
         Me.ControlBox = False
         Me.Controls.Add(Me.cbAskAgain)
         Me.Controls.Add(Me.btnContinue)
@@ -85,6 +84,7 @@ Partial Public Class frmConfirmExit
         Me.Name = "frmConfirmExit"
         Me.ShowInTaskbar = False
         Me.Text = "Confirm Exit"
+        Me.ClientSize = New System.Drawing.Size(292, 238)
         Me.ResumeLayout(False)
 
     End Sub

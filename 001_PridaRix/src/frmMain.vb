@@ -32,6 +32,8 @@ Public Class frmMain
         Me.Location = LoadFormPositions(Me.Name)
         ' defines the help file to use
         HelpProvider.HelpNamespace = gHelpPathAndFileName
+        ' F1 on any control of this form reaches frmMain_KeyDown
+        Me.KeyPreview = True
 
         ' The fixed 235 by 235 size is applied after the position is restored and overrides the
         ' designer size.

@@ -112,7 +112,7 @@ Partial Public Class frmSettings
     ''' trial button takes the place of Apply, so no setting can be kept until a valid code is
     ''' entered.
     ''' </summary>
-    Private Sub SharewareLockCheck()
+    Public Sub SharewareLockCheck()
         Dim registered As Boolean = IsRegistrationCodeValid(gRegistrationCode)
         Dim expired As Boolean = Not registered AndAlso DateDiff(DateInterval.Day, CDate(GetPreference("Initial.Date", Now)), Now) > 30
         btnTrialExpired.Visible = expired
