@@ -110,9 +110,9 @@ Partial Public Class frmSettings
     ''' <summary>
     ''' Unregistered copies show the register menu items; once the 30-day trial has passed, the
     ''' trial button takes the place of Apply, so no setting can be kept until a valid code is
-    ''' entered.
+    ''' entered. True while settings may be kept. Public, as frmRegister calls it late bound.
     ''' </summary>
-    Private Sub SharewareLockCheck()
+    Public Function SharewareLockCheck() As Boolean
         Dim registered As Boolean = IsRegistrationCodeValid(gRegistrationCode)
         Dim expired As Boolean = Not registered AndAlso DateDiff(DateInterval.Day, CDate(GetPreference("Initial.Date", Now)), Now) > 30
         btnTrialExpired.Visible = expired
@@ -121,7 +121,8 @@ Partial Public Class frmSettings
             frmMaster.frmMain.MenuRegisterSeperator.Visible = Not registered
             frmMaster.frmMain.MenuRegister.Visible = Not registered
         End If
-    End Sub
+        Return Not expired
+    End Function
 
     ''' <summary>
     ''' "Add" puts a start-up entry for this program in the user's autostart folder, "Delete"
@@ -137,6 +138,54 @@ Partial Public Class frmSettings
             ElseIf IO.File.Exists(shortcutFile) Then
                 IO.File.Delete(shortcutFile)
             End If
+        Catch ex As Exception
+            DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' OK keeps the changes as Apply does and closes; with the trial expired it keeps nothing.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        If SharewareLockCheck() Then btnApply_Click(sender, e) Else LoadDefaultValues()
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Controls to globals to the preferences file; the form stays open with nothing pending.
+    ''' </summary>
+    Private Sub btnApply_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApply.Click
+        UpdateDefaultValues()
+        gStartupHasChanged = False
+        gPasswordHasBeenUpdated = False
+        btnApply.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Globals and controls back from the preferences file (the forms that follow a setting follow
+    ''' back), then closes.
+    ''' </summary>
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        gPasswordHasBeenUpdated = False
+        LoadDefaultValues()
+        Me.Close()
+    End Sub
+
+    Private Sub cbStartup_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbStartup.CheckedChanged
+        If gEditOn Then gStartupHasChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' Position 1, a corner, allows both directions, as 3, 7 and 9 do.
+    ''' </summary>
+    Private Sub SlideStartPosition_1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SlideStartPosition_1.CheckedChanged
+        Try
+            gReportSliderFrom = 1
+            SlideDirection_1.Enabled = True
+            SlideDirection_2.Enabled = True
+            If Not SlideDirection_1.Checked And Not SlideDirection_2.Checked Then SlideDirection_1.Checked = True
+            MatchPicture()
+            SetLookOfDisplay()
         Catch ex As Exception
             DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
         End Try

@@ -25,6 +25,7 @@ Partial Public Class frmSettings
         Me.Text = "PridaRix - Settings"
 
         ' The form is placed before any values are loaded, so it opens where it last stood.
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = LoadFormPositions(Me.Name)
 
         ' Cleared before the values are loaded, so the form starts with no pending startup change.

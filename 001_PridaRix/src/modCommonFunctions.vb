@@ -283,7 +283,7 @@ Module modCommonFunctions
     Try
       If FullFileName.Length > 0 Then
         For i = FullFileName.Length To 1 Step -1
-          If Mid(FullFileName, i, 1) = "\" Then Return Left(FullFileName, i)
+          If Mid(FullFileName, i, 1) = "\" Or Mid(FullFileName, i, 1) = IO.Path.DirectorySeparatorChar Then Return Left(FullFileName, i)
         Next
       End If
       Return ""
