@@ -193,8 +193,11 @@ Partial Public Class FrmSlidingDisplay
                 DebugHandler("SlideDisplayOpen: open display screen.")
 
                 Me.TopMost = True
+                ' user32 is there on Windows only; elsewhere TopMost above does the same.
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                 lngNotifyHWND = FindWindow("frmSlidingDisplay", 0)
                 MakeTopMost(lngNotifyHWND)
+                End If
                 Me.BringToFront()
                 SlidingDisplay.Text = gDirectoryName _
                                         & vbCrLf & gDirectoryNumber _
