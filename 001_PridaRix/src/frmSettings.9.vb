@@ -134,7 +134,7 @@ Partial Public Class frmSettings
             Dim shortcutFile As String = startupFolder & "\PridaRix.desktop"
             If Action = "Add" Then
                 IO.Directory.CreateDirectory(startupFolder)
-                IO.File.WriteAllText(shortcutFile, "[Desktop Entry]" & vbLf & "Type=Application" & vbLf & "Name=PridaRix" & vbLf & "Exec=mono """ & Application.ExecutablePath & """" & vbLf)
+                IO.File.WriteAllText(shortcutFile, "[Desktop Entry]" & vbLf & "Type=Application" & vbLf & "Name=PridaRix" & vbLf & "Exec=env MONO_IOMAP=all mono """ & Application.ExecutablePath & """" & vbLf)
             ElseIf IO.File.Exists(shortcutFile) Then
                 IO.File.Delete(shortcutFile)
             End If
