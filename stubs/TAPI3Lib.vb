@@ -2,8 +2,10 @@
 ' Only the members that the program calls. One modem address whose provider is unimdm.tsp.
 ' A call comes in through TAPI.IncomingCall(name, number), or, when the environment variable
 ' TAPI3_STANDIN_INBOX names a folder, by a file *.call written there whose first line is the
-' caller's name and second line the number. Requests is the record of what the program asked of
-' the device (register, answer, disconnect, dial).
+' caller's name and second line the number; a file *.state holding a cause (CEC_DISCONNECT_FAILED)
+' brings a call state change. As on a modem, the caller ID is sent after the call notification.
+' Requests is the record of what the program asked of the device (register, answer, disconnect,
+' dial); with an inbox folder it is also written to requests.log there.
 Namespace Global.TAPI3Lib
 
     Public Enum TAPI_EVENT
@@ -109,7 +111,7 @@ Namespace Global.TAPI3Lib
         Private mFilter As Integer
         Private mNextToken As Integer
         Private ReadOnly mRegistrations As New Dictionary(Of Integer, ITAddress)
-        Private mInbox As IO.FileSystemWatcher
+        Private Shared mInbox As IO.FileSystemWatcher
 
         Public Event [Event](ByVal TapiEvent As TAPI_EVENT, ByVal pEvent As Object) Implements ITTAPIDispatchEventNotification_Event.Event
 
@@ -118,8 +120,8 @@ Namespace Global.TAPI3Lib
                 Running.Add(Me)
             End SyncLock
             Dim inbox As String = Environment.GetEnvironmentVariable("TAPI3_STANDIN_INBOX")
-            If inbox <> "" Then
-                mInbox = New IO.FileSystemWatcher(inbox, "*.call")
+            If inbox <> "" AndAlso mInbox Is Nothing Then
+                mInbox = New IO.FileSystemWatcher(inbox)
                 AddHandler mInbox.Created, AddressOf CallFileArrived
                 mInbox.EnableRaisingEvents = True
             End If
@@ -129,7 +131,6 @@ Namespace Global.TAPI3Lib
             SyncLock Running
                 Running.Remove(Me)
             End SyncLock
-            If mInbox IsNot Nothing Then mInbox.Dispose()
             mRegistrations.Clear()
         End Sub
 
@@ -184,8 +185,9 @@ Namespace Global.TAPI3Lib
             End SyncLock
             For Each device As TAPI In targets
                 If device.mRegistrations.Count > 0 Then
-                    Dim incoming As New TapiCall(CallerName, CallerNumber)
+                    Dim incoming As New TapiCall(Nothing, Nothing)
                     device.Raise(TAPI_EVENT.TE_CALLNOTIFICATION, New TapiEvent(incoming, CALL_STATE_EVENT_CAUSE.CEC_NONE, CALLINFOCHANGE_CAUSE.CIC_OTHER))
+                    incoming.CallerIdSent(CallerName, CallerNumber)
                     device.Raise(TAPI_EVENT.TE_CALLINFOCHANGE, New TapiEvent(incoming, CALL_STATE_EVENT_CAUSE.CEC_NONE, CALLINFOCHANGE_CAUSE.CIC_CALLERID))
                 End If
             Next
@@ -209,15 +211,21 @@ Namespace Global.TAPI3Lib
         End Sub
 
         Private Sub CallFileArrived(ByVal sender As Object, ByVal e As IO.FileSystemEventArgs)
+            If Not e.Name.EndsWith(".call") AndAlso Not e.Name.EndsWith(".state") Then Exit Sub
             Threading.Thread.Sleep(200)
             Dim lines As String() = IO.File.ReadAllLines(e.FullPath)
             IO.File.Delete(e.FullPath)
-            IncomingCall(If(lines.Length > 0, lines(0), ""), If(lines.Length > 1, lines(1), ""))
+            If e.Name.EndsWith(".state") Then
+                CallStateChange(CType([Enum].Parse(GetType(CALL_STATE_EVENT_CAUSE), lines(0).Trim()), CALL_STATE_EVENT_CAUSE))
+            Else
+                IncomingCall(If(lines.Length > 0, lines(0), ""), If(lines.Length > 1, lines(1), ""))
+            End If
         End Sub
 
         Friend Shared Sub Record(ByVal Request As String)
             SyncLock Requests
                 Requests.Add(Request)
+                If mInbox IsNot Nothing Then IO.File.AppendAllText(IO.Path.Combine(mInbox.Path, "requests.log"), Request & vbLf)
             End SyncLock
         End Sub
 
@@ -252,16 +260,22 @@ Namespace Global.TAPI3Lib
     Friend Class TapiCall
         Implements ITCallInfo, ITBasicCallControl
 
-        Private ReadOnly mName As String
-        Private ReadOnly mNumber As String
+        Private mName As String
+        Private mNumber As String
 
         Public Sub New(ByVal CallerName As String, ByVal CallerNumber As String)
             mName = CallerName
             mNumber = CallerNumber
         End Sub
 
+        Public Sub CallerIdSent(ByVal CallerName As String, ByVal CallerNumber As String)
+            mName = CallerName
+            mNumber = CallerNumber
+        End Sub
+
         Public ReadOnly Property CallInfoString(ByVal CallInfoStringType As CALLINFO_STRING) As String Implements ITCallInfo.CallInfoString
             Get
+                If mNumber Is Nothing Then Throw New InvalidOperationException("The caller ID has not been sent yet.")
                 Return If(CallInfoStringType = CALLINFO_STRING.CIS_CALLERIDNAME, mName, mNumber)
             End Get
         End Property

@@ -140,7 +140,7 @@ Public Module SharedData
     Public gUseNoModem As Boolean = True
     Public gModemWorks As Boolean
     Public gTAPIModemName As String = ""
-    Public gSupportedTAPIModems As Integer
+    Public gSupportedTAPIModems As Integer = 8
     Public gAvailableTAPIModems(8) As String
     Public gCOMPort As Integer
     Public gCOMPortModemName As String = ""
