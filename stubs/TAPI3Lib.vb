@@ -16,7 +16,6 @@ Namespace Global.TAPI3Lib
     End Enum
 
     Public Enum ADDRESS_EVENT
-        AE_STATE
         AE_RINGING
     End Enum
 
@@ -43,8 +42,6 @@ Namespace Global.TAPI3Lib
 
     Public Enum DISCONNECT_CODE
         DC_NORMAL
-        DC_NOANSWER
-        DC_REJECTED
     End Enum
 
     Public Interface ITCollection
