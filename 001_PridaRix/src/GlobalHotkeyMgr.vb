@@ -33,30 +33,30 @@ Partial NotInheritable Class MainForm2
         Dim modifier As HotKeyBinding.HotKeyAction
         If AppUtilities.TryGetHotkey(AppUtilities.DisableCallHotkey, key, modifier) Then 'disable call
             Dim disablecallhk As New HotKeyBinding(StringDecoder.Decode(-98457614), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(disablecallhk)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(disablecallhk)
         End If
         If AppUtilities.TryGetHotkey(AppUtilities.EnableHotkey, key, modifier) Then 'Enable PridaRix
             Dim enableCallSAGEhk As New HotKeyBinding(StringDecoder.Decode(-98457711), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(enableCallSAGEhk)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(enableCallSAGEhk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleEnableHotkey, key, modifier) Then 'Toggle Enable 
             Dim togglehk As New HotKeyBinding(StringDecoder.Decode(-98457714), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(togglehk)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(togglehk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ReverseMatchHotkey, key, modifier) Then 'reverse the last match 
             Dim reversehk As New HotKeyBinding(StringDecoder.Decode(-98457696), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(reversehk)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(reversehk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleAnswerHotkey, key, modifier) Then 'toggle answer 
             Dim toggleanshk As New HotKeyBinding(StringDecoder.Decode(-98458024), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(toggleanshk)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(toggleanshk)
         End If
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleManualDialHotkey, key, modifier) Then 'toggle manual dial 
             Dim togglemanualdial As New HotKeyBinding(StringDecoder.Decode(-98457999), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().AddBinding(togglemanualdial)
+            AppHost.Forms.HotkeyForm.GetHotkeys().Add(togglemanualdial)
         End If
     End Sub
     Private Sub ResetHotkeys()
