@@ -3,7 +3,8 @@
 ' A call comes in through TAPI.IncomingCall(name, number), or, when the environment variable
 ' TAPI3_STANDIN_INBOX names a folder, by a file *.call written there whose first line is the
 ' caller's name and second line the number. Requests is the record of what the program asked of
-' the device (register, answer, disconnect, dial).
+' the device (register, answer, disconnect, dial). TAPI3_STANDIN_MODEMS=0 shows no modem (as on a
+' machine whose only modem is on a COM port).
 Namespace Global.TAPI3Lib
 
     Public Enum TAPI_EVENT
@@ -150,13 +151,14 @@ Namespace Global.TAPI3Lib
 
         Private ReadOnly Property Count As Integer Implements ITCollection.Count
             Get
+                If Environment.GetEnvironmentVariable("TAPI3_STANDIN_MODEMS") = "0" Then Return 0
                 Return 1
             End Get
         End Property
 
         Private ReadOnly Property Item(ByVal Index As Integer) As Object Implements ITCollection.Item
             Get
-                If Index <> 1 Then Throw New ArgumentOutOfRangeException("Index")
+                If Index <> 1 OrElse Count = 0 Then Throw New ArgumentOutOfRangeException("Index")
                 Return mAddress
             End Get
         End Property

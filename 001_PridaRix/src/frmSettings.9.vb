@@ -75,6 +75,7 @@ Partial Public Class frmSettings
             rbNoModem.Checked = gUseNoModem
             cbTAPI.Text = gTAPIModemName
             cbCOMPortModemName.Text = gCOMPortModemName
+            gCOMPort = Val(Strings.Right(gCOMPortModemName, 2))     ' "... (Port=5)" gives 5, the digit UpdateDefaultValues reads
             cbATCommand.Text = gATCommand
             tbDate.Text = gModemTagDate
             tbTime.Text = gModemTagTime
