@@ -193,8 +193,10 @@ Partial Public Class FrmSlidingDisplay
                 DebugHandler("SlideDisplayOpen: open display screen.")
 
                 Me.TopMost = True
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then   ' user32 is Windows only; TopMost above does it elsewhere
                 lngNotifyHWND = FindWindow("frmSlidingDisplay", 0)
                 MakeTopMost(lngNotifyHWND)
+                End If
                 Me.BringToFront()
                 SlidingDisplay.Text = gDirectoryName _
                                         & vbCrLf & gDirectoryNumber _
