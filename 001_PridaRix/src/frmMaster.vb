@@ -1314,8 +1314,8 @@ Public Class frmMaster
     End Sub
 
     ''' <summary>
-    ''' Always removes Len(gModemTagMessage) leading characters, whichever path called it. With no
-    ''' tag configured, nothing is removed. A call is recorded only when the decoded character count
+    ''' Removes the message tag when the line starts with it; a line with no tag (the 04 and 80
+    ''' cases) is decoded whole. A call is recorded only when the decoded character count
     ''' is under 20.
     ''' </summary>
     Private Shared Sub ConvertFromUnformatedString(ByVal response As String, ByRef aCallerIDRecord As CallerIDRecord)
@@ -1326,6 +1326,7 @@ Public Class frmMaster
         Try
             Dim sRecord As String
             sRecord = Trim(Microsoft.VisualBasic.Right(response, Len(response) - Len(gModemTagMessage)))
+            If UCase(Microsoft.VisualBasic.Left(response, Len(gModemTagMessage))) <> UCase(gModemTagMessage) Then sRecord = Trim(response)
             EnsureInputStreamIsInHex(sRecord)
             DecodeCallerIDString(sRecord, aCallerIDRecord, CallerIDRecord_RecordCharacterCount, CallerIDRecord_RecordType)
 
@@ -1488,8 +1489,8 @@ Public Class frmMaster
     End Sub
 
     ''' <summary>
-    ''' The last-call file is read in a fixed line order: process ID, directory name, directory
-    ''' number, date, time, block flag, caller ID number, via-email flag, from-this-session flag.
+    ''' The last-call file is read in a fixed line order: process ID, directory number, directory
+    ''' name, date, time, block flag, caller ID number, via-email flag, from-this-session flag.
     ''' Whatever writes it must keep that order. A flag counts as True only when its line reads
     ''' "True" in any letter case, so a missing line leaves it False.
     ''' </summary>
@@ -1530,8 +1531,8 @@ Public Class frmMaster
                             Exit Sub
                         End If
 
-                        gDirectoryName = Trim(sr.ReadLine)
                         gDirectoryNumber = Trim(sr.ReadLine)
+                        gDirectoryName = Trim(sr.ReadLine)
                         gDateString = Trim(sr.ReadLine)
                         gTimeString = Trim(sr.ReadLine)
 
