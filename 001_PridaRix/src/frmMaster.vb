@@ -1012,6 +1012,7 @@ Public Class frmMaster
         'Set the port to listen
         Try
             If Command = "On" Then
+                tmrRead.SynchronizingObject = frmMain       ' ticks on the window thread: Mono's X11 driver hangs on window calls from other threads
                 tmrRead.Interval = 350
                 tmrRead.AutoReset = True
                 tmrRead.Enabled = True              'Checks for a change to the enable setting in the Elapsed event-handling method
