@@ -1012,7 +1012,7 @@ Public Class frmMaster
         'Set the port to listen
         Try
             If Command = "On" Then
-                tmrRead.SynchronizingObject = frmMain       ' ticks on the window thread: Mono's X11 driver hangs on window calls from other threads
+                If CType(frmMain, Form).Handle <> IntPtr.Zero Then tmrRead.SynchronizingObject = frmMain ' ticks on the window thread (its handle made here): Mono's X11 driver hangs on window calls from other threads
                 tmrRead.Interval = 350
                 tmrRead.AutoReset = True
                 tmrRead.Enabled = True              'Checks for a change to the enable setting in the Elapsed event-handling method
@@ -1833,13 +1833,14 @@ Public Class frmMaster
 
 
     ''' <summary>
-    ''' When the popup is created here, it belongs to the thread running this method: a worker
-    ''' thread started by RecordCall, or the main thread during Splash. The DoEvents loop is its
+    ''' The popup is created on the window thread: a worker thread started by RecordCall hands this
+    ''' method over to it when frmMain has a window handle. The DoEvents loop is its
     ''' message pump and keeps this thread busy until the form hides. Settings controls stay
     ''' disabled while it shows. gBlockThisCall is cleared afterwards so a blocked call does not
     ''' carry over to the next one.
     ''' </summary>
     Public Shared Sub RecordCallInSlidingWindow()                       'Record call in sliding window - might have to be moved to another place
+        If frmMain IsNot Nothing AndAlso frmMain.InvokeRequired Then frmMain.BeginInvoke(New MethodInvoker(AddressOf RecordCallInSlidingWindow)) : Exit Sub ' on the window thread, as Mono's X11 driver needs
         Try
             'prevent settings from being changed. Can not make settings change and it trigger the refreshing of the sliding window while it is rendered
             If frmSettings Is Nothing OrElse frmSettings.IsDisposed = True Then
