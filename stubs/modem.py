@@ -14,7 +14,7 @@ AT+VCID=2 sends the MDMF message as hex text after the tag MESG=; AT+VCID=0 send
 the form whatever the setting: sdmf/mdmf messages go as hex text, or as raw bytes with --raw; --tag ""
 sends them with no tag. Requests travel through the control FIFO /tmp/modem-<port name>.ctl.
 """
-import argparse, datetime, json, os, select, subprocess, sys, time
+import argparse, ctypes, datetime, json, os, select, subprocess, sys, time
 
 CID_COMMANDS = ('+VCID', '#CID', '%CCID', '#CC', '*ID')
 
@@ -38,7 +38,8 @@ class Modem:
         self.cid_command, self.vcid, self.echo = cid_command, '0', True
         self.line, self.dialing, self.off_hook, self.events = b'', None, False, []
         self.socat = subprocess.Popen(['socat', 'PTY,link=%s,rawer,mode=666' % port, 'STDIO'],
-                                      stdin=subprocess.PIPE, stdout=subprocess.PIPE, bufsize=0)
+                                      stdin=subprocess.PIPE, stdout=subprocess.PIPE, bufsize=0,
+                                      preexec_fn=lambda: ctypes.CDLL(None).prctl(1, 15))  # socat ends with the modem
 
     def send(self, text):
         data = text if isinstance(text, bytes) else text.encode('latin-1')
