@@ -5,7 +5,8 @@
 ' caller's name and second line the number; a file *.state holding a cause (CEC_DISCONNECT_FAILED)
 ' brings a call state change. As on a modem, the caller ID is sent after the call notification.
 ' Requests is the record of what the program asked of the device (register, answer, disconnect,
-' dial); with an inbox folder it is also written to requests.log there.
+' dial); with an inbox folder it is also written to requests.log there. TAPI3_STANDIN_MODEMS=0
+' shows no modem (as on a machine whose only modem is on a COM port).
 Namespace Global.TAPI3Lib
 
     Public Enum TAPI_EVENT
@@ -148,13 +149,14 @@ Namespace Global.TAPI3Lib
 
         Private ReadOnly Property Count As Integer Implements ITCollection.Count
             Get
+                If Environment.GetEnvironmentVariable("TAPI3_STANDIN_MODEMS") = "0" Then Return 0
                 Return 1
             End Get
         End Property
 
         Private ReadOnly Property Item(ByVal Index As Integer) As Object Implements ITCollection.Item
             Get
-                If Index <> 1 Then Throw New ArgumentOutOfRangeException("Index")
+                If Index <> 1 OrElse Count = 0 Then Throw New ArgumentOutOfRangeException("Index")
                 Return mAddress
             End Get
         End Property

@@ -1012,6 +1012,7 @@ Public Class frmMaster
         'Set the port to listen
         Try
             If Command = "On" Then
+                If CType(frmMain, Form).Handle <> IntPtr.Zero Then tmrRead.SynchronizingObject = frmMain ' ticks on the window thread (its handle made here): Mono's X11 driver hangs on window calls from other threads
                 tmrRead.Interval = 350
                 tmrRead.AutoReset = True
                 tmrRead.Enabled = True              'Checks for a change to the enable setting in the Elapsed event-handling method
@@ -1314,8 +1315,8 @@ Public Class frmMaster
     End Sub
 
     ''' <summary>
-    ''' Always removes Len(gModemTagMessage) leading characters, whichever path called it. With no
-    ''' tag configured, nothing is removed. A call is recorded only when the decoded character count
+    ''' Removes the message tag when the line starts with it; a line with no tag (the 04 and 80
+    ''' cases) is decoded whole. A call is recorded only when the decoded character count
     ''' is under 20.
     ''' </summary>
     Private Shared Sub ConvertFromUnformatedString(ByVal response As String, ByRef aCallerIDRecord As CallerIDRecord)
@@ -1326,6 +1327,7 @@ Public Class frmMaster
         Try
             Dim sRecord As String
             sRecord = Trim(Microsoft.VisualBasic.Right(response, Len(response) - Len(gModemTagMessage)))
+            If UCase(Microsoft.VisualBasic.Left(response, Len(gModemTagMessage))) <> UCase(gModemTagMessage) Then sRecord = Trim(response)
             EnsureInputStreamIsInHex(sRecord)
             DecodeCallerIDString(sRecord, aCallerIDRecord, CallerIDRecord_RecordCharacterCount, CallerIDRecord_RecordType)
 
@@ -1488,8 +1490,8 @@ Public Class frmMaster
     End Sub
 
     ''' <summary>
-    ''' The last-call file is read in a fixed line order: process ID, directory name, directory
-    ''' number, date, time, block flag, caller ID number, via-email flag, from-this-session flag.
+    ''' The last-call file is read in a fixed line order: process ID, directory number, directory
+    ''' name, date, time, block flag, caller ID number, via-email flag, from-this-session flag.
     ''' Whatever writes it must keep that order. A flag counts as True only when its line reads
     ''' "True" in any letter case, so a missing line leaves it False.
     ''' </summary>
@@ -1530,8 +1532,8 @@ Public Class frmMaster
                             Exit Sub
                         End If
 
-                        gDirectoryName = Trim(sr.ReadLine)
                         gDirectoryNumber = Trim(sr.ReadLine)
+                        gDirectoryName = Trim(sr.ReadLine)
                         gDateString = Trim(sr.ReadLine)
                         gTimeString = Trim(sr.ReadLine)
 
@@ -1831,13 +1833,14 @@ Public Class frmMaster
 
 
     ''' <summary>
-    ''' When the popup is created here, it belongs to the thread running this method: a worker
-    ''' thread started by RecordCall, or the main thread during Splash. The DoEvents loop is its
+    ''' The popup is created on the window thread: a worker thread started by RecordCall hands this
+    ''' method over to it when frmMain has a window handle. The DoEvents loop is its
     ''' message pump and keeps this thread busy until the form hides. Settings controls stay
     ''' disabled while it shows. gBlockThisCall is cleared afterwards so a blocked call does not
     ''' carry over to the next one.
     ''' </summary>
     Public Shared Sub RecordCallInSlidingWindow()                       'Record call in sliding window - might have to be moved to another place
+        If frmMain IsNot Nothing AndAlso frmMain.InvokeRequired Then frmMain.BeginInvoke(New MethodInvoker(AddressOf RecordCallInSlidingWindow)) : Exit Sub ' on the window thread, as Mono's X11 driver needs
         Try
             'prevent settings from being changed. Can not make settings change and it trigger the refreshing of the sliding window while it is rendered
             If frmSettings Is Nothing OrElse frmSettings.IsDisposed = True Then
