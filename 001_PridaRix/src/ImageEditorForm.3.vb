@@ -267,13 +267,13 @@ Partial Public NotInheritable Class ImageEditorForm
         ' time.
         AppUtilities.PendingSlot = 0
         UpdateToolTips()
-        ShowListMode()
+        ShowListPanel()
 
     End Sub
 
     Private Sub OnRefreshClick(sender As Object, e As EventArgs)
 
-        ShowEntryMode()
+        ShowEntryPanel()
 
     End Sub
 

@@ -511,8 +511,8 @@ Partial Public NotInheritable Class MainForm
             ' column 0 name for the checked list, while the selector shows the name alone. Every
             ' item starts checked.
             For index = 1 To ConfigGuard.ItemCount
-                GetItemList().Items.Add(ConfigGuard.Items(index, 0) & ConfigGuard.Items(index, 1), True)
-                GetSelectorBox().Items.Add(ConfigGuard.Items(index, 0))
+                GetItemList().Items.Add(ConfigGuard.ItemTable(index, 0) & ConfigGuard.ItemTable(index, 1), True)
+                GetSelectorBox().Items.Add(ConfigGuard.ItemTable(index, 0))
             Next
 
             ' Sorting reorders the items already added, so list positions no longer follow
@@ -523,8 +523,8 @@ Partial Public NotInheritable Class MainForm
             For index = 1 To ConfigGuard.ItemCount
                 ' One failing item is logged here and the rest are still processed.
                 Try
-                    itemName = ConfigGuard.Items(index, 0).Trim()
-                    stateText = ConfigGuard.Items(index, 0)
+                    itemName = ConfigGuard.ItemTable(index, 0).Trim()
+                    stateText = ConfigGuard.ItemTable(index, 0)
                     position = AppUtilities.ListStates.IndexOf(stateText) + 1
                     ' Turns the match into a 1-based position for Mid: +1 converts IndexOf's
                     ' zero-based result, +2 steps past the Chr(255) separator. Example: ListStates

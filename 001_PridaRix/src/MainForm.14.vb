@@ -267,16 +267,16 @@ Partial Public NotInheritable Class MainForm
 
             AppUtilities.PrintJobName = String.Empty
             ' The editor is created when absent, or when the property read from it returns True.
-            If AppUtilities.AutomationFactory.ImageEditor Is Nothing Then
+            If AppUtilities.AutomationFactory.ImageEditorInstance Is Nothing Then
                 bCreateEditor = True
             Else
-                bCreateEditor = CBool(CallByName(AppUtilities.AutomationFactory.ImageEditor, StringDecoder.Decode(-98376597), CallType.Get))
+                bCreateEditor = CBool(CallByName(AppUtilities.AutomationFactory.ImageEditorInstance, StringDecoder.Decode(-98376597), CallType.Get))
             End If
             If bCreateEditor Then
-                AppUtilities.AutomationFactory.ImageEditor = New ImageEditorForm
+                AppUtilities.AutomationFactory.ImageEditorInstance = New ImageEditorForm
             End If
-            CallByName(AppUtilities.AutomationFactory.ImageEditor, StringDecoder.Decode(-98376674), CallType.Method)
-            CallByName(AppUtilities.AutomationFactory.ImageEditor, StringDecoder.Decode(-98376703), CallType.Method)
+            CallByName(AppUtilities.AutomationFactory.ImageEditorInstance, StringDecoder.Decode(-98376674), CallType.Method)
+            CallByName(AppUtilities.AutomationFactory.ImageEditorInstance, StringDecoder.Decode(-98376703), CallType.Method)
 
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " - " & ex.Message, True, False)
@@ -368,7 +368,7 @@ Partial Public NotInheritable Class MainForm
             Try
                 bAbort = False
 
-                If (get_OptionCheck3().Checked = True) Then
+                If (OptionCheck3.Checked = True) Then
                     ' A False result from the access wait aborts the backup. The database and log
                     ' checks both run before aborting, so both warnings can appear together.
                     If AppUtilities.WaitForFileAccess(AppUtilities.DatabasePath, 500, 100) Then
@@ -383,7 +383,7 @@ Partial Public NotInheritable Class MainForm
                 End If
 
                 ' AndAlso skips the access wait entirely when the log option is off.
-                If (get_OptionCheck6().Checked = True) AndAlso (AppUtilities.WaitForFileAccess(AppUtilities.LogFilePath, 500, 100) = False) Then
+                If (OptionCheck6.Checked = True) AndAlso (AppUtilities.WaitForFileAccess(AppUtilities.LogFilePath, 500, 100) = False) Then
                     Beep()
                     MsgBox(StringDecoder.Decode(-98374767), MsgBoxStyle.Exclamation, StringDecoder.Decode(-98374881))
                     Me.DialogResult = System.Windows.Forms.DialogResult.None
@@ -400,11 +400,11 @@ Partial Public NotInheritable Class MainForm
                 End If
 
                 'copy the database to the folder the user selects
-                If (get_OptionCheck3().Checked = True) Then
+                If (OptionCheck3.Checked = True) Then
                     ' Compacting runs before the save dialog, so the copy is taken after
                     ' compacting.
                     CompactDatabase2(False)
-                    With get_SaveDialog()
+                    With SaveDialog
                         .Reset()
                         .Title = StringDecoder.Decode(-98375058)
                         .Filter = StringDecoder.Decode(-98375160)
@@ -429,7 +429,7 @@ Partial Public NotInheritable Class MainForm
                 End If
 
                 'copy the log file
-                If (get_OptionCheck6().Checked = True) Then
+                If (OptionCheck6.Checked = True) Then
                     If sSelectedFolder.Length > 0 Then
                         ' The log name uses the same prefix, suffix and date as the database name
                         ' and differs only in its ending. If it already exists, answering No
@@ -449,7 +449,7 @@ Partial Public NotInheritable Class MainForm
                         ' under BaseDirectory. If this dialog is cancelled, that default path is
                         ' kept and the copy below still goes there.
                         sLogCopyPath = AppUtilities.BaseDirectory & StringDecoder.Decode(-98556737) & AppUtilities.BackupNameSuffix & Format(Now.Date, StringDecoder.Decode(-98522992)) & StringDecoder.Decode(-98459581)
-                        With get_SaveDialog()
+                        With SaveDialog
                             .Title = StringDecoder.Decode(-98375036)
                             .Filter = StringDecoder.Decode(-98375008)
                             .FileName = sLogCopyPath
@@ -500,21 +500,21 @@ Partial Public NotInheritable Class MainForm
             End Try
 
             'remember the date of the last complete backup
-            If get_OptionCheck3().Checked And get_OptionCheck6().Checked Then
+            If OptionCheck3.Checked And OptionCheck6.Checked Then
                 If bSavedDatabase And bSavedLog Then
                     AppUtilities.LastBackupDate = Today
                     PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98444016), AppUtilities.LastBackupDate, True)
                     AppUtilities.IsBackupDue = False
                 End If
             Else
-                If get_OptionCheck3().Checked Then
+                If OptionCheck3.Checked Then
                     If bSavedDatabase Then
                         AppUtilities.LastBackupDate = Today
                         PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98444016), AppUtilities.LastBackupDate, True)
                         AppUtilities.IsBackupDue = False
                     End If
                 End If
-                If get_OptionCheck6().Checked Then
+                If OptionCheck6.Checked Then
                     If bSavedLog Then
                         AppUtilities.LastBackupDate = Today
                         PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98444016), AppUtilities.LastBackupDate, True)

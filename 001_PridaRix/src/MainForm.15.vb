@@ -116,7 +116,7 @@ AllGood:
                 Exit Try
             End If
             AppUtilities.WriteLog(StringDecoder.Decode(-98373516) & GetScaleInput().Value & StringDecoder.Decode(-98373625), True, False)
-            If DateChecker.Check(dtCutoff) Then
+            If DateChecker.PurgeRecordsBefore(dtCutoff) Then
                 CompactDatabase2(False)
                 MsgBox(StringDecoder.Decode(-98373588), MsgBoxStyle.Information, StringDecoder.Decode(-98547173))
             Else
@@ -175,7 +175,7 @@ AllGood:
 
     Private Sub ShowOptionsDialog(ByVal sender As Object, ByVal e As System.EventArgs)
         GetPreviewButton().Enabled = False
-        get_StartButton().Enabled = False
+        StartButton.Enabled = False
         Dim sExcludeText As String = AppUtilities.ExcludeText
         Dim sSecondaryText As String = AppUtilities.SecondaryText
         Dim sTertiaryText As String = AppUtilities.TertiaryText
@@ -185,7 +185,7 @@ AllGood:
         Dim bThirdFilter As Boolean = AppUtilities.ThirdFilterEnabled
         ' The shared settings are loaded with this form's unsaved values so that the options
         ' dialog works on them. The values saved above are put back once the dialog closes.
-        AppUtilities.ExcludeText = get_ExcludeTextBox().Text
+        AppUtilities.ExcludeText = ExcludeTextBox.Text
         AppUtilities.SecondaryText = GetTextBox3().Text
         AppUtilities.TertiaryText = GetTextBox4().Text
         AppUtilities.FirstFilterEnabled = GetFirstFilterCheck().Checked
@@ -193,7 +193,7 @@ AllGood:
         AppUtilities.ThirdFilterEnabled = GetThirdFilterCheck().Checked
         AppUtilities.PrimaryNumber = StringDecoder.Decode(-98505477)
         If AppUtilities.AutomationFactory.OptionsDialogInstance Is Nothing OrElse AppUtilities.AutomationFactory.OptionsDialogInstance.IsDisposed Then
-            AppUtilities.AutomationFactory.OptionsDialogInstance = New OptionsDialog()
+            AppUtilities.AutomationFactory.OptionsDialogInstance = New OptionsDialog2()
         End If
         AppUtilities.DialogContext = StringDecoder.Decode(-98504716)
         AppUtilities.AutomationFactory.OptionsDialogInstance.ShowDialog()
@@ -207,7 +207,7 @@ AllGood:
         AppUtilities.ThirdFilterEnabled = bThirdFilter
         AppUtilities.PrimaryNumber = sPrimaryNumber
         GetPreviewButton().Enabled = True
-        get_StartButton().Enabled = True
+        StartButton.Enabled = True
     End Sub
 
     Private Sub ValidateFieldColors()
@@ -216,32 +216,32 @@ AllGood:
             Dim hkAction As HotKeyBinding.HotKeyAction = Nothing
             ' Only the pass or fail result is used. The parsed key and action are thrown away and
             ' their variables are reused for every box.
-            If AppUtilities.TryParseHotKey(GetHotKeyBox1().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox1().Text, iKey, hkAction) Then
                 GetHotKeyBox1().ForeColor = Color.Black
             Else
                 GetHotKeyBox1().ForeColor = Color.Red
             End If
-            If AppUtilities.TryParseHotKey(GetHotKeyBox2().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox2().Text, iKey, hkAction) Then
                 GetHotKeyBox2().ForeColor = Color.Black
             Else
                 GetHotKeyBox2().ForeColor = Color.Red
             End If
-            If AppUtilities.TryParseHotKey(GetHotKeyBox3().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox3().Text, iKey, hkAction) Then
                 GetHotKeyBox3().ForeColor = Color.Black
             Else
                 GetHotKeyBox3().ForeColor = Color.Red
             End If
-            If AppUtilities.TryParseHotKey(GetHotKeyBox4().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox4().Text, iKey, hkAction) Then
                 GetHotKeyBox4().ForeColor = Color.Black
             Else
                 GetHotKeyBox4().ForeColor = Color.Red
             End If
-            If AppUtilities.TryParseHotKey(GetHotKeyBox5().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox5().Text, iKey, hkAction) Then
                 GetHotKeyBox5().ForeColor = Color.Black
             Else
                 GetHotKeyBox5().ForeColor = Color.Red
             End If
-            If AppUtilities.TryParseHotKey(GetHotKeyBox6().Text, iKey, hkAction) Then
+            If AppUtilities.TryGetHotkey(GetHotKeyBox6().Text, iKey, hkAction) Then
                 GetHotKeyBox6().ForeColor = Color.Black
             Else
                 GetHotKeyBox6().ForeColor = Color.Red

@@ -49,7 +49,7 @@ Partial Public NotInheritable Class MainForm
                 ' Only the folder part of the chosen path is kept and stored as the preference, so
                 ' the next browse opens there.
                 AppUtilities.LastAudioFolder = GetImageDialog().FileName
-                AppUtilities.LastAudioFolder = AppUtilities.GetFolderName(AppUtilities.LastAudioFolder)
+                AppUtilities.LastAudioFolder = AppUtilities.GetFolderPath(AppUtilities.LastAudioFolder)
                 modUserPreferences.SetPreference(StringDecoder.Decode(-98548532), AppUtilities.LastAudioFolder, True)
                 ' StatusFileName is deleted first because File.Copy below does not overwrite an
                 ' existing file and would throw.
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class MainForm
                 End If
                 If isReady Then
                     Dim keyName As String = AppUtilities.RecordingKeyName
-                    Dim data As Byte() = AppUtilities.ReadFileBytes(AppUtilities.StatusFileName)
+                    Dim data As Byte() = AppUtilities.hlt(AppUtilities.StatusFileName)
                     ' Any recording already stored under this key name is removed before the new
                     ' bytes are saved.
                     KeyStorage.DeleteKey(keyName)

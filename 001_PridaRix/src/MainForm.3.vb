@@ -104,6 +104,8 @@ Partial Public NotInheritable Class MainForm
         End If
     End Sub
 
+    ' BrowseButton_Click stands twice; the fuller copy in MainForm.5.vb is built.
+#If False Then
     Private Sub BrowseButton_Click(sender As Object, e As EventArgs) Handles BrowseButton.Click
         ' The current path is handed to ewr through AppUtilities.git.
         AppUtilities.git = PathTextBox.Text
@@ -117,5 +119,6 @@ Partial Public NotInheritable Class MainForm
             End If
         End If
     End Sub
+#End If
 
 End Class

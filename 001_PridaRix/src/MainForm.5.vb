@@ -45,8 +45,8 @@ Partial Public NotInheritable Class MainForm
                     ' The box is filled first because the log entry below reads the chosen path
                     ' back from it.
                     GetServerTextBox().Text = .FileName
-                    AppUtilities.BaseDirectory = AppUtilities.hro(.FileName)
-                    AppUtilities.BackupNamePrefix = AppUtilities.hro(.FileName)
+                    AppUtilities.BaseDirectory = AppUtilities.GetFolderPath(.FileName)
+                    AppUtilities.BackupNamePrefix = AppUtilities.GetFolderPath(.FileName)
                     AppUtilities.DatabasePath = .FileName
                     AppUtilities.RunUpdateSequence()
                     AppUtilities.DetachCreatedHandler()

@@ -65,10 +65,10 @@ Partial NotInheritable Class MainForm
             GetImageDialog.Multiselect = False
             If GetImageDialog.ShowDialog() = DialogResult.OK Then
                 Dim selectedFile As String = GetImageDialog.FileName
-                ' The chosen path goes through AppUtilities.hro and is stored under the same
+                ' The chosen path goes through AppUtilities.GetFolderPath and is stored under the same
                 ' preference key read above, so the next dialog opens from it.
                 AppUtilities.hgm = selectedFile
-                Dim folderPath As String = AppUtilities.hro(AppUtilities.hgm)
+                Dim folderPath As String = AppUtilities.GetFolderPath(AppUtilities.hgm)
                 AppUtilities.hgm = folderPath
                 Dim prefKey As String = StringDecoder.qj(-98548532)
                 Dim prefValue As String = AppUtilities.hgm

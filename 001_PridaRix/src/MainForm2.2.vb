@@ -77,7 +77,7 @@ Partial Public NotInheritable Class MainForm2
           AppUtilities.WriteLog(StringDecoder.Decode(-98447824), True, False)
 
         Case CType(6, DorroNo.TxCallState)
-          AppUtilities.CurrentLanguage = AppUtilities.Language.Default
+          AppUtilities.CurrentLanguage = AppUtilities.Language.Standard
           ' Language is reset on every state-6 event, but the numbers are kept while input is
           ' locked.
           If Not AppUtilities.IsInputLocked Then
@@ -93,7 +93,7 @@ Partial Public NotInheritable Class MainForm2
             AppUtilities.WriteLog(StringDecoder.Decode(-98447647), True, False)
             Return
           End If
-          AppUtilities.CurrentLanguage = AppUtilities.Language.Default
+          AppUtilities.CurrentLanguage = AppUtilities.Language.Standard
           AppUtilities.IsCallActive = True
           AppUtilities.RingCount = e.param1
           AppUtilities.HandleIncomingRing()

@@ -191,7 +191,7 @@ Partial Public NotInheritable Class MainForm2
                             If AppUtilities.BackupRetentionDays = 1 Then
                                 AppUtilities.WriteLog("No archived backup files are older than 1 day.", True, False)
                             Else
-                                AppUtilities.WriteLog("No archived backup files are older than " & AppUtilities.ConvertNumberToWords(AppUtilities.BackupRetentionDays, False) & " days.", True, False)
+                                AppUtilities.WriteLog("No archived backup files are older than " & AppUtilities.NumberToText(AppUtilities.BackupRetentionDays, False) & " days.", True, False)
                             End If
                         End If
                         AppUtilities.WriteLog("End of deleting older backups method", True, False)
@@ -216,7 +216,7 @@ Partial Public NotInheritable Class MainForm2
                             If DateChecker.PurgeRecordsBefore(purgeDate) = True Then
                                 AppUtilities.WriteLog("Deleting older backups:success", True, False)
                                 ' Runs only when the purge reported that records were removed.
-                                AppUtilities.ReleaseDatabase()
+                                AppUtilities.CloseDatabase()
                             Else
                                 AppUtilities.WriteLog("Deleting older backups:nothing to delete", True, False)
                             End If
@@ -312,7 +312,7 @@ Partial Public NotInheritable Class MainForm2
             Dim backupPath As String
             If AppUtilities.BackupCallListEnabled = True Then
                 If AppUtilities.WaitForFileAccess(AppUtilities.DatabasePath, 500, 100) Then
-                    AppUtilities.ReleaseDatabase()
+                    AppUtilities.CloseDatabase()
                     ' Name is prefix folder, then suffix, then the date as yyyyMMdd, then
                     ' ".call_list". At most one call-list backup exists per day.
                     backupPath = AppUtilities.BackupNamePrefix & "\" & AppUtilities.BackupNameSuffix & Format(Now().Date, "yyyyMMdd") & ".call_list"

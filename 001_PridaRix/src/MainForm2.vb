@@ -38,7 +38,7 @@ Partial Public NotInheritable Class MainForm2
             'NOP
         End Try
 
-        Set_App_Paths()
+        AppUtilities.SetupSettingsPaths()
         Try
             Dim csSec As Integer = 1000
             AutomationTimer.Interval = csSec
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class MainForm2
                 optionsForm.Dispose()
                 Application.DoEvents()
                 Try
-                    Select Case AppUtilities.HelpOptionsChoice
+                    Select Case AppUtilities.SelectedDefaultField
                         ' This choice does nothing, so the loop simply checks access again.
                         Case StringDecoder.Decode(-98517967)
                         Case StringDecoder.Decode(-98517983)
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class MainForm2
                                     ' Base directory and database path both follow the chosen
                                     ' file, and they are saved so the next start opens it
                                     ' directly.
-                                    AppUtilities.BaseDirectory = AppUtilities.ExtractFolder(.FileName)
+                                    AppUtilities.BaseDirectory = AppUtilities.GetFolderPath(.FileName)
                                     AppUtilities.DatabasePath = .FileName
                                     AppUtilities.RunUpdateSequence()
                                     SetPreference(StringDecoder.Decode(-98560571), AppUtilities.BaseDirectory, True)
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class MainForm2
                                 .InitialDirectory = AppUtilities.BackupNamePrefix
                                 .Multiselect = False
                                 If .ShowDialog() = DialogResult.OK Then
-                                    AppUtilities.BackupNamePrefix = AppUtilities.ExtractFolder(.FileName)
+                                    AppUtilities.BackupNamePrefix = AppUtilities.GetFolderPath(.FileName)
                                     Cursor.Current = Cursors.WaitCursor
                                     ' The last 4 characters of the selected name (for example
                                     ' ".bak") are replaced by a different suffix, and that file is

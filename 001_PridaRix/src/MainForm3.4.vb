@@ -275,7 +275,7 @@ Partial Public NotInheritable Class MainForm3
             Dim ChannelInfo As AppUtilities.ChannelRecord = RecordStore.FetchRecord(CStr(GetDataGrid().Item(GetDataGrid().CurrentRowIndex, 5)))
             ' Item 30 is offered only when the expiry is not already the value that ConfirmRename
             ' writes when it resets expiry.
-            GridContextMenu.Items(30).Visible = (ChannelInfo.ExpiryWeeks <> StringDecoder.Decode(-98504271))
+            GridContextMenu.Items(30).Visible = (ChannelInfo.Title <> StringDecoder.Decode(-98504271))
         Catch exd As Exception
 
         End Try
@@ -347,7 +347,7 @@ Partial Public NotInheritable Class MainForm3
 
             If (MsgBox(StringDecoder.Decode(-98535231) & TrackerIDName, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, StringDecoder.Decode(-98535270)) = MsgBoxResult.Yes) Then
 
-                csrNameOriginal = LookupHelper.LookupValue(TrackerIDName)
+                csrNameOriginal = AppUtilities.LookupConsumerName(TrackerIDName)
 
                 ' An empty lookup or an unchanged name skips the rename. Both jump to getout, so
                 ' the expiry reset below is still offered.
@@ -374,7 +374,7 @@ getout:
                 ' Expiry reset is offered only when the looked-up count exceeds LimitThreshold and
                 ' the expiry is not already the reset value.
                 If (LookupHelper.LookupInt(TrackerIDName) > AppUtilities.LimitThreshold) AndAlso
-                    (RecordStore.FetchRecord(TrackerIDName).ExpiryWeeks <> StringDecoder.Decode(-98504271)) AndAlso
+                    (RecordStore.FetchRecord(TrackerIDName).Title <> StringDecoder.Decode(-98504271)) AndAlso
                     (MsgBox(StringDecoder.Decode(-98533798) & CStr(AppUtilities.LimitThreshold) & StringDecoder.Decode(-98533779), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, StringDecoder.Decode(-98533745)) = MsgBoxResult.Yes) Then
 
                     RecordStore.UpdateTitle(TrackerIDName, StringDecoder.Decode(-98504271))

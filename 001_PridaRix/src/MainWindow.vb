@@ -289,7 +289,7 @@ Public NotInheritable Class MainWindow
         WindowLayout.SaveWindowPosition(Me.Name, Me.Location)
         Try
             If AppUtilities.AutomationFactory.RegistrationFormInstance Is Nothing OrElse AppUtilities.AutomationFactory.RegistrationFormInstance.IsDisposed Then
-                AppUtilities.AutomationFactory.RegistrationFormInstance = New RegistrationForm()
+                AppUtilities.AutomationFactory.RegistrationFormInstance = New frmRegister()
             End If
             ' An already visible form is only brought to front, which avoids a second modal
             ' ShowDialog on the same instance.

@@ -173,7 +173,7 @@ Public NotInheritable Class PageStampForm
 
             Dim result As Integer
 
-            ImageEditor.DrawFillMode = TxFillMode.fmNone
+            ImageEditor.DrawFillMode = TxFillMode.fmTransparent
             ImageEditor.DrawFillColor = System.Drawing.Color.White
             ImageEditor.DrawLineColor = System.Drawing.Color.Black
 
