@@ -240,17 +240,47 @@ Namespace Global.AxVelteVik
             Return pages
         End Function
 
+        ' libgdiplus cannot add pages to a TIFF (SaveAdd), so the pages are written here: uncompressed
+        ' RGB, one strip a page, with the page's resolution in dots per inch.
         Private Shared Sub WritePages(ByVal FileName As String, ByVal pages As List(Of Bitmap))
-            Dim tiff As Imaging.ImageCodecInfo = Imaging.ImageCodecInfo.GetImageEncoders().First(Function(c) c.FormatID = Imaging.ImageFormat.Tiff.Guid)
-            Dim args As New Imaging.EncoderParameters(1)
-            args.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.SaveFlag, CLng(Imaging.EncoderValue.MultiFrame))
-            pages(0).Save(FileName, tiff, args)
-            args.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.SaveFlag, CLng(Imaging.EncoderValue.FrameDimensionPage))
-            For i As Integer = 1 To pages.Count - 1
-                pages(0).SaveAdd(pages(i), args)
-            Next
-            args.Param(0) = New Imaging.EncoderParameter(Imaging.Encoder.SaveFlag, CLng(Imaging.EncoderValue.Flush))
-            pages(0).SaveAdd(args)
+            Using w As New IO.BinaryWriter(IO.File.Create(FileName))
+                w.Write(New Byte() {73, 73, 42, 0})
+                Dim linkAt As Long = w.BaseStream.Position
+                w.Write(0)
+                For Each page As Bitmap In pages
+                    Dim bits As Imaging.BitmapData = page.LockBits(New Rectangle(0, 0, page.Width, page.Height), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format24bppRgb)
+                    Dim row(page.Width * 3 - 1) As Byte, dataAt As Integer = CInt(w.BaseStream.Position)
+                    For y As Integer = 0 To page.Height - 1
+                        Runtime.InteropServices.Marshal.Copy(bits.Scan0 + y * bits.Stride, row, 0, row.Length)
+                        For x As Integer = 0 To row.Length - 1 Step 3
+                            Dim blue As Byte = row(x) : row(x) = row(x + 2) : row(x + 2) = blue
+                        Next
+                        w.Write(row)
+                    Next
+                    page.UnlockBits(bits)
+                    If w.BaseStream.Position Mod 2 = 1 Then w.Write(CByte(0))
+                    Dim extraAt As Integer = CInt(w.BaseStream.Position)
+                    For Each value As Short In {8S, 8S, 8S}
+                        w.Write(value)
+                    Next
+                    For Each value As Integer In {CInt(page.HorizontalResolution), 1, CInt(page.VerticalResolution), 1}
+                        w.Write(value)
+                    Next
+                    Dim ifdAt As Integer = CInt(w.BaseStream.Position)
+                    w.BaseStream.Position = linkAt
+                    w.Write(ifdAt)
+                    w.BaseStream.Position = ifdAt
+                    ' tag, type (3 short, 4 long, 5 rational), count, value or offset
+                    Dim entries(,) As Integer = {{256, 4, 1, page.Width}, {257, 4, 1, page.Height}, {258, 3, 3, extraAt}, {259, 3, 1, 1}, {262, 3, 1, 2}, {273, 4, 1, dataAt},
+                        {277, 3, 1, 3}, {278, 4, 1, page.Height}, {279, 4, 1, row.Length * page.Height}, {282, 5, 1, extraAt + 6}, {283, 5, 1, extraAt + 14}, {296, 3, 1, 2}}
+                    w.Write(CShort(entries.GetLength(0)))
+                    For i As Integer = 0 To entries.GetUpperBound(0)
+                        w.Write(CShort(entries(i, 0))) : w.Write(CShort(entries(i, 1))) : w.Write(entries(i, 2)) : w.Write(entries(i, 3))
+                    Next
+                    linkAt = w.BaseStream.Position
+                    w.Write(0)
+                Next
+            End Using
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

@@ -85,9 +85,7 @@ Partial Module AppUtilities
         Return False
     End Function
 
-    ''' <summary>The path picked for the export; empty when the dialog was cancelled.</summary>
-    Friend ExportFileName As String = String.Empty
-
+    ''' <summary>Asks where the export goes (ExportFileName); True when the dialog is cancelled.</summary>
     Friend Function IsExportCancelled() As Boolean
         Using dialog As New SaveFileDialog With {.FileName = IO.Path.GetFileName(LogFilePath)}
             If dialog.ShowDialog() <> DialogResult.OK Then Return True
@@ -98,11 +96,11 @@ Partial Module AppUtilities
 
     ''' <summary>Copies the call log to the export path (the log itself stays as it is).</summary>
     Friend Sub SaveExport()
-        If ExportFileName.Length > 0 Then IO.File.Copy(LogFilePath, ExportFileName, True)
+        If Not String.IsNullOrEmpty(ExportFileName) Then IO.File.Copy(LogFilePath, ExportFileName, True)
     End Sub
 
     Friend Sub EmailExport()
-        If ExportFileName.Length > 0 Then SendTestMessage(IO.File.ReadAllText(ExportFileName), False)
+        If Not String.IsNullOrEmpty(ExportFileName) Then SendTestMessage(IO.File.ReadAllText(ExportFileName), False)
     End Sub
 
     ''' <summary>Selects the content whose query is given: the query is kept as the content text.</summary>

@@ -72,7 +72,7 @@ Partial Public NotInheritable Class ImageEditorForm
     Friend WithEvents BrightnessTrackBar As TrackBar
     Friend WithEvents ColorGroup As GroupBox
     Friend WithEvents BrowseSaveButton As Button
-    Friend WithEvents CancelButton As Button
+    Friend Shadows WithEvents CancelButton As Button
     Friend WithEvents ShowEditorButton As Button
     Friend WithEvents SideHelpButton As Button
     Friend WithEvents ExtraGroup As GroupBox
