@@ -26,9 +26,9 @@ Public Class PrinterHelper
 
         m_g = PrintCanvas
 
-        ' The position starts at the top of the visible clip bounds plus the margin, in the page's
+        ' The position starts at the top of the clip bounds (the page, as frmHistory sets it) plus the margin, in the page's
         ' units.
-        m_yPos = m_g.VisibleClipBounds.Top + TopMargin
+        m_yPos = m_g.ClipBounds.Top + TopMargin
         m_topMargin = TopMargin
         m_initialYOffset = InitialYOffset
 
@@ -66,7 +66,7 @@ Public Class PrinterHelper
         Dim Width As Single
 
         Dim i As Integer
-        Dim MaxWidth As Single = m_g.VisibleClipBounds.Width
+        Dim MaxWidth As Single = m_g.ClipBounds.Width
         ' fieldNumber must be a valid index into fieldWidths.
         Width = MaxWidth * fieldWidths(fieldNumber)
 
@@ -307,7 +307,7 @@ Public Class PrinterHelper
                 size = MeasureStringArrayOnPrinter(FieldStrings, DataFont, FieldWidths)
 
                 yPos += size.Height
-                Dim bounds As RectangleF = m_g.VisibleClipBounds
+                Dim bounds As RectangleF = m_g.ClipBounds
 
                 ' An overflowing row is not counted. It is measured again at the top of the next
                 ' page and becomes that page's first row.
@@ -411,9 +411,9 @@ Public Class PrinterHelper
 
             ' A row that would end below the clip height moves to a new page, and the same row is
             ' measured again there.
-            If (yPos > m_g.VisibleClipBounds.Height) Then
+            If (yPos > m_g.ClipBounds.Height) Then
                 FirstRowOnPage = True
-                yPos = m_g.VisibleClipBounds.Top + m_topMargin
+                yPos = m_g.ClipBounds.Top + m_topMargin
                 Pages += 1
             Else
                 'Move to the next row

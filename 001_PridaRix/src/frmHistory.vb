@@ -384,6 +384,10 @@ Public Class frmHistory
     Private m_printerYPos As Single
     'Saved the devicecontext to get the correct size of a string
     Public Sub SampleJob_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        ' PrinterHelper lays out within the clip bounds: the page, in points (1/100 inch x 0.72), as
+        ' Mono's printer page has no visible bounds and draws 1/100 inch units as points.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.SetClip(New RectangleF(0, 0, e.PageBounds.Width * 0.72F, e.PageBounds.Height * 0.72F))
         Dim ph As New PrinterHelper(e.Graphics, 30, m_printerYPos)
 
         Dim RegFont As New Font("Arial", 10, FontStyle.Bold Or FontStyle.Underline)
