@@ -22,6 +22,12 @@ Public Class frmDirectory
         Me.Size = New Size(640, 400)
         Me.Menu = New MainMenu(New MenuItem() {New MenuItem("&Entry", New MenuItem() {MenuAdd, MenuEdit, MenuDelete, MenuDial}), MenuClose})
         Me.Controls.Add(DataGrid1)
+        Dim style As New DataGridTableStyle With {.MappingName = "Directory"}
+        For Each column As String() In New String()() {New String() {"CallerIDPhoneNumber", "CallerID Number"}, New String() {"CallerIDName", "CallerID Name"}, New String() {"DirectoryNumber", "Directory Number"}, New String() {"DirectoryName", "Directory Name"}}
+            style.GridColumnStyles.Add(New DataGridTextBoxColumn With {.MappingName = column(0), .HeaderText = column(1), .Width = 130, .NullText = ""})
+        Next
+        style.GridColumnStyles.Add(New DataGridBoolColumn With {.MappingName = "Block", .HeaderText = "Block", .Width = 50})
+        DataGrid1.TableStyles.Add(style)
         Me.Location = LoadFormPositions(Me.Name)
     End Sub
 
