@@ -8,7 +8,7 @@ Imports System.Data.OleDb
 Public Class frmDirectory
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents DataGrid1 As New DataGrid With {.Dock = DockStyle.Fill, .ReadOnly = True, .CaptionVisible = False}
+    Friend WithEvents DataGrid1 As New DataGrid With {.Dock = DockStyle.Fill, .ReadOnly = True, .CaptionVisible = False, .TabStop = False}
     Friend WithEvents MenuAdd As New MenuItem("&Add")
     Friend WithEvents MenuEdit As New MenuItem("&Edit")
     Friend WithEvents MenuDelete As New MenuItem("De&lete")
