@@ -26,8 +26,8 @@ Public Class PrinterHelper
 
         m_g = PrintCanvas
 
-        ' The position starts at the top of the clip bounds (the page, as frmHistory sets it) plus the margin, in the page's
-        ' units.
+        ' The position starts at the top of the clip bounds (the page, as frmHistory sets it) plus the
+        ' margin, in the page's units.
         m_yPos = m_g.ClipBounds.Top + TopMargin
         m_topMargin = TopMargin
         m_initialYOffset = InitialYOffset
