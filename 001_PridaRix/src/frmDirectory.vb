@@ -8,7 +8,7 @@ Imports System.Data.OleDb
 Public Class frmDirectory
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents DataGrid1 As New DataGrid With {.Dock = DockStyle.Fill, .ReadOnly = True, .CaptionVisible = False}
+    Friend WithEvents DataGrid1 As New DataGrid With {.Dock = DockStyle.Fill, .ReadOnly = True, .CaptionVisible = False, .TabStop = False}
     Friend WithEvents MenuAdd As New MenuItem("&Add")
     Friend WithEvents MenuEdit As New MenuItem("&Edit")
     Friend WithEvents MenuDelete As New MenuItem("De&lete")
@@ -22,6 +22,12 @@ Public Class frmDirectory
         Me.Size = New Size(640, 400)
         Me.Menu = New MainMenu(New MenuItem() {New MenuItem("&Entry", New MenuItem() {MenuAdd, MenuEdit, MenuDelete, MenuDial}), MenuClose})
         Me.Controls.Add(DataGrid1)
+        Dim style As New DataGridTableStyle With {.MappingName = "Directory"}
+        For Each column As String() In New String()() {New String() {"CallerIDPhoneNumber", "CallerID Number"}, New String() {"CallerIDName", "CallerID Name"}, New String() {"DirectoryNumber", "Directory Number"}, New String() {"DirectoryName", "Directory Name"}}
+            style.GridColumnStyles.Add(New DataGridTextBoxColumn With {.MappingName = column(0), .HeaderText = column(1), .Width = 130, .NullText = ""})
+        Next
+        style.GridColumnStyles.Add(New DataGridBoolColumn With {.MappingName = "Block", .HeaderText = "Block", .Width = 50})
+        DataGrid1.TableStyles.Add(style)
         Me.Location = LoadFormPositions(Me.Name)
     End Sub
 
