@@ -14,6 +14,8 @@ Public Class ModemCallTests
         gModemTagMessage = "MESG=" : gModemTagName = "NAME=" : gModemTagNumber = "NMBR="
         frmMaster.gCallIsBeingReported = False
         frmMaster.gReportFromAnotherSession = False
+        frmMaster.gCallerIDInfoRetrievedForNewCall = False
+        gLastRingReceived = Now.AddMinutes(-1)
     End Sub
 
     Private Shared Sub FromModem(ByVal Lines As String)
@@ -98,10 +100,11 @@ Public Class ModemCallTests
     <Fact>
     Public Sub CallFromTheModemStandInReachesTheHistory()
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/modem.py"))
+        IO.File.Delete("/tmp/modem-ttyS6.ctl")
         Dim modem As Process = Process.Start(New ProcessStartInfo("python3", script & " serve --port /dev/ttyS6") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
             Dim until As Date = Now.AddSeconds(5)
-            Do Until IO.File.Exists("/tmp/modem-ttyS6.ctl") OrElse Now > until
+            Do Until (IO.File.Exists("/tmp/modem-ttyS6.ctl") AndAlso IO.File.Exists("/dev/ttyS6")) OrElse Now > until
                 Threading.Thread.Sleep(100)
             Loop
             frmMaster.frmMain = New frmMain

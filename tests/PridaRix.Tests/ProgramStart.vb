@@ -23,6 +23,9 @@ Public Module ProgramStart
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", mFolder & "config")
         Environment.CurrentDirectory = mFolder
         gDatabasePathName = mFolder
+        ' The preferences of an earlier test stay in the process-wide cache: start from the new file.
+        gPreferencesPathandFileName = mFolder & "config\PridaRix\PridaRix.dat"
+        FetchPreferences("")
         gDatabasePathAndFileName = mFolder & gDatabaseFileName
         Return mFolder
     End Function
