@@ -1,5 +1,5 @@
 ''' <summary>
-''' Lists the program's entries in the Application event log, newest first.
+''' Lists the program's entries in the Application event log, newest first, each message on one line.
 ''' </summary>
 Public Class frmViewWindowsLog
     Inherits System.Windows.Forms.Form
@@ -26,7 +26,7 @@ Public Class frmViewWindowsLog
             Dim log As New EventLog("Application")
             For Each entry As EventLogEntry In log.Entries
                 If entry.Source = "PridaRix" Then
-                    Dim row As New ListViewItem(New String() {entry.EntryType.ToString, entry.TimeGenerated.ToString, CStr(entry.InstanceId), entry.Message})
+                    Dim row As New ListViewItem(New String() {entry.EntryType.ToString, entry.TimeGenerated.ToString, CStr(entry.InstanceId), entry.Message.Replace(vbCr, "").Replace(vbLf, " ")})
                     lvEntries.Items.Insert(0, row)
                 End If
             Next

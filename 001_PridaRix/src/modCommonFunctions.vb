@@ -605,7 +605,7 @@ Module modCommonFunctions
         'The Session Log form has been laoded
         If frmMaster.frmSessionLog.visible = True Then
           'The Session Log form is visible
-          frmMaster.frmSessionLog.rtbSessionLog.rtf = sRTFHeader & gSessionLogText & sRTFFooter 'Update the log on the form
+          frmMaster.frmSessionLog.BeginInvoke(New MethodInvoker(Sub() frmMaster.frmSessionLog.rtbSessionLog.rtf = sRTFHeader & gSessionLogText & sRTFFooter)) 'Update the log on the form, on the form's own thread
         End If
       End If
     Catch excError As Exception
@@ -685,7 +685,7 @@ Module modCommonFunctions
         'The Windows Log form has been laoded
         If frmMaster.frmViewWindowsLog.Visible = True Then
           ' Refreshes the log viewer only when it is loaded and visible.
-          frmMaster.frmViewWindowsLog.ViewEntries()
+          frmMaster.frmViewWindowsLog.BeginInvoke(New MethodInvoker(Sub() frmMaster.frmViewWindowsLog.ViewEntries()))
         End If
       End If
     Catch excError As Exception
