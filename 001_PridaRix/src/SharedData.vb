@@ -33,9 +33,9 @@ Public Module SharedData
     Public gThisProcessID As String = ""
     Public gPreferencesPathandFileName As String = ""
     Public gDatabaseFileName As String = "PridaRix.mdb"
-    Public gDatabasePathName As String = Environment.CurrentDirectory & "\"
+    Public gDatabasePathName As String = Environment.CurrentDirectory & IO.Path.DirectorySeparatorChar
     Public gDatabasePathAndFileName As String = ""
-    Public gDatabaseBackupPathName As String = Environment.CurrentDirectory & "\"
+    Public gDatabaseBackupPathName As String = Environment.CurrentDirectory & IO.Path.DirectorySeparatorChar
     Public gBackupBoth As Boolean = True
     Public gHelpFileName As String = "PridaRix.chm"
     Public gHelpPathName As String = ""

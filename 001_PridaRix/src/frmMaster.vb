@@ -322,15 +322,16 @@ Public Class frmMaster
 
             If File.Exists(strFileName) Then File.Delete(strFileName)           'Delete if already exists
 
+            ' Found before the file is made, so the copy that reads it at once finds the ID in it;
+            ' that copy deletes the file once it has read it.
+            Dim strOtherProcessID As String = FindProcessIDofOtherPridaRixInThisSession()
             Dim oFileStream As FileStream = New FileStream(strFileName, FileMode.Create, FileAccess.Write)
             Dim sw As New StreamWriter(oFileStream)
             sw.Flush()
             sw.BaseStream.Seek(0, SeekOrigin.End)
-            sw.Write(" " & FindProcessIDofOtherPridaRixInThisSession() & vbCrLf)
+            sw.Write(" " & strOtherProcessID & vbCrLf)
             sw.Flush()
             sw.Close()
-
-            If File.Exists(strFileName) Then File.Delete(strFileName)           'Delete file 
 
         Catch ex As Exception
             DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
@@ -504,6 +505,7 @@ Public Class frmMaster
                 End With
                 AddHandler newFw.Created, AddressOf FileWatcherFileChange
                 newFw.EnableRaisingEvents = True
+                fw = newFw                                                      'kept where ResetFileWatcher looks for it
 
             Catch ex As Exception
                 DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
