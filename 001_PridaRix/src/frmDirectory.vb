@@ -28,6 +28,7 @@ Public Class frmDirectory
         Next
         style.GridColumnStyles.Add(New DataGridBoolColumn With {.MappingName = "Block", .HeaderText = "Block", .Width = 50})
         DataGrid1.TableStyles.Add(style)
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = LoadFormPositions(Me.Name)
     End Sub
 

@@ -18,6 +18,7 @@ Public Class frmPasswordEntry
         Me.Controls.AddRange(New Control() {tbPassword, btnOK, btnCancel})
         Me.AcceptButton = btnOK
         Me.CancelButton = btnCancel
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = LoadFormPositions(Me.Name)
     End Sub
 

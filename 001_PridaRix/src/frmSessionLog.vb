@@ -15,6 +15,7 @@ Public Class frmSessionLog
         rtbSessionLog.Dock = DockStyle.Fill
         rtbSessionLog.ReadOnly = True
         Me.Controls.Add(rtbSessionLog)
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = LoadFormPositions(Me.Name)
     End Sub
 

@@ -16,6 +16,7 @@ Public Class frmViewWindowsLog
         lvEntries.Columns.Add("Event", 50)
         lvEntries.Columns.Add("Message", 320)
         Me.Controls.Add(lvEntries)
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = LoadFormPositions(Me.Name)
         ViewEntries()
     End Sub
