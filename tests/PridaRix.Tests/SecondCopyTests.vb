@@ -8,6 +8,7 @@ Public Class SecondCopyTests
     Public Sub RevealFileFromASecondCopyBringsTheHiddenIconBack()
         Dim folder As String = NewProgramFolder()
         gThisProcessID = CStr(Process.GetCurrentProcess().Id)
+        frmMaster.gIgnorThisRingEvent = False
         Dim main As New frmMain
         frmMaster.frmMain = main
         main.SysTrayIcon.Visible = False
@@ -15,12 +16,12 @@ Public Class SecondCopyTests
 
         IO.File.WriteAllText(folder & gTempRevealFileName, " " & gThisProcessID & vbCrLf)
         Dim until As Date = Now.AddSeconds(5)
-        Do Until main.SysTrayIcon.Visible OrElse Now > until
+        Do While IO.File.Exists(folder & gTempRevealFileName) AndAlso Now < until
             Application.DoEvents()
         Loop
 
+        Assert.False(IO.File.Exists(folder & gTempRevealFileName))   ' read by the copy it names
         Assert.True(main.SysTrayIcon.Visible)
-        Assert.False(IO.File.Exists(folder & gTempRevealFileName))
     End Sub
 
 End Class
