@@ -18,23 +18,6 @@ Partial Module AppUtilities
         Return GetFolderPath(path)
     End Function
 
-    ' A count in English words, e.g. 42 "forty-two"; capitalised starts with a capital letter.
-    Friend Function ConvertNumberToWords(ByVal number As Integer, ByVal capitalised As Boolean) As String
-        Dim ones() As String = {"zero", "one", "two", "three", "four", "five", "six", "seven", "eight", "nine", "ten", "eleven", "twelve", "thirteen", "fourteen", "fifteen", "sixteen", "seventeen", "eighteen", "nineteen"}
-        Dim tens() As String = {"", "", "twenty", "thirty", "forty", "fifty", "sixty", "seventy", "eighty", "ninety"}
-        Dim words As String
-        If number < 20 Then
-            words = ones(number)
-        ElseIf number < 100 Then
-            words = tens(number \ 10) & If(number Mod 10 > 0, "-" & ones(number Mod 10), "")
-        ElseIf number < 1000 Then
-            words = ones(number \ 100) & " hundred" & If(number Mod 100 > 0, " and " & ConvertNumberToWords(number Mod 100, False), "")
-        Else
-            words = ConvertNumberToWords(number \ 1000, False) & " thousand" & If(number Mod 1000 > 0, " " & ConvertNumberToWords(number Mod 1000, False), "")
-        End If
-        Return If(capitalised, UCase(words.Substring(0, 1)) & words.Substring(1), words)
-    End Function
-
     ' A file written by RecordStore.ExportToFile read back: a header line, then one record a line,
     ' each field in single quotes, in ExportToFile's column order. An existing record is kept unless
     ' overwrite is set.

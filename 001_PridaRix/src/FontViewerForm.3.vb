@@ -413,7 +413,7 @@ Partial NotInheritable Class FontViewerForm
 				SelectedCount = 1
 			End If
 			If (SelectedCount > 1) Then
-				If (AppUtilities.ConfirmYesNo(AppUtilities.ConvertNumberToWords(SelectedCount, True) + StringDecoder.Decode(-98538465), sp)) Then
+				If (AppUtilities.ConfirmYesNo(AppUtilities.NumberToText(SelectedCount, False) + StringDecoder.Decode(-98538465), sp)) Then
 					AppUtilities.CancelBatch = False
 				Else
 					AppUtilities.CancelBatch = True

@@ -90,7 +90,7 @@ Partial Public NotInheritable Class FontViewerForm
           Case 1
             str_ = "Deleting " & dtgrdView(intRow, TitleColumnIndex) & " (ID " & dtgrdView(intRow, KeyColumnIndex) & ")" & vbCrLf & "will also remove one linked record." & vbCrLf & "Do you want to continue?"
           Case Is > 1
-            Dim strCount As String = AppUtilities.ConvertNumberToWords(intLinked, False)
+            Dim strCount As String = AppUtilities.NumberToText(intLinked, True)
             str_ = "There are " & strCount & " records linked to " & dtgrdView(intRow, TitleColumnIndex) & " (ID " & dtgrdView(intRow, KeyColumnIndex) & ")" & vbCrLf & "Deleting it will also remove those records." & vbCrLf & "Are you sure you want to delete all " & strCount & " records?"
         End Select
 

@@ -191,7 +191,7 @@ Partial Public NotInheritable Class MainForm2
                             If AppUtilities.BackupRetentionDays = 1 Then
                                 AppUtilities.WriteLog("No archived backup files are older than 1 day.", True, False)
                             Else
-                                AppUtilities.WriteLog("No archived backup files are older than " & AppUtilities.NumberToText(AppUtilities.BackupRetentionDays, False) & " days.", True, False)
+                                AppUtilities.WriteLog("No archived backup files are older than " & AppUtilities.NumberToText(AppUtilities.BackupRetentionDays, True) & " days.", True, False)
                             End If
                         End If
                         AppUtilities.WriteLog("End of deleting older backups method", True, False)

@@ -1791,7 +1791,6 @@ Public Class frmMaster
                 End If
 
                 'Name the system tray text before the length is prepared to be truncated 
-                strCallInfo = gDateString & " " & gTimeString                   'The call info has a maximum length of 19 characters so there is enough room for everything.
                 strIcon = strAppInfo & strCallerNameInfo & strCallInfo
 
                 'Time to truncate out the caller's name so that the time shows up

@@ -87,7 +87,7 @@ Public NotInheritable Class modUserPreferences
 				lobj_Data = aobj_Def
 			End If
 		Catch ex As Exception
-			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 
 			' return the default value
 			lobj_Data = aobj_Def
@@ -175,7 +175,7 @@ Public NotInheritable Class modUserPreferences
 				End If
 			End If
 		Catch ex As Exception
-			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 
 		End Try
 	End Sub
@@ -189,7 +189,7 @@ Public NotInheritable Class modUserPreferences
 			End If
 
 		Catch ex As Exception
-			DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 
 		End Try
 	End Sub
@@ -198,7 +198,7 @@ Public NotInheritable Class modUserPreferences
 		SyncLock s_lock
 			Dim ipData As PersistData()
 			Dim nIndex As Integer
-			Dim stringSettingsPath As String = gPreferencesPathandFileName
+			Dim stringSettingsPath As String = AppUtilities.gs_upreferences
 			Try
 				PreferenceTable = New Hashtable
 				If AppUtilities.WaitForFileAccess(stringSettingsPath, 500, 100) Then
@@ -230,7 +230,7 @@ Public NotInheritable Class modUserPreferences
 				If ex.Message.ToString = "Application settings directory has not yet been assigned a value." Then
 					AppUtilities.SetupSettingsPaths()
 				Else
-					DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+					AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 				End If
 			End Try
 		End SyncLock
@@ -262,7 +262,7 @@ Public NotInheritable Class modUserPreferences
 				End If
 
 				If as_FilePath = String.Empty Then
-					as_FilePath = gPreferencesPathandFileName
+					as_FilePath = AppUtilities.gs_upreferences
 				End If
 
 				nIndex = 0
@@ -321,7 +321,7 @@ Public NotInheritable Class modUserPreferences
 				Catch
 				End Try
 			Catch ex As Exception
-				DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
+				AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 
 			End Try
 		End If

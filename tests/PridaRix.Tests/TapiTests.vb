@@ -70,6 +70,7 @@ Public Class TapiTests
         TAPI3Lib.TAPI.IncomingCall("Grace Caller", "5554445555")
 
         Assert.Equal({"Answer 5554445555", "Disconnect 5554445555", "Register Stand-in Modem", "Register Stand-in Modem"}, TAPI3Lib.TAPI.Requests)
+        Assert.EndsWith("BLOCKED", CType(frmMaster.frmMain, frmMain).SysTrayIcon.Text)
     End Sub
 
     <Fact>
