@@ -1,5 +1,3 @@
-Imports System.IO.Ports
-
 ''' <summary>
 ''' The program's serial port, on System.IO.Ports.SerialPort. Port n is COMn on Windows and
 ''' /dev/ttyS(n-1) elsewhere.
@@ -7,18 +5,18 @@ Imports System.IO.Ports
 Public Class Rs232
 
     Public Enum DataParity
-        Parity_None = Parity.None
-        Parity_Odd = Parity.Odd
-        Parity_Even = Parity.Even
-        Parity_Mark = Parity.Mark
+        Parity_None = IO.Ports.Parity.None
+        Parity_Odd = IO.Ports.Parity.Odd
+        Parity_Even = IO.Ports.Parity.Even
+        Parity_Mark = IO.Ports.Parity.Mark
     End Enum
 
     Public Enum DataStopBit
-        StopBit_1 = StopBits.One
-        StopBit_2 = StopBits.Two
+        StopBit_1 = IO.Ports.StopBits.One
+        StopBit_2 = IO.Ports.StopBits.Two
     End Enum
 
-    Private mPort As SerialPort
+    Private mPort As IO.Ports.SerialPort
     Private mInputStream(0) As Byte
 
     ' Mono's SerialPort cannot open a pseudo-terminal (it sets the DTR line, which a pseudo-terminal
@@ -48,7 +46,7 @@ Public Class Rs232
     Public Sub Open(ByVal Port As Integer, ByVal BaudRate As Integer, ByVal DataBit As Integer, ByVal Parity As DataParity, ByVal StopBit As DataStopBit, ByVal BufferSize As Integer)
         Close()
         Dim portName As String = If(Environment.OSVersion.Platform = PlatformID.Win32NT, "COM" & Port, "/dev/ttyS" & (Port - 1))
-        mPort = New SerialPort(portName, BaudRate, CType(Parity, IO.Ports.Parity), DataBit, CType(StopBit, StopBits))
+        mPort = New IO.Ports.SerialPort(portName, BaudRate, CType(Parity, IO.Ports.Parity), DataBit, CType(StopBit, IO.Ports.StopBits))
         mPort.ReadBufferSize = BufferSize
         mPort.ReadTimeout = 100
         Try

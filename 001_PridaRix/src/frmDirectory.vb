@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' Lists the directory. Add, Edit and Delete go through frmDirectoryAddEdit and the gAE* globals;
 ''' Dial hands the directory number to FrmDialOut. Opened from the history window, it shows the
@@ -60,8 +58,8 @@ Public Class frmDirectory
     Public Sub RefreshDataGrid()
         Try
             Dim ds As New DataSet
-            Using conn As New OleDbConnection("Provider=Microsoft.JET.OLEDB.4.0;data source=" & gDatabasePathAndFileName)
-                Dim da As New OleDbDataAdapter("SELECT CallerIDPhoneNumber, CallerIDName, DirectoryNumber, DirectoryName, Block FROM Directory ORDER BY DirectoryName", conn)
+            Using conn As New OleDb.OleDbConnection("Provider=Microsoft.JET.OLEDB.4.0;data source=" & gDatabasePathAndFileName)
+                Dim da As New OleDb.OleDbDataAdapter("SELECT CallerIDPhoneNumber, CallerIDName, DirectoryNumber, DirectoryName, Block FROM Directory ORDER BY DirectoryName", conn)
                 da.Fill(ds, "Directory")
             End Using
             DataGrid1.DataSource = ds.Tables("Directory").DefaultView
