@@ -30,21 +30,30 @@ Public Class SecondCopyTests
         gThisProcessID = CStr(Process.GetCurrentProcess().Id)
         frmMaster.gIgnorThisRingEvent = False : frmMaster.gIgnorThisCallEvent = False
         gReportSlider = True : gAnnounce = False : gReportCallViaEmail = False : gCallBlocking = False
-        frmMaster.frmMain = New frmMain
+        Dim main As New frmMain
+        Dim handle As IntPtr = main.Handle      ' RecordCallInSlidingWindow then hands the pop-up to this thread, frmMain's
+        frmMaster.frmMain = main
         frmMaster.FileWatcher()
 
         ' The nine lines FrmSlidingDisplay.CreateLastCallFile writes, from another process.
         IO.File.WriteAllText(folder & gTempLastCallFileName, "  1" & vbCrLf & " 1 (555) 765-4321" & vbCrLf & " Olive Other" & vbCrLf & " 2026-12-15" &
                              vbCrLf & " 10:30 AM" & vbCrLf & " False" & vbCrLf & " " & vbCrLf & " False" & vbCrLf & " False")
+        ' The pop-up's own loop runs this thread's timer: read what it shows there, and close it once read.
         Dim shown As String = ""
-        Dim until As Date = Now.AddSeconds(10)
-        Do While Not shown.EndsWith("10:30 AM") AndAlso Now < until
+        Dim reader As New Timer With {.Interval = 100}
+        AddHandler reader.Tick, Sub()
+                                    Dim popUp As FrmSlidingDisplay = CType(frmMaster.frmSlideDisplay, FrmSlidingDisplay)
+                                    If popUp Is Nothing OrElse Not popUp.Visible Then Exit Sub
+                                    shown = popUp.SlidingDisplay.Text
+                                    If shown.EndsWith("10:30 AM") Then frmMaster.gSliderWillStayOpenForThisManySeconds = 0
+                                End Sub
+        reader.Start()
+        Dim until As Date = Now.AddSeconds(30)
+        Do While (shown = "" OrElse frmMaster.frmSlideDisplay IsNot Nothing) AndAlso Now < until
             Application.DoEvents()
-            Dim popUp As FrmSlidingDisplay = CType(frmMaster.frmSlideDisplay, FrmSlidingDisplay)
-            If popUp IsNot Nothing Then shown = popUp.SlidingDisplay.Text
         Loop
+        reader.Dispose()
 
-        frmMaster.gSliderWillStayOpenForThisManySeconds = 0
         Assert.True(frmMaster.ShowSlidingWindowThread.Join(5000))
         Assert.Equal("Olive Other" & vbCrLf & "1 (555) 765-4321" & vbCrLf & "2026-12-15 10:30 AM", shown)
     End Sub
