@@ -52,7 +52,7 @@ namespace DorroNo
         /// (KS, KP, KFX, KSP, KFI). The file does not list them in strict numeric order.
         /// </summary>
         KERROR_FILE_ACCESS_DENIED = -100,
-        KERROR_FILE_NETWORK_ERROR = -8,
+        KERROR_FILE_NETWORK_ERROR = -98,
         KERROR_FILE_NOT_FOUND = -97,
         KERROR_FILE_SHARING_VIOLATION = -96,
         KERROR_FILE_TOO_MANY_OPEN_FILES = -95,
