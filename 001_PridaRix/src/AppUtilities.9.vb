@@ -48,7 +48,7 @@ Partial Module AppUtilities
 
                         Case 6
 
-                            Dim maj = AppHost.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion", "ProductName", String.Empty).ToString
+                            Dim maj = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion", "ProductName", String.Empty).ToString
 
                             If maj.Contains("Windows 10") Then
                                 filter = "Windows 10"
@@ -86,7 +86,7 @@ Partial Module AppUtilities
         Try
 
             If filter.Contains("Windows 10") Then
-                Dim trm As String = IIf(AppHost.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\ProductOptions").GetValue("ProductType").ToString().Contains("WinNT"), "Pro", "Home")
+                Dim trm As String = IIf(My.Computer.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\ProductOptions").GetValue("ProductType").ToString().Contains("WinNT"), "Pro", "Home")
                 filter = filter.Trim & " " & trm & "}"
             End If
 

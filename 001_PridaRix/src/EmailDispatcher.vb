@@ -112,7 +112,7 @@ LoopTop:
       strHostTarget = AppUtilities.WebsiteAddress
       If strHostTarget.Contains("/") Then strHostTarget = strHostTarget.Remove(strHostTarget.LastIndexOf("/"))
 
-      bNetworkAvailable = AppHost.Computer.Network.Ping(strHostTarget)
+      bNetworkAvailable = My.Computer.Network.Ping(strHostTarget)
     Catch
     End Try
     ' Any exception during the lookup or the ping leaves this False.

@@ -25,7 +25,7 @@ Partial NotInheritable Class MainForm2
     Private Sub RegisterHotkeys()
         ' The text passed to each HotKeyBinding must use the same Decode argument as its Case in
         ' HandleCommand, or the key press goes to Case Else.
-        AppHost.Forms.HotkeyForm.AddHotkeyPressedHandler(New DataEventHandler(AddressOf HandleCommand))
+        My.Forms.HotkeyForm.AddHotkeyPressedHandler(New DataEventHandler(AddressOf HandleCommand))
 
         ' key and modifier are reused; a binding is added only when its TryGetHotkey call returns
         ' True.
@@ -33,35 +33,35 @@ Partial NotInheritable Class MainForm2
         Dim modifier As HotKeyBinding.HotKeyAction
         If AppUtilities.TryGetHotkey(AppUtilities.DisableCallHotkey, key, modifier) Then 'disable call
             Dim disablecallhk As New HotKeyBinding(StringDecoder.Decode(-98457614), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(disablecallhk)
+            My.Forms.HotkeyForm.GetHotkeys().Add(disablecallhk)
         End If
         If AppUtilities.TryGetHotkey(AppUtilities.EnableHotkey, key, modifier) Then 'Enable PridaRix
             Dim enableCallSAGEhk As New HotKeyBinding(StringDecoder.Decode(-98457711), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(enableCallSAGEhk)
+            My.Forms.HotkeyForm.GetHotkeys().Add(enableCallSAGEhk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleEnableHotkey, key, modifier) Then 'Toggle Enable 
             Dim togglehk As New HotKeyBinding(StringDecoder.Decode(-98457714), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(togglehk)
+            My.Forms.HotkeyForm.GetHotkeys().Add(togglehk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ReverseMatchHotkey, key, modifier) Then 'reverse the last match 
             Dim reversehk As New HotKeyBinding(StringDecoder.Decode(-98457696), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(reversehk)
+            My.Forms.HotkeyForm.GetHotkeys().Add(reversehk)
         End If
 
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleAnswerHotkey, key, modifier) Then 'toggle answer 
             Dim toggleanshk As New HotKeyBinding(StringDecoder.Decode(-98458024), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(toggleanshk)
+            My.Forms.HotkeyForm.GetHotkeys().Add(toggleanshk)
         End If
         If AppUtilities.TryGetHotkey(AppUtilities.ToggleManualDialHotkey, key, modifier) Then 'toggle manual dial 
             Dim togglemanualdial As New HotKeyBinding(StringDecoder.Decode(-98457999), CType(key, System.Windows.Forms.Keys), modifier)
-            AppHost.Forms.HotkeyForm.GetHotkeys().Add(togglemanualdial)
+            My.Forms.HotkeyForm.GetHotkeys().Add(togglemanualdial)
         End If
     End Sub
     Private Sub ResetHotkeys()
-        AppHost.Forms.HotkeyForm.RemoveHotkeyPressedHandler(New DataEventHandler(AddressOf HandleCommand))
-        AppHost.Forms.HotkeyForm.GetHotkeys().Clear()
+        My.Forms.HotkeyForm.RemoveHotkeyPressedHandler(New DataEventHandler(AddressOf HandleCommand))
+        My.Forms.HotkeyForm.GetHotkeys().Clear()
     End Sub
     Public Sub HandleCommand(ByVal sender As Object, ByVal e As ObjectEventArgs)
         ' The binding name is read by late binding, so the payload must expose that property at

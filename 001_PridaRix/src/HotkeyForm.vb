@@ -1,5 +1,5 @@
 ''' <summary>
-''' The window that owns the hot keys (AppHost.Forms.HotkeyForm): a hot key message raises
+''' The window that owns the hot keys (My.Forms.HotkeyForm): a hot key message raises
 ''' HotkeyPressed with the binding that was pressed.
 ''' </summary>
 Public Class HotkeyForm
