@@ -340,7 +340,7 @@ Partial Public NotInheritable Class ContactsExportForm
         Me.SignInButton.FlatAppearance.MouseOverBackColor = System.Drawing.Color.White
         Me.SignInButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.SignInButton.ForeColor = System.Drawing.Color.Transparent
-        Me.SignInButton.Image = Resources2.GetBitmapOne()
+        Me.SignInButton.Image = Resources.GetAddress()
         Me.SignInButton.Location = New System.Drawing.Point(168, 80)
         Me.SignInButton.Margin = New System.Windows.Forms.Padding(0)
         Me.SignInButton.Name = StringDecoder.qj(-98542116)

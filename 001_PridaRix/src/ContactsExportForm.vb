@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ContactsExportForm
     End Sub
 
     Private Sub ContactsExportForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Me.Icon = Resources2.GetIconOne()                     'Put icon in top left corner of form
+        Me.Icon = Resources.GetPridaRixIcon()                     'Put icon in top left corner of form
         ' The preference keys don't follow the control names, but Load and FormClosing must use
         ' the same key for each control or saved choices won't come back.
         Me.FilterTextBox.Text = PridaRix.modUserPreferences.GetPreference("importFirstName", String.Empty)
@@ -60,7 +60,7 @@ Partial Public NotInheritable Class ContactsExportForm
         Dim WorkingText As String
         Dim messageStyle As MsgBoxStyle
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Me.SignInButton.Image = Resources2.GetBitmapTwo()
+        Me.SignInButton.Image = Resources.GetPridaRix()
         Me.Refresh()
         Application.DoEvents()
         'disable buttons so that the form cannot be closed mid import

@@ -19,11 +19,11 @@ Public NotInheritable Class MainWindow
                                                                           ' break the message loop.
                                                                           Try
                                                                               If AppUtilities.refreshPending Then
-                                                                                  TrayIcon.Icon = Resources2.GetIconTwo()
+                                                                                  TrayIcon.Icon = Resources.GetDiary()
                                                                               ElseIf AppUtilities.AlertActive OrElse AppUtilities.WarningActive Then
-                                                                                  TrayIcon.Icon = Resources2.GetIconFour()
+                                                                                  TrayIcon.Icon = Resources.GetDiaryBackIcon()
                                                                               Else
-                                                                                  TrayIcon.Icon = Resources2.GetIconOne()
+                                                                                  TrayIcon.Icon = Resources.GetPridaRixIcon()
                                                                               End If
                                                                               Me.Refresh()
                                                                           Catch ex As Exception
@@ -52,9 +52,9 @@ Public NotInheritable Class MainWindow
         Me.TrayStatusItem.Visible = False
 
         If AppUtilities.AlertActive OrElse AppUtilities.WarningActive Then
-            Me.TrayIcon.Icon = Resources2.GetIconFour()
+            Me.TrayIcon.Icon = Resources.GetDiaryBackIcon()
         Else
-            Me.TrayIcon.Icon = Resources2.GetIconOne()
+            Me.TrayIcon.Icon = Resources.GetPridaRixIcon()
         End If
     End Sub
 

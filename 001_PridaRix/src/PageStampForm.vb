@@ -24,7 +24,7 @@ Public NotInheritable Class PageStampForm
 
     Private Sub FormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Icon = Resources2.GetIconOne()
+        Icon = Resources.GetPridaRixIcon()
         AutomationFactory.PageStampWindow = Me
 
         Dim thisFormName As String = Me.Name

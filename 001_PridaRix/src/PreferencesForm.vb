@@ -20,7 +20,7 @@ Public NotInheritable Class PreferencesForm
     End Sub
 
     Private Sub PreferencesForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Me.Icon = Resources2.GetIconOne()
+        Me.Icon = Resources.GetPridaRixIcon()
         ' The form is shown and messages are pumped before the slow item load, so the status text
         ' appears and the disabled tabs take no input meanwhile.
         Me.Show()

@@ -1,7 +1,7 @@
 Public NotInheritable Class ReportForm
 
     Private Sub ReportForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = Resources2.GetIconOne()
+        Me.Icon = Resources.GetPridaRixIcon()
         AppUtilities.AutomationFactory.hwq = Me
         Dim a As Point = WindowLayout.LoadWindowPosition(Me.Name)
         Me.Location = a

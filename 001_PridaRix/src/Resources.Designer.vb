@@ -7,7 +7,7 @@ Option Explicit On
 <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
  Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "17.0.0.0")> _
-Friend Module Resources2
+Friend Module Resources
 
     Private resourceMan As Global.System.Resources.ResourceManager
 
@@ -18,7 +18,7 @@ Friend Module Resources2
     '''</summary>
     Friend Function GetResourceManager() As Global.System.Resources.ResourceManager
         If Object.ReferenceEquals(resourceMan, Nothing) Then
-            resourceMan = New Global.System.Resources.ResourceManager("PridaRix.Resources", GetType(Resources2).Assembly)
+            resourceMan = New Global.System.Resources.ResourceManager("PridaRix.Resources", GetType(Resources).Assembly)
         End If
         Return resourceMan
     End Function
@@ -41,49 +41,49 @@ Friend Module Resources2
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Bitmap.
     '''</summary>
-    Friend Function GetBitmapOne() As System.Drawing.Bitmap
+    Friend Function GetAddress() As System.Drawing.Bitmap
         Return CType(GetResourceManager().GetObject("Address", resourceCulture), System.Drawing.Bitmap)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Bitmap.
     '''</summary>
-    Friend Function GetBitmapTwo() As System.Drawing.Bitmap
+    Friend Function GetPridaRix() As System.Drawing.Bitmap
         Return CType(GetResourceManager().GetObject("PridaRix", resourceCulture), System.Drawing.Bitmap)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
     '''</summary>
-    Friend Function GetIconOne() As System.Drawing.Icon
+    Friend Function GetPridaRixIcon() As System.Drawing.Icon
         Return CType(GetResourceManager().GetObject("PridaRixIcon", resourceCulture), System.Drawing.Icon)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
     '''</summary>
-    Friend Function GetIconTwo() As System.Drawing.Icon
+    Friend Function GetDiary() As System.Drawing.Icon
         Return CType(GetResourceManager().GetObject("Diary", resourceCulture), System.Drawing.Icon)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
     '''</summary>
-    Friend Function GetIconThree() As System.Drawing.Icon
+    Friend Function GetDiaryBack() As System.Drawing.Icon
         Return CType(GetResourceManager().GetObject("DiaryBack", resourceCulture), System.Drawing.Icon)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
     '''</summary>
-    Friend Function GetIconFour() As System.Drawing.Icon
+    Friend Function GetDiaryBackIcon() As System.Drawing.Icon
         Return CType(GetResourceManager().GetObject("DiaryBackIcon", resourceCulture), System.Drawing.Icon)
     End Function
 
     '''<summary>
     '''  Looks up a localized resource of type System.Drawing.Bitmap.
     '''</summary>
-    Friend Function GetBitmapThree() As System.Drawing.Bitmap
+    Friend Function GetSearch() As System.Drawing.Bitmap
         Return CType(GetResourceManager().GetObject("Search", resourceCulture), System.Drawing.Bitmap)
     End Function
 End Module
