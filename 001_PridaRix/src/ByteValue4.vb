@@ -9,8 +9,8 @@ Friend NotInheritable Class ByteValue4
     Public Overrides Function Clone() As ValueBase
         Dim copy = New ByteValue4()
         copy.SetValue(Me.storedValue)
-        ' Clone also carries over the cvu state through cvv, not just the byte.
-        copy.cvv(cvu())
+        ' Clone also carries over the tag through SetTag, not just the byte.
+        copy.SetTag(GetTag())
         Return copy
     End Function
 
@@ -48,12 +48,12 @@ Friend NotInheritable Class ByteValue4
     End Sub
 
     Public Overrides Function CopyFrom(source As ValueBase) As ValueBase
-        ' The cvu state is copied before the conversion, so it has already changed even if the
+        ' The tag is copied before the conversion, so it has already changed even if the
         ' conversion below throws.
-        Me.cvv(source.cvu())
-        ' The cvt code decides which cast is applied. An unlisted code throws
+        Me.SetTag(source.GetTag())
+        ' The GetKind code decides which cast is applied. An unlisted code throws
         ' ArgumentOutOfRangeException.
-        Select Case source.cvt()
+        Select Case source.GetKind()
             Case 19
                 Me.SetValue(Convert.ToByte(DirectCast(source, ByteValue2).cpe()))
             Case 23

@@ -65,9 +65,9 @@ Partial Friend NotInheritable Class EnumSetting
     ''' <param name="param">Setting to copy from</param>
     ''' <returns>Returns self</returns>
     Public Overrides Function CopyFrom(param As ValueBase) As ValueBase
-        cvv(param.cvu())
-        Dim c As Integer = param.cvt()
-        ' The code from cvt selects the source kind, and any code not listed throws
+        SetTag(param.GetTag())
+        Dim c As Integer = param.GetKind()
+        ' The code from GetKind selects the source kind, and any code not listed throws
         ' ArgumentOutOfRangeException.
         Select Case c
             Case 10
@@ -113,8 +113,8 @@ Partial Friend NotInheritable Class EnumSetting
     ''' <returns>Returns a copy of the original</returns>
     Public Overrides Function Clone() As ValueBase
         Dim c As New EnumSetting(Me.defaultValue)
-        ' Copies the cvu state as well, matching what CopyFrom does.
-        c.cvv(Me.cvu())
+        ' Copies the tag as well, matching what CopyFrom does.
+        c.SetTag(Me.GetTag())
         Return c
     End Function ' Clone
 

@@ -39,12 +39,12 @@ Partial Friend NotInheritable Class FieldBinding
     End Sub
 
     ''' <summary>
-    ''' Accepts only a node whose cvt() is 6 and throws otherwise. cvv has already been applied by
+    ''' Accepts only a node whose GetKind() is 6 and throws otherwise. SetTag has already been applied by
     ''' then. The next node is not copied, so this node keeps its own chain.
     ''' </summary>
     Public Overrides Function CopyFrom(addOnto As ValueBase) As ValueBase
-        cvv(addOnto.cvu())
-        If addOnto.cvt() = 6 Then
+        SetTag(addOnto.GetTag())
+        If addOnto.GetKind() = 6 Then
             Dim ambOp As FieldBinding = DirectCast(CObj(addOnto), FieldBinding)
             SetFieldValue(ambOp.GetFieldValue())
             SetFieldInfo(ambOp.GetFieldInfo())
@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class FieldBinding
         first.SetFieldValue(GetFieldValue())
         first.SetFieldInfo(GetFieldInfo())
         first.SetNextNode(GetNextNode())
-        first.cvv(cvu())
+        first.SetTag(GetTag())
         Return first
     End Function
 End Class

@@ -373,12 +373,12 @@ Friend NotInheritable Class TextNode
     End Sub
 
     ''' <summary>
-    ''' Despite its name, [to] is the source. The cvu value is copied before the type check, so an
+    ''' Despite its name, [to] is the source. The tag is copied before the type check, so an
     ''' unsupported kind throws after that value has already changed.
     ''' </summary>
     Public Overrides Function CopyFrom(ByVal [to] As ValueBase) As ValueBase
-        Me.cvv([to].cvu())
-        Select Case [to].cvt()
+        Me.SetTag([to].GetTag())
+        Select Case [to].GetKind()
             Case 2
                 Me.SetText(DirectCast([to], TextNode).GetText())
             Case 7
@@ -396,8 +396,8 @@ Friend NotInheritable Class TextNode
         Dim result As TextNode = New TextNode()
 
         result.SetText(Me._text)
-        ' The clone carries both the text and the cvu value.
-        result.cvv(Me.cvu())
+        ' The clone carries both the text and the tag.
+        result.SetTag(Me.GetTag())
         Return result
     End Function
 End Class

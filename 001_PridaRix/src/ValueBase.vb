@@ -1,5 +1,5 @@
 ''' <summary>
-''' Base of the value classes. Its state goes by several names (cvu, GetTag, GetState,
+''' Base of the value classes. Its state goes by several names (GetTag, GetState,
 ''' GetAttributes, GetName and their setters); the kind code comes from the class. The boxed
 ''' value, clone and copy members are overridden under one of their names by each class: every
 ''' other name hands on to the next, round to the overridden one.
@@ -14,19 +14,9 @@ Friend MustInherit Class ValueBase
         {GetType(ShortWrapper), 20}, {GetType(DecimalCell), 21}, {GetType(HandleWrapper), 22}, {GetType(ByteValue4), 23},
         {GetType(SingleValue), 24}, {GetType(CharValue), 26}}
 
-    Public Function cvt() As Integer
+    Public Function GetKind() As Integer
         Return Kinds(Me.GetType())
     End Function
-    Public Function GetKind() As Integer
-        Return cvt()
-    End Function
-
-    Public Function cvu() As Object
-        Return state
-    End Function
-    Public Sub cvv(ByVal value As Object)
-        state = value
-    End Sub
     Public Function GetTag() As Object
         Return state
     End Function
