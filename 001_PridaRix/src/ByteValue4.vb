@@ -55,16 +55,16 @@ Friend NotInheritable Class ByteValue4
         ' ArgumentOutOfRangeException.
         Select Case source.GetKind()
             Case 19
-                Me.SetValue(Convert.ToByte(DirectCast(source, ByteValue2).cpe()))
+                Me.SetValue(Convert.ToByte(DirectCast(source, ByteValue2).GetValue()))
             Case 23
                 Me.SetValue(DirectCast(source, ByteValue4).GetValue())
             Case 20
                 Me.SetValue(CByte(DirectCast(source, ShortWrapper).GetValue()))
             Case 15
-                Me.SetValue(CByte(DirectCast(source, ByteValue).ayc()))
+                Me.SetValue(CByte(DirectCast(source, ByteValue).GetValue()))
             Case 26
                 ' Only characters with code points up to 255 fit.
-                Me.SetValue(CByte(AscW(DirectCast(source, CharValue).dkc())))
+                Me.SetValue(CByte(AscW(DirectCast(source, CharValue).GetChar())))
             Case 18
                 Me.SetValue(CByte(DirectCast(source, SByteValue).GetSByte()))
             Case 10
@@ -78,15 +78,15 @@ Friend NotInheritable Class ByteValue4
                 ' 255.
                 Me.SetValue(CByte(DirectCast(source, HandleWrapper).GetHandle().ToInt32()))
             Case 14
-                Me.SetValue(CByte(DirectCast(source, UIntPtrCell).gbm().ToUInt32()))
+                Me.SetValue(CByte(DirectCast(source, UIntPtrCell).GetUIntPtr().ToUInt32()))
             Case 9
-                Me.SetValue(CByte(DirectCast(source, ByteValue3).cvo()))
+                Me.SetValue(CByte(DirectCast(source, ByteValue3).GetValue()))
             Case 21
-                Me.SetValue(CByte(Fix(DirectCast(source, DecimalCell).atu())))
+                Me.SetValue(CByte(Fix(DirectCast(source, DecimalCell).GetValue())))
             Case 17
                 Me.SetValue(CByte(DirectCast(source, UInt64Variant).GetValue()))
             Case 7
-                Me.SetValue(Convert.ToByte(DirectCast(source, BigIntegerValue).coi()))
+                Me.SetValue(Convert.ToByte(DirectCast(source, BigIntegerValue).GetValue()))
             Case Else
                 Throw New ArgumentOutOfRangeException()
         End Select

@@ -14,7 +14,7 @@ Friend MustInherit Class CascadeCipher
         While i < 5
             Dim cipher = New CipherHolder(New SymmetricAlgorithm() {New CustomBlockCipher()})
             cipher.Key = deriver.GetBytes(cipher.KeySize \ 8)
-            cipher.IV = deriver.GetBytes(cipher.eyk() \ 8)
+            cipher.IV = deriver.GetBytes(cipher.BlockSize \ 8)
             layers(i) = cipher
             i += 1
         End While

@@ -86,11 +86,11 @@ Partial Friend NotInheritable Class EnumSetting
                 ' require a named member, so unnamed values are stored too.
                 Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ShortWrapper).GetValue()), [Enum]))
             Case 15
-                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ByteValue).ayc()), [Enum]))
+                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ByteValue).GetValue()), [Enum]))
             Case 9
-                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ByteValue3).cvo()), [Enum]))
+                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ByteValue3).GetValue()), [Enum]))
             Case 21
-                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, DecimalCell).atu()), [Enum]))
+                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, DecimalCell).GetValue()), [Enum]))
             Case 17
                 Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, UInt64Variant).GetValue()), [Enum]))
             Case 18
@@ -98,9 +98,9 @@ Partial Friend NotInheritable Class EnumSetting
             Case 23
                 Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, ByteValue4).GetValue()), [Enum]))
             Case 7
-                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, BigIntegerValue).coi()), [Enum]))
+                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, BigIntegerValue).GetValue()), [Enum]))
             Case 26
-                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, CharValue).dkc()), [Enum]))
+                Me.SetEnumValue(CType(System.Enum.[ToObject](Me.defaultValue.[GetType](), DirectCast(param, CharValue).GetChar()), [Enum]))
             Case Else
                 Throw New ArgumentOutOfRangeException()
         End Select

@@ -6,9 +6,6 @@ Friend NotInheritable Class ByteValue
     Public Shadows Function GetValue() As Integer
         Return stored
     End Function
-    Public Function ayc() As Integer
-        Return stored
-    End Function
 End Class
 
 Friend NotInheritable Class ByteValue2
@@ -17,18 +14,12 @@ Friend NotInheritable Class ByteValue2
     Public Shadows Function GetValue() As Boolean
         Return stored
     End Function
-    Public Function cpe() As Boolean
-        Return stored
-    End Function
 End Class
 
 Friend NotInheritable Class ByteValue3
     Inherits ValueBase
     Private stored As UInteger
     Public Shadows Function GetValue() As UInteger
-        Return stored
-    End Function
-    Public Function cvo() As UInteger
         Return stored
     End Function
 End Class
@@ -47,7 +38,7 @@ Friend NotInheritable Class CharValue
     Public Shadows Function GetValue() As Object
         Return stored
     End Function
-    Public Function dkc() As Char
+    Public Function GetChar() As Char
         Return stored
     End Function
 End Class
@@ -56,9 +47,6 @@ Friend NotInheritable Class DecimalCell
     Inherits ValueBase
     Private stored As Decimal
     Public Shadows Function GetValue() As Decimal
-        Return stored
-    End Function
-    Public Function atu() As Decimal
         Return stored
     End Function
 End Class
@@ -77,15 +65,12 @@ Friend NotInheritable Class BigIntegerValue
     Public Shadows Function GetValue() As Object
         Return stored
     End Function
-    Public Function coi() As Object
-        Return stored
-    End Function
 End Class
 
 Friend NotInheritable Class UIntPtrCell
     Inherits ValueBase
     Private stored As UIntPtr
-    Public Function gbm() As UIntPtr
+    Public Function GetUIntPtr() As UIntPtr
         Return stored
     End Function
 End Class
@@ -224,10 +209,6 @@ Friend NotInheritable Class CipherHolder
         BlockSizeValue = engine.BlockSize
     End Sub
 
-    ''' <summary>The block size in bits (the IV's size).</summary>
-    Public Function eyk() As Integer
-        Return BlockSize
-    End Function
 
     Public Overrides Function CreateEncryptor(ByVal rgbKey As Byte(), ByVal rgbIV As Byte()) As Security.Cryptography.ICryptoTransform
         Return engine.CreateEncryptor(rgbKey, rgbIV)

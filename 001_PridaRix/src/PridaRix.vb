@@ -382,8 +382,8 @@ Friend NotInheritable Class TextNode
             Case 2
                 Me.SetText(DirectCast([to], TextNode).GetText())
             Case 7
-                ' Kind 7 is taken from BigIntegerValue.coi, which must yield a String.
-                Me.SetText(DirectCast(DirectCast([to], BigIntegerValue).coi(), String))
+                ' Kind 7 is taken from BigIntegerValue.GetValue, which must yield a String.
+                Me.SetText(DirectCast(DirectCast([to], BigIntegerValue).GetValue(), String))
             Case Else
                 Throw New ArgumentOutOfRangeException()
         End Select
