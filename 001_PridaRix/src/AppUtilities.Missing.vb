@@ -122,11 +122,11 @@ Partial Module AppUtilities
         Return IO.Path.GetDirectoryName(path)
     End Function
 
-    Friend Function hlt(ByVal path As String) As Byte()
+    Friend Function ReadFileBytes(ByVal path As String) As Byte()
         Return IO.File.ReadAllBytes(path)
     End Function
 
-    Friend Sub hlu(ByVal path As String, ByVal data As Byte())
+    Friend Sub WriteFileBytes(ByVal path As String, ByVal data As Byte())
         IO.File.WriteAllBytes(path, data)
     End Sub
 

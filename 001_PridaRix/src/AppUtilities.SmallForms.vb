@@ -68,7 +68,7 @@ Partial Module AppUtilities
     End Sub
 
     ''' <summary>Adds one imported phone number with the contact's name (and picture) to the record store.</summary>
-    Friend Sub hsw(ByVal number As String, ByVal name As String, ByVal phoneType As String, ByVal filter As String, ByVal destination As String, ByVal group As String, ByVal mode As String, ByVal logDetails As Boolean, ByVal includePicture As Boolean, ByVal picture As Image)
+    Friend Sub ImportContactNumber(ByVal number As String, ByVal name As String, ByVal phoneType As String, ByVal filter As String, ByVal destination As String, ByVal group As String, ByVal mode As String, ByVal logDetails As Boolean, ByVal includePicture As Boolean, ByVal picture As Image)
         RecordStore.SaveRecord(number, phoneType, String.Empty, name, String.Empty, If(includePicture, picture, Nothing), False, String.Empty, False, String.Empty, String.Empty, String.Empty, mode, logDetails)
     End Sub
 

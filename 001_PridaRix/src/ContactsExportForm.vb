@@ -224,7 +224,7 @@ Partial Public NotInheritable Class ContactsExportForm
                                 Try
                                     ' A failure on one number is swallowed so the remaining
                                     ' numbers and contacts are still added.
-                                    AppUtilities.hsw(phone.Value, contactName, phoneType, Me.FilterTextBox.Text, Me.DestinationCombo.Text, Me.GroupCombo.Text, modeValue, False, Me.IncludePhotosCheckBox.Checked, contactImage)
+                                    AppUtilities.ImportContactNumber(phone.Value, contactName, phoneType, Me.FilterTextBox.Text, Me.DestinationCombo.Text, Me.GroupCombo.Text, modeValue, False, Me.IncludePhotosCheckBox.Checked, contactImage)
                                 Catch ex As Exception
                                 End Try
                             End If

@@ -46,7 +46,7 @@ Module EmailDatabase
             If System.IO.File.Exists(tempPath) Then System.IO.File.Delete(tempPath)
             email.SaveXml(tempPath)
 
-            Dim imageBytes As Byte() = AppUtilities.hlt(tempPath)
+            Dim imageBytes As Byte() = AppUtilities.ReadFileBytes(tempPath)
             System.IO.File.Delete(tempPath)
 
             Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
@@ -119,7 +119,7 @@ Module EmailDatabase
                 ' With no matching row, Read returns False and GetValue throws. A NULL imagedata
                 ' fails the cast. Both cases end in the Catch.
                 Dim imageBytes As Byte() = CType(reader.GetValue(0), Byte())
-                AppUtilities.hlu(tempPath, imageBytes)
+                AppUtilities.WriteFileBytes(tempPath, imageBytes)
                 email.LoadXml(tempPath)
                 ' The temp file is removed only on success. A leftover file is deleted at the
                 ' start of the next call.

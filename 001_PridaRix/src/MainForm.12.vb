@@ -13,13 +13,13 @@ Partial Public NotInheritable Class MainForm
     ''' <summary>
     ''' Exceptions are logged, not rethrown, and Cancel is never set, so closing always proceeds.
     ''' </summary>
-    Private Sub HandleFormClosing(ByVal as1 As Object, ByVal by1 As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         Try
-            ' Enabled OK button signals unsaved changes; eol() runs only on a Yes answer.
+            ' Enabled OK button signals unsaved changes; SaveChanges() runs only on a Yes answer.
             If OkButton.Enabled Then
                 If MsgBox(StringDecoder.qj(-98521992), MsgBoxStyle.Question + _
                           MsgBoxStyle.YesNo, StringDecoder.qj(-98522057)) = MsgBoxResult.Yes Then
-                    eol()
+                    SaveChanges()
                 End If
             End If
 

@@ -65,7 +65,7 @@ Partial Public NotInheritable Class MainForm
                 End If
                 If isReady Then
                     Dim keyName As String = AppUtilities.RecordingKeyName
-                    Dim data As Byte() = AppUtilities.hlt(AppUtilities.StatusFileName)
+                    Dim data As Byte() = AppUtilities.ReadFileBytes(AppUtilities.StatusFileName)
                     ' Any recording already stored under this key name is removed before the new
                     ' bytes are saved.
                     KeyStorage.DeleteKey(keyName)

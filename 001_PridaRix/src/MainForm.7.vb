@@ -46,7 +46,7 @@ Partial Public NotInheritable Class MainForm
         ' ignored, so filling or restoring the list does not reconfigure the device.
         If Not AppUtilities.gnf AndAlso Not _isLoading Then
             Cursor.Current = Cursors.WaitCursor
-            eqx(False)
+            SetInputEnabled(False)
             Try
                 AppUtilities.hpg()
                 GetVersionLabel().Visible = True
@@ -57,7 +57,7 @@ Partial Public NotInheritable Class MainForm
                 ' The name and number are stored on AppUtilities before the calls that follow run.
                 erc(AppUtilities.hbo)
                 AppUtilities.ConfigureDevice()
-                eol()
+                SaveChanges()
                 eon()
             Catch ex As Exception
                 AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.qj(-98506715) & ex.Message, True, False)
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class MainForm
             ' the Catch handles every exception.
             GetVersionLabel().Visible = False
             Cursor.Current = Cursors.Default
-            eqx(True)
+            SetInputEnabled(True)
         End If
     End Sub
 End Class

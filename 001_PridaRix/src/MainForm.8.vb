@@ -89,7 +89,7 @@ Partial NotInheritable Class MainForm
                 End If
                 If isReady Then
                     Dim keyName As String = StringDecoder.qj(-98485988)
-                    Dim keyBytes As Byte() = AppUtilities.hlt(AppUtilities.gps)
+                    Dim keyBytes As Byte() = AppUtilities.ReadFileBytes(AppUtilities.gps)
                     ' Any earlier entry under this name is removed before the new bytes are saved.
                     KeyStorage.DeleteKey(keyName)
                     KeyStorage.SaveKey(keyName, keyBytes)

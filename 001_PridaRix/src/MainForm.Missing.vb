@@ -592,7 +592,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     ''' <summary>Saves the changes (the Yes answer to saving on close).</summary>
-    Private Sub eol()
+    Private Sub SaveChanges()
         SavePreferences()
         OkButton.Enabled = False
     End Sub
@@ -607,7 +607,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     ''' <summary>The window takes no input while the device is set up.</summary>
-    Private Sub eqx(ByVal enable As Boolean)
+    Private Sub SetInputEnabled(ByVal enable As Boolean)
         Me.Enabled = enable
     End Sub
 
@@ -624,7 +624,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub HandleOkClick(ByVal sender As Object, ByVal e As EventArgs)
-        eol()
+        SaveChanges()
     End Sub
 
     Private Sub HandleButtonMouseEnter(ByVal sender As Object, ByVal e As EventArgs)
@@ -663,7 +663,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub OnSaveAndCloseClick(ByVal sender As Object, ByVal e As EventArgs)
-        eol()
+        SaveChanges()
         Close()
     End Sub
 
