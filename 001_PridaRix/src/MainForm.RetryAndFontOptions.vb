@@ -104,7 +104,7 @@ Partial Public NotInheritable Class MainForm
         End If
     End Sub
 
-    ' BrowseButton_Click stands twice; the fuller copy in MainForm.5.vb is built.
+    ' BrowseButton_Click stands twice; the fuller copy in MainForm.DatabaseBrowse.vb is built.
 #If False Then
     Private Sub BrowseButton_Click(sender As Object, e As EventArgs) Handles BrowseButton.Click
         ' The current path is handed to ewr through AppUtilities.git.
