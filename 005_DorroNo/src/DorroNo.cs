@@ -10,7 +10,7 @@ namespace DorroNo
     /// these by DispId, so each DispId must stay as declared even if methods are reordered or
     /// renamed.
     /// </summary>
-    [ComImport, Guid("C185F278-F344-4E18-A72D-9282622CB126"), TypeLibType(0x1000), InterfaceType(2)]
+    [ComImport, Guid("C185F278-F344-4E18-A72D-9282622CB126"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IKDWaveEditorEvents
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -66,7 +66,7 @@ namespace DorroNo
     /// The source interface string is double-null-terminated because ComSourceInterfaces takes a
     /// null-separated list; dropping the terminators breaks event hookup.
     /// </summary>
-    [ComImport, ComSourceInterfaces("DorroNo.IKDFaxEvents\0\0"), TypeLibType(0x26), Guid("F950C164-D8A8-4855-A456-D9C432ED433D"), ClassInterface(ClassInterfaceType.None)]
+    [ComImport, ComSourceInterfaces("DorroNo.IKDFaxEvents\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl), Guid("F950C164-D8A8-4855-A456-D9C432ED433D"), ClassInterface(ClassInterfaceType.None)]
     public class KDFaxClass : IKDFax, KDFax, IKDFaxEvents_Event
     {
         // Methods
@@ -118,7 +118,7 @@ namespace DorroNo
         public virtual extern event IKDFaxEvents_OnTiffFaxPageReceivedEventHandler OnTiffFaxPageReceived;
     }
 
-    [ComImport, ComSourceInterfaces("DorroNo.IKDListenEvents\0\0"), TypeLibType(0x26), ClassInterface(ClassInterfaceType.None), Guid("AE22A6CB-E805-4F05-A5E7-985515678053")]
+    [ComImport, ComSourceInterfaces("DorroNo.IKDListenEvents\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl), ClassInterface(ClassInterfaceType.None), Guid("AE22A6CB-E805-4F05-A5E7-985515678053")]
     public class KDListenClass : IKDListen, KDListen, IKDListenEvents_Event
     {
         // Methods

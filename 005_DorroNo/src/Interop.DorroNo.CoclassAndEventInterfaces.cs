@@ -66,7 +66,7 @@ namespace DorroNo
     /// Source interfaces that the sink helpers implement; the ids are those the providers' Init
     /// asks the connection point container for.
     /// </summary>
-    [ComImport, Guid("0267DCEB-14D3-4E63-AA68-41AF7CD5930A"), TypeLibType((short) 0x1000), InterfaceType((short) 2)]
+    [ComImport, Guid("0267DCEB-14D3-4E63-AA68-41AF7CD5930A"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IKDSpeakEvents
     {
         [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -77,7 +77,7 @@ namespace DorroNo
     /// The DispIds follow TxKDSerialPortEvents; OnControlEvents takes 201 as on the fax, listen and
     /// wave editor interfaces.
     /// </summary>
-    [ComImport, Guid("3F473812-BEDA-4130-8B56-BFFF67341489"), TypeLibType((short) 0x1000), InterfaceType((short) 2)]
+    [ComImport, Guid("3F473812-BEDA-4130-8B56-BFFF67341489"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IKDSerialPortEvents
     {
         [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -144,13 +144,13 @@ namespace DorroNo
     /// The events of each source interface as .NET events; the runtime hooks them up through the
     /// provider named beside them.
     /// </summary>
-    [ComEventInterface(typeof(IKDSpeakEvents), typeof(IKDSpeakEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDSpeakEvents), typeof(IKDSpeakEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDSpeakEvents_Event
     {
         event IKDSpeakEvents_OnSpeakStateEventHandler OnSpeakState;
     }
 
-    [ComEventInterface(typeof(IKDListenEvents), typeof(IKDListenEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDListenEvents), typeof(IKDListenEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDListenEvents_Event
     {
         event IKDListenEvents_OnRecognitionEventHandler OnRecognition;
@@ -159,7 +159,7 @@ namespace DorroNo
         event IKDListenEvents_OnControlEventsEventHandler OnControlEvents;
     }
 
-    [ComEventInterface(typeof(IKDFaxEvents), typeof(IKDFaxEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDFaxEvents), typeof(IKDFaxEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDFaxEvents_Event
     {
         event IKDFaxEvents_OnFaxStateEventHandler OnFaxState;
@@ -168,7 +168,7 @@ namespace DorroNo
         event IKDFaxEvents_OnTiffFaxPageReceivedEventHandler OnTiffFaxPageReceived;
     }
 
-    [ComEventInterface(typeof(IKDPhoneEvents), typeof(IKDPhoneEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDPhoneEvents), typeof(IKDPhoneEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDPhoneEvents_Event
     {
         event IKDPhoneEvents_OnLineStateEventHandler OnLineState;
@@ -193,7 +193,7 @@ namespace DorroNo
         event IKDPhoneEvents_OnCustomCallDataEventHandler OnCustomCallData;
     }
 
-    [ComEventInterface(typeof(IKDVoiceEvents), typeof(IKDVoiceEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDVoiceEvents), typeof(IKDVoiceEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDVoiceEvents_Event
     {
         event IKDVoiceEvents_OnSoundStateEventHandler OnSoundState;
@@ -210,7 +210,7 @@ namespace DorroNo
         event IKDVoiceEvents_OnAudioDataBeforeWriteEventHandler OnAudioDataBeforeWrite;
     }
 
-    [ComEventInterface(typeof(IKDWaveEditorEvents), typeof(IKDWaveEditorEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDWaveEditorEvents), typeof(IKDWaveEditorEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDWaveEditorEvents_Event
     {
         event IKDWaveEditorEvents_OnPositionChangeEventHandler OnPositionChange;
@@ -222,7 +222,7 @@ namespace DorroNo
         event IKDWaveEditorEvents_OnAudioDataAfterReadEventHandler OnAudioDataAfterRead;
     }
 
-    [ComEventInterface(typeof(IKDSerialPortEvents), typeof(IKDSerialPortEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDSerialPortEvents), typeof(IKDSerialPortEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDSerialPortEvents_Event
     {
         event IKDSerialPortEvents_OnTimerEventHandler OnTimer;
@@ -232,7 +232,7 @@ namespace DorroNo
         event IKDSerialPortEvents_OnControlEventsEventHandler OnControlEvents;
     }
 
-    [ComEventInterface(typeof(IKDFileEvents), typeof(IKDFileEvents_EventProvider)), TypeLibType((short) 0x10), ComVisible(false)]
+    [ComEventInterface(typeof(IKDFileEvents), typeof(IKDFileEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface IKDFileEvents_Event
     {
         event IKDFileEvents_OnTransferValidateReceivedFileEventHandler OnTransferValidateReceivedFile;

@@ -8,8 +8,8 @@ namespace DorroNo
     /// Events reach the client only through IDispatch::Invoke by DispId, so the DispId values must
     /// match the type library. The order of the methods and their names carry no meaning here.
     /// </summary>
-    [ComImport, TypeLibType(((short) 0x1000)), Guid("24DE431B-D692-40A4-8401-18BCA6E94492"), 
-     InterfaceType(((short) 2))]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("24DE431B-D692-40A4-8401-18BCA6E94492"), 
+     InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IKDFaxEvents
     {
         /// <summary>
@@ -309,7 +309,7 @@ namespace DorroNo
     /// Flags 0x1040 mark a dual, dispatchable interface. Calls bind through the vtable in
     /// declaration order, so inserting or reordering members shifts every slot after that point.
     /// </summary>
-    [ComImport, Guid("96B00A04-68EF-4C1F-9AD8-59788FC5243A"), TypeLibType(((short) 0x1040))]
+    [ComImport, Guid("96B00A04-68EF-4C1F-9AD8-59788FC5243A"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IKDFax
     {
         [DispId(1), MethodImpl(MethodImplOptions.InternalCall)]

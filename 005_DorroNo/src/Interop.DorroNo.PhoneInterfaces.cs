@@ -8,7 +8,7 @@ namespace DorroNo
     /// COM-imported interface. Each call is routed by its DispId, so the DispIds must match the
     /// component's type library; the order and names of the members here do not select the method.
     /// </summary>
-    [ComImport, Guid("26F8DD9C-351A-40B0-8ABF-C0647EA86054"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("26F8DD9C-351A-40B0-8ABF-C0647EA86054"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
     public interface IKDPhone
     {
         /// <summary>
@@ -173,7 +173,7 @@ namespace DorroNo
     /// these events through IDispatch.Invoke by DispId. A sink has to keep these DispIds, and its
     /// parameter types must match the marshaled types.
     /// </summary>
-    [ComImport, Guid("9EBE9A78-790F-473E-9D1A-8A9AA494F0F5"), TypeLibType((short) 0x1000), InterfaceType((short) 2)]
+    [ComImport, Guid("9EBE9A78-790F-473E-9D1A-8A9AA494F0F5"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IKDPhoneEvents
     {
         /// <summary>
