@@ -1,6 +1,6 @@
 ''' <summary>
-''' The members of AppUtilities and the helper modules that FontViewerForm uses and no file holds,
-''' each in the plainest form its uses need.
+''' The members of AppUtilities and the helper modules that FontViewerForm uses, each in
+''' the plainest form its uses need.
 ''' </summary>
 Partial Module AppUtilities
 

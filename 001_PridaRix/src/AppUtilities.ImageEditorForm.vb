@@ -1,6 +1,6 @@
 ''' <summary>
-''' The members of AppUtilities that ImageEditorForm uses and no file holds, each in the plainest
-''' form its uses need.
+''' The members of AppUtilities that ImageEditorForm uses, each in the plainest form its uses
+''' need.
 ''' </summary>
 Partial Module AppUtilities
 

@@ -1,6 +1,5 @@
 ''' <summary>
-''' The members of AppUtilities that MainForm uses and no file holds, each in the plainest form
-''' its uses need.
+''' The members of AppUtilities that MainForm uses, each in the plainest form its uses need.
 ''' </summary>
 Partial Module AppUtilities
 

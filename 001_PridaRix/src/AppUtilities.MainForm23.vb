@@ -1,6 +1,6 @@
 ''' <summary>
-''' The members of AppUtilities that MainForm2 and MainForm3 use and no file holds, each in the
-''' plainest form its uses need.
+''' The members of AppUtilities that MainForm2 and MainForm3 use, each in the plainest form its
+''' uses need.
 ''' </summary>
 Partial Module AppUtilities
 

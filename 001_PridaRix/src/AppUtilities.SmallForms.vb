@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The members of AppUtilities (and the small helper modules) that the other versions' smaller
-''' forms use and no file holds, each in the plainest form its uses need.
+''' forms use, each in the plainest form its uses need.
 ''' </summary>
 Partial Module AppUtilities
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' What the pieces of FontViewerForm use and no file holds. No piece creates its controls (there is
+''' The controls and helpers that the pieces of FontViewerForm use. No piece creates its controls (there is
 ''' no InitializeComponent), so they are plain fields typed from their use. The one record grid is
 ''' named DataGrid1, dtgrdView, GetRecordGrid() and GetDataGrid() by the different pieces.
 ''' </summary>

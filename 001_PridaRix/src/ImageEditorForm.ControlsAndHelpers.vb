@@ -1,5 +1,5 @@
 ''' <summary>
-''' What the pieces of ImageEditorForm use and no file holds. The designer piece creates its
+''' The controls and helpers that the pieces of ImageEditorForm use. The designer piece creates its
 ''' controls under the names the code uses (FirstInput, ExtraGroup ...); ImageEditorForm.vb declares
 ''' the same set (by type and count) under plain names (ValueBox1, ToolButton19 ...) that nothing uses,
 ''' so the designer's names are declared here; EditorControl is ImageEditorControl. Get... accessors

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The MainForm2 members that its pieces use and no file holds.
+''' The MainForm2 members that its pieces use.
 ''' </summary>
 Partial NotInheritable Class MainForm2
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The MainForm3 members that its pieces use and no file holds. The designer piece (MainForm3.Designer.vb)
+''' The MainForm3 members that its pieces use. The designer piece (MainForm3.Designer.vb)
 ''' creates the controls under other names than the class declares them: each designer name below
 ''' stands for the declared control.
 ''' </summary>

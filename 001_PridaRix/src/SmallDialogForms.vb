@@ -1,5 +1,5 @@
-' The forms the other versions' smaller windows open that no file holds, each the plainest form
-' its callers use, and the handlers these windows name and no file holds.
+' The forms the other versions' smaller windows open, each the plainest form its callers use,
+' and the handlers these windows name.
 
 ''' <summary>FontViewerForm's record editor: its callers show it and read AppUtilities.EditResult.</summary>
 Friend NotInheritable Class EditDialog

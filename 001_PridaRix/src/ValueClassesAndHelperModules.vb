@@ -1,4 +1,4 @@
-' The other versions' small types that no file holds, each in the form its uses need.
+' The other versions' small types, each in the form its uses need.
 
 Friend NotInheritable Class ByteValue
     Inherits ValueBase
