@@ -5,54 +5,44 @@ Imports System.Reflection
 ''' </summary>
 Public NotInheritable Class AssemblyInfoReader
 
-    Private aps As System.Type
+    Private assemblyType As System.Type
 
     Public Sub New()
-        aps = GetType(MainWindow)
+        assemblyType = GetType(MainWindow)
     End Sub
     Public Function GetAssemblyName() As String
-        Return (aps.Assembly.GetName.Name.ToString)
+        Return (assemblyType.Assembly.GetName.Name)
     End Function
     Public Function GetAssemblyFullName() As String ' COmplete Text
-        Return (aps.Assembly.GetName.FullName.ToString)
+        Return (assemblyType.Assembly.GetName.FullName)
     End Function
     ''' <summary>
     ''' CodeBase is in URI form with a file scheme, not a plain path.
     ''' </summary>
     Public Function GetAssemblyCodeBase() As String ' Full file path
-        Return (aps.Assembly.CodeBase)
+        Return (assemblyType.Assembly.CodeBase)
     End Function
     ''' <summary>
     ''' Indexing (0) throws when the assembly declares no such attribute. Company, description,
     ''' product and title follow the same rule.
     ''' </summary>
     Public Function GetCopyright() As String
-        Dim lmd As Type
-        lmd = GetType(System.Reflection.AssemblyCopyrightAttribute)
-        Return CType(aps.Assembly.GetCustomAttributes(lmd, False)(0), System.Reflection.AssemblyCopyrightAttribute).Copyright
+        Return CType(assemblyType.Assembly.GetCustomAttributes(GetType(System.Reflection.AssemblyCopyrightAttribute), False)(0), System.Reflection.AssemblyCopyrightAttribute).Copyright
     End Function
     Public Function GetCompany() As String
-        Dim lmd As Type
-        lmd = GetType(System.Reflection.AssemblyCompanyAttribute)
-        Return CType(aps.Assembly.GetCustomAttributes(lmd, False)(0), System.Reflection.AssemblyCompanyAttribute).Company
+        Return CType(assemblyType.Assembly.GetCustomAttributes(GetType(System.Reflection.AssemblyCompanyAttribute), False)(0), System.Reflection.AssemblyCompanyAttribute).Company
     End Function
     Public Function GetDescription() As String
-        Dim lmd As Type
-        lmd = GetType(System.Reflection.AssemblyDescriptionAttribute)
-        Return CType(aps.Assembly.GetCustomAttributes(lmd, False)(0), System.Reflection.AssemblyDescriptionAttribute).Description
+        Return CType(assemblyType.Assembly.GetCustomAttributes(GetType(System.Reflection.AssemblyDescriptionAttribute), False)(0), System.Reflection.AssemblyDescriptionAttribute).Description
     End Function
     Public Function GetProduct() As String
-        Dim lmd As Type
-        lmd = GetType(System.Reflection.AssemblyProductAttribute)
-        Return CType(aps.Assembly.GetCustomAttributes(lmd, False)(0), System.Reflection.AssemblyProductAttribute).Product
+        Return CType(assemblyType.Assembly.GetCustomAttributes(GetType(System.Reflection.AssemblyProductAttribute), False)(0), System.Reflection.AssemblyProductAttribute).Product
     End Function
     Public Function GetTitle() As String
-        Dim lmd As Type
-        lmd = GetType(System.Reflection.AssemblyTitleAttribute)
-        Return CType(aps.Assembly.GetCustomAttributes(lmd, False)(0), System.Reflection.AssemblyTitleAttribute).Title
+        Return CType(assemblyType.Assembly.GetCustomAttributes(GetType(System.Reflection.AssemblyTitleAttribute), False)(0), System.Reflection.AssemblyTitleAttribute).Title
     End Function
     Public Function GetVersion() As String
-        Return (aps.Assembly.GetName.Version.ToString)
+        Return (assemblyType.Assembly.GetName.Version.ToString)
     End Function
 
 End Class
