@@ -6,7 +6,7 @@ Partial Module AppUtilities
     Friend AutoCheckEnabled, BillOnSave, ColorPending, ComboItemsChanged, CompactButtonsMode, CopyEnabled, FirstFilterEnabled, FirstOption, FontSelected, gnf, gwx, IsBackupDue As Boolean
     Friend IsBillingExempt, IsBillingLocked, IsBillingOn, IsCallLoaded, NoticePending, NoticeShown, NoticeSuppressed, OptionDisabled, OptionEnabled, OptionPanelsEnabled, OptionPanelsInitialized, PausedServerChecking As Boolean
     Friend PendingNoticeActive, PriorityRunRequested, RememberLogin, ResetEnabled, RestorePending, SecondFilterEnabled, SecondOption, SummaryPartOne, SummaryPartTwo, SummaryPartThree, ThirdFilterEnabled, TrayLocked As Boolean
-    Friend AvailableServers, CompleteListOfValidServers, ContentFilter, ContentText, CurrentContentName, DialogContext, ExcludeText, goj, gps, hbo, hgm, ImageFolder As String
+    Friend AvailableServers, CompleteListOfValidServers, ContentFilter, ContentText, CurrentContentName, DialogContext, ExcludeText, goj, gps, SelectedDeviceName, hgm, ImageFolder As String
     Friend LastAudioFolder, LastLoginName, LoginName, LoginPassword, OptionPanelsCaption, PrintJobName, RecordingKeyName, SampleName, SecondaryText, TertiaryText, ListStates, LandlinePrefixes As String
     Friend ResultCode As String
     Friend ContentCount, CurrentCallIndex, CurrentContentId, DisplayColumnCount, FirstTrackValue, SecondTrackValue, haz, hca, SummaryLevel As Integer

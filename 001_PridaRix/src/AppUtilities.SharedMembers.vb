@@ -225,7 +225,7 @@ Partial Module AppUtilities
 
     ''' <summary>The holder of the other versions' windows and controls.</summary>
     Friend NotInheritable Class AutomationFactory
-        Friend Shared hvs, hvt, hvu, hvw, hvz, hwa, hwb, hwc, hwe, ConversionForm As Form, MainForm As Object
+        Friend Shared hvs, hvt, hvu, hvw, SearchDialogForm, hwa, hwb, hwc, hwe, ConversionForm As Form, MainForm As Object
         Friend Shared hvr, hvx, hwf, hwg, hwh, hwi, hwj, hwk, hwl As Object
         Friend Shared StatusForm, ProgressForm, LogViewer, BillingForm, FrequencyForm, DescriptionForm, Instance As Object
         Friend Shared Telephony, TelephonyControl As Object

@@ -18,12 +18,12 @@ Partial Module AppUtilities
     End Enum
 
     Friend ActionMode As ActionKind
-    Friend AlertActive, AppOptionsOpen, ExitConfirmed, ExitRequested, FontViewerIsNew, ForceImageEditor, gnm, gPlayClick, gSplashShow As Boolean
+    Friend AlertActive, AppOptionsOpen, ExitConfirmed, ExitRequested, FontViewerIsNew, ForceImageEditor, FolderChosen, gPlayClick, gSplashShow As Boolean
     Friend ImageEditorEnabled, IsPrefixedNumberMode, OfflineComponents, QuietMode, refreshPending, ScanButtonActive, ScanCancelled, ScanStarted As Boolean
     Friend showCalendar, ShowExitDialog, UseExtendedFormat, UseSevenDigitFormat, UseSubscriberFormat, UseTenDigitFormat, WarningActive As Boolean
     Friend gnCursor, gnPageNo, gPlayTickStep, gPlayTickVolume As Integer
     Friend ASC_Exchange_From_Email_Address, CurrentSkin, CurrentTextColor, DoubleClickAction, FontViewerResult, FromWhere, gcPageNo As String
-    Friend GLastTFName, GLastTFNumber, GLastTFRegion, git, grf, grg, grh, gri, grj, gzr, ImageEditorFile, RegisteredEmail, ScheduleText, SelectedDefaultField As String
+    Friend GLastTFName, GLastTFNumber, GLastTFRegion, git, grf, grg, grh, gri, grj, ChosenFolder, ImageEditorFile, RegisteredEmail, ScheduleText, SelectedDefaultField As String
     Friend gnScanOpt As String = String.Empty
     Friend CurrentBackgroundColor, cc_ColorFrom, cc_ColorTo, cc_ColorMissed, cc_ColorBusyX, cc_ColorCallBack, vf_ColorFrom, vf_ColorTo, vf_ColorMissed, vf_ColorBusyX, vf_ColorCallBack As Color
 

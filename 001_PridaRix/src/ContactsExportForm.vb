@@ -340,22 +340,22 @@ Partial Public NotInheritable Class ContactsExportForm
 
     Private Sub btnLookIn_Click(sender As Object, e As EventArgs)
         Try
-            If AppUtilities.AutomationFactory.hvz Is Nothing OrElse AppUtilities.AutomationFactory.hvz.IsDisposed Then
+            If AppUtilities.AutomationFactory.SearchDialogForm Is Nothing OrElse AppUtilities.AutomationFactory.SearchDialogForm.IsDisposed Then
                 Dim a As New SearchDialog
-                AppUtilities.AutomationFactory.hvz = a
+                AppUtilities.AutomationFactory.SearchDialogForm = a
             End If
-            AppUtilities.gzr = String.Empty
-            AppUtilities.AutomationFactory.hvz.ShowDialog()
-            AppUtilities.AutomationFactory.hvz.Dispose()
-            AppUtilities.AutomationFactory.hvz = Nothing
-            If AppUtilities.gnm Then
-                PridaRix.modUserPreferences.SetPreference("lastGoogleVoicePath", AppUtilities.gzr, True)
+            AppUtilities.ChosenFolder = String.Empty
+            AppUtilities.AutomationFactory.SearchDialogForm.ShowDialog()
+            AppUtilities.AutomationFactory.SearchDialogForm.Dispose()
+            AppUtilities.AutomationFactory.SearchDialogForm = Nothing
+            If AppUtilities.FolderChosen Then
+                PridaRix.modUserPreferences.SetPreference("lastGoogleVoicePath", AppUtilities.ChosenFolder, True)
                 PridaRix.modUserPreferences.SavePreferences(String.Empty)
             End If
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " : " & ex.Message, True, False)
         End Try
-        AppUtilities.gzr = String.Empty
+        AppUtilities.ChosenFolder = String.Empty
     End Sub
 
     Private Function getFaceBookModePref() As String

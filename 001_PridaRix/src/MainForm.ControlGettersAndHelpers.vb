@@ -599,7 +599,7 @@ Partial Public NotInheritable Class MainForm
 
     ''' <summary>The device chosen in TargetCombo is remembered for the next start.</summary>
     Private Sub eon()
-        SetPreference(TargetCombo.Name, AppUtilities.hbo, True)
+        SetPreference(TargetCombo.Name, AppUtilities.SelectedDeviceName, True)
     End Sub
 
     Private Sub erc(ByVal deviceName As String)

@@ -50,12 +50,12 @@ Partial Public NotInheritable Class MainForm
             Try
                 AppUtilities.hpg()
                 GetVersionLabel().Visible = True
-                AppUtilities.hbo = TargetCombo.Text
+                AppUtilities.SelectedDeviceName = TargetCombo.Text
                 ' IntArray704 must stay parallel to the combo items. A SelectedIndex of -1, from a
                 ' cleared selection, throws here and the error is only logged.
                 AppUtilities.hca = IntArray704(TargetCombo.SelectedIndex)
                 ' The name and number are stored on AppUtilities before the calls that follow run.
-                erc(AppUtilities.hbo)
+                erc(AppUtilities.SelectedDeviceName)
                 AppUtilities.ConfigureDevice()
                 SaveChanges()
                 eon()

@@ -153,8 +153,8 @@ Friend Module WindowLayout
             If Not (AppUtilities.AutomationFactory.hvr Is Nothing OrElse CBool(CallByName(AppUtilities.AutomationFactory.hvr, StringDecoder.qj(-98386468), CallType.Get))) Then
                 CallByName(AppUtilities.AutomationFactory.hvr, StringDecoder.qj(-98386489), CallType.Let, Poss)
             End If
-            If Not AppUtilities.AutomationFactory.hvz Is Nothing AndAlso Not AppUtilities.AutomationFactory.hvz.IsDisposed Then
-                AppUtilities.AutomationFactory.hvz.Location = Poss
+            If Not AppUtilities.AutomationFactory.SearchDialogForm Is Nothing AndAlso Not AppUtilities.AutomationFactory.SearchDialogForm.IsDisposed Then
+                AppUtilities.AutomationFactory.SearchDialogForm.Location = Poss
             End If
             CallByName(AppUtilities.AutomationFactory.hwg, StringDecoder.qj(-98386486), CallType.Let, Poss)
             If Not AppUtilities.AutomationFactory.hvw Is Nothing AndAlso Not AppUtilities.AutomationFactory.hvw.IsDisposed Then

@@ -11,7 +11,7 @@ Friend NotInheritable Class ViewerForm
     Inherits Form
 End Class
 
-''' <summary>ContactsExportForm's folder search: its caller shows it and reads gzr and gnm.</summary>
+''' <summary>ContactsExportForm's folder search: its caller shows it and reads ChosenFolder and FolderChosen.</summary>
 Friend NotInheritable Class SearchDialog
     Inherits Form
 End Class
