@@ -71,8 +71,10 @@ Partial Module AppUtilities
 
             If IsShutdown Then Exit Sub
 
+            Dim rawNumber As String = PrimaryNumber
+
             ' A repeat of the last processed number is dropped until CacheExpiry. Both values are
-            ' set further down, only after the number has been normalised.
+            ' set further down; the number is kept as it arrived, before normalisation.
             If PrimaryNumber = _lastRequestedNumber AndAlso Now < CacheExpiry Then
 
                 WriteLog("Ignoring this call, already processed.", True, False)
@@ -129,7 +131,7 @@ Partial Module AppUtilities
             ' With ExpirySeconds = 0 the window has already closed by the next call, so no repeat
             ' is ever skipped.
             CacheExpiry = Now.AddSeconds(ExpirySeconds)
-            _lastRequestedNumber = PrimaryNumber
+            _lastRequestedNumber = rawNumber
 
             Dim sessionStartTime As DateTime
             Dim sessionEndTime As DateTime
@@ -814,6 +816,7 @@ CallerChecked:
 
                 Case ReportSection.Primary
                     If LastLoadedKey = PrimaryServer Then
+                        Exit Sub
                     Else
                         LoadedData = ComboHelper.GetItemData(PrimaryServer)
                         If LoadedData IsNot Nothing Then
@@ -826,6 +829,7 @@ CallerChecked:
 
                 Case ReportSection.Secondary
                     If LastLoadedKey = SecondaryServer Then
+                        Exit Sub
                     Else
                         LoadedData = ComboHelper.GetItemData(SecondaryServer)
                         If LoadedData IsNot Nothing Then
@@ -838,6 +842,7 @@ CallerChecked:
 
                 Case ReportSection.Tertiary
                     If LastLoadedKey = TertiaryServer Then
+                        Exit Sub
                     Else
                         LoadedData = ComboHelper.GetItemData(TertiaryServer)
                         If LoadedData IsNot Nothing Then
@@ -851,6 +856,7 @@ CallerChecked:
                 ' Idle shares the fallback greeting.
                 Case ReportSection.Fallback, ReportSection.Idle
                     If LastLoadedKey = FallbackServer Then
+                        Exit Sub
                     Else
                         LoadedData = ComboHelper.GetItemData(FallbackServer)
                         If LoadedData IsNot Nothing Then
