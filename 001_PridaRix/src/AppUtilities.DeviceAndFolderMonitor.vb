@@ -74,7 +74,8 @@ Partial Module AppUtilities
                     result = AutomationFactory.Telephony.HistoryPanel.AddWindow(3, "History", 425, 0, 300, 300, False)
                     result = AutomationFactory.Telephony.NotesPanel.AddWindow(4, "Notes", 425, 0, 200, 200, False)
                     result = AutomationFactory.Telephony.PhotoPanel.AddWindow(5, "Photo", 425, 0, 500, 500, False)
-                    AutomationFactory.Telephony.DetectionTarget.EnableDetection = (AutomationFactory.Telephony.DetectionSource.EnableDetection = CType(2, TxEnableDetection))
+                    AutomationFactory.Telephony.DetectionSource.EnableDetection = CType(2, TxEnableDetection)
+                    AutomationFactory.Telephony.DetectionTarget.EnableDetection = CType(2, TxEnableDetection)
                     ' Exit Try leaves the whole Try block, so after a ready primary line the voice
                     ' and data lines are not opened here. Flow goes straight to HasRegistered.
                     Exit Try
@@ -143,7 +144,7 @@ Partial Module AppUtilities
         Dim reader As StreamReader
         Dim DCAts As String
         Dim LastChance As DateTime
-        Dim fs As FileStream
+        Dim fs As FileStream = Nothing
         Dim DTline As DateTime
         Dim fncall, Direction As String
         Try
@@ -221,6 +222,8 @@ Partial Module AppUtilities
                     If Now < LastChance Then Continue While
                     WriteLog("Trap error in Folder Monitor, message=" & EX.Message, True, False)
                     Exit Sub
+                Finally
+                    If fs IsNot Nothing Then fs.Close()
                 End Try
             End While
 
