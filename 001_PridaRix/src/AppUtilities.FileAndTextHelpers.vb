@@ -142,7 +142,7 @@ Partial Module AppUtilities
 
                 WriteLog(StringDecoder.Decode(-98430442), True, False)
             End If
-            Dim launcher As New System.Diagnostics.Process
+            Using launcher As New System.Diagnostics.Process
             launcher.StartInfo.Verb = StringDecoder.Decode(-98446790)
             launcher.StartInfo.CreateNoWindow = True
             ' Verb is only honoured when UseShellExecute is True.
@@ -161,6 +161,7 @@ Partial Module AppUtilities
                 Dim windowHandle As IntPtr = launcher.MainWindowHandle
                 If windowHandle <> IntPtr.Zero Then ActivateWindow(windowHandle.ToInt64(), True)
             End If
+            End Using
         Catch ex As Exception
             WriteLog(ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
@@ -460,7 +461,7 @@ Partial Module AppUtilities
                 If statusText.Length > 63 Then
                     Dim available As Integer = 60 - header.Length - timePart.Length
                     If available > 5 Then
-                        emailPart = StringDecoder.Decode(-98506595) & Left(email, available)
+                        emailPart = StringDecoder.Decode(-98506595) & Left(email.Replace(StringDecoder.Decode(-98506045), StringDecoder.Decode(-98407621)), available)
                     Else
                         emailPart = String.Empty
                     End If

@@ -264,6 +264,7 @@ Partial Public NotInheritable Class MainForm2
       End If
       restartProcess.StartInfo.FileName = StringDecoder.Decode(-98446719)
       restartProcess.Start()
+      restartProcess.Dispose()
       Application.DoEvents()
     Catch ex As Exception
       AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
