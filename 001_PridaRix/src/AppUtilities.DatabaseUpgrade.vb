@@ -203,7 +203,7 @@ Partial Module AppUtilities
             Application.DoEvents()
             UpdateTimer.Start()
             Dim backupFile As String
-            backupFile = Path.GetDirectoryName(DatabasePath) & "pridarix_pre_mdb2accdb" & Format(Now, "") & ".accdb"
+            backupFile = Path.Combine(Path.GetDirectoryName(DatabasePath), "pridarix_pre_mdb2accdb" & Format(Now, "") & ".accdb")
             WriteLog("Backup Phase.", True, False)
             WriteLog("Database file: " & DatabasePath & "...", False, False)
             WriteLog("Backup file: " & backupFile & "...", False, False)
@@ -234,7 +234,7 @@ Partial Module AppUtilities
             If HasLegacyData Or HasImportData Or HasArchiveData Then
                 MsgBox("No form can be open during the conversion process. Close any open forms and try again.", MsgBoxStyle.Exclamation, "")
                 backupDate = Now
-                backupFile = BackupNamePrefix & "pridarix_pre_mdb2accdb" & Format(backupDate.Date, "") & ".accdb"
+                backupFile = Path.Combine(BackupNamePrefix, "pridarix_pre_mdb2accdb" & Format(backupDate.Date, "") & ".accdb")
                 ' An existing backup with the same name stops here, before anything is copied or
                 ' converted, so a backup is never overwritten.
                 If File.Exists(backupFile) = True Then
@@ -289,12 +289,9 @@ Partial Module AppUtilities
                     reader = cmdIn.ExecuteReader(CommandBehavior.CloseConnection)
 
                     Try
-                        Dim moreRows As Boolean = True
-                        reader.Read()
-                        ' The loop has no normal exit because moreRows stays True. It ends when
-                        ' GetString is called after Read has returned False and throws. The empty
-                        ' Catch swallows that, so an empty result set, or an error inside
-                        ' LoadProfile or StoreProfileImage, still returns True.
+                        Dim moreRows As Boolean = reader.Read()
+                        ' The loop ends when Read returns False. An error inside the loop is
+                        ' rethrown, so the function returns False.
                         Do While moreRows
                             record.Code = reader.GetString(0)
 
@@ -307,9 +304,10 @@ Partial Module AppUtilities
                                 LoadProfile(record.Code)
                                 StoreProfileImage(convertedValue)
                             End If
-                            reader.Read()
+                            moreRows = reader.Read()
                         Loop
                     Catch
+                        Throw
                     End Try
                     result = True
                 Catch ex As Exception
