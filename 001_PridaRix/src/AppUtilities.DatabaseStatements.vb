@@ -19,9 +19,9 @@ Partial Module AppUtilities
         Dim mstr As New MemoryStream
         Dim myByteArray() As Byte
         Dim myConnectionString As String = ConnectionPrefix + DatabasePath
-        Dim Conn As OleDbConnection
+        Dim Conn As OleDbConnection = Nothing
         Dim sqlStr As String
-        Dim cmd As OleDbCommand
+        Dim cmd As OleDbCommand = Nothing
         Dim rcd As Integer
 
         Try
@@ -33,7 +33,7 @@ Partial Module AppUtilities
 
                 ' The image is encoded as PNG into memory so it can be bound as a byte array.
                 target.Photo2.Save(mstr, ImageFormat.Png)
-                myByteArray = mstr.GetBuffer()
+                myByteArray = mstr.ToArray()
                 mstr.Close()
 
                 sqlStr = StringDecoder.qj(-98308537)
@@ -89,6 +89,9 @@ Partial Module AppUtilities
             MsgBox(ErrorPrefix + exOle.TargetSite.Name + StringDecoder.qj(-98506715) + exOle.Message)
         Catch ex As Exception
             MsgBox(ErrorPrefix + ex.TargetSite.Name + StringDecoder.qj(-98506715) + ex.Message)
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If Conn IsNot Nothing Then Conn.Dispose()
         End Try
 
     End Sub
@@ -102,7 +105,7 @@ Partial Module AppUtilities
             Dim sConString As String = ConnectionPrefix + DatabasePath
             Dim sSQL As String = StringDecoder.qj(-98308453)
 
-            Dim oConnection As OleDbConnection = New OleDbConnection(sConString)
+            Using oConnection As OleDbConnection = New OleDbConnection(sConString)
             oConnection.Open()
 
             Dim oCommand As OleDbCommand = New OleDbCommand(sSQL, oConnection)
@@ -116,6 +119,7 @@ Partial Module AppUtilities
 
             oConnection.Close()
             oCommand.Dispose()
+            End Using
         Catch exOleDB As OleDbException
             MsgBox(ErrorPrefix + exOleDB.TargetSite.Name + StringDecoder.qj(-98506715) + exOleDB.Message)
         Catch ex As Exception
@@ -133,7 +137,7 @@ Partial Module AppUtilities
             Dim sConString As String = ConnectionPrefix + DatabasePath
             Dim sSQL As String = StringDecoder.qj(-98308767)
 
-            Dim oConnection As OleDbConnection = New OleDbConnection(sConString)
+            Using oConnection As OleDbConnection = New OleDbConnection(sConString)
             oConnection.Open()
 
             Dim oCommand As OleDbCommand = New OleDbCommand(sSQL, oConnection)
@@ -146,6 +150,7 @@ Partial Module AppUtilities
 
             oConnection.Close()
             oCommand.Dispose()
+            End Using
         Catch exOleDB As OleDbException
             MsgBox(ErrorPrefix + exOleDB.TargetSite.Name + StringDecoder.qj(-98506715) + exOleDB.Message)
         Catch ex As Exception
@@ -169,49 +174,53 @@ Partial Module AppUtilities
             Dim sSQL2 As String
 
             Try
-                Dim oConnection2 As OleDbConnection = New OleDbConnection(sConString)
+                Using oConnection2 As OleDbConnection = New OleDbConnection(sConString)
                 oConnection2.Open()
                 sSQL2 = StringDecoder.qj(-98308627)
                 Dim oCommand2 As OleDbCommand = New OleDbCommand(sSQL2, oConnection2)
                 Dim lnNumRows2 As Int32 = oCommand2.ExecuteNonQuery()
                 oConnection2.Close()
                 oCommand2.Dispose()
+                End Using
             Catch ex As Exception
                 WriteLog(ex.Message.ToString, True, False)
             End Try
 
             Try
-                Dim oConnection3 As OleDbConnection = New OleDbConnection(sConString)
+                Using oConnection3 As OleDbConnection = New OleDbConnection(sConString)
                 oConnection3.Open()
                 Dim sSQL3 As String = StringDecoder.qj(-98309051)
                 Dim oCommand3 As OleDbCommand = New OleDbCommand(sSQL3, oConnection3)
                 Dim lnNumRows3 As Int32 = oCommand3.ExecuteNonQuery()
                 oConnection3.Close()
                 oCommand3.Dispose()
+                End Using
             Catch ex As Exception
                 WriteLog(ex.Message.ToString, True, False)
             End Try
 
             Try
-                Dim oConnection4 As OleDbConnection = New OleDbConnection(sConString)
+                Using oConnection4 As OleDbConnection = New OleDbConnection(sConString)
                 oConnection4.Open()
                 Dim sSQL4 As String = StringDecoder.qj(-98309059)
                 Dim oCommand4 As OleDbCommand = New OleDbCommand(sSQL4, oConnection4)
                 Dim lnNumRows4 As Int32 = oCommand4.ExecuteNonQuery()
                 oConnection4.Close()
                 oCommand4.Dispose()
+                End Using
             Catch ex As Exception
                 WriteLog(ex.Message.ToString, True, False)
             End Try
 
             Try
-                Dim oConnection5 As OleDbConnection = New OleDbConnection(sConString)
+                Using oConnection5 As OleDbConnection = New OleDbConnection(sConString)
                 oConnection5.Open()
                 Dim sSQL6 As String = StringDecoder.qj(-98308969)
                 Dim oCommand6 As OleDbCommand = New OleDbCommand(sSQL6, oConnection5)
                 Dim lnNumRows6 As Int32 = oCommand6.ExecuteNonQuery()
                 oConnection5.Close()
                 oCommand6.Dispose()
+                End Using
             Catch ex As Exception
                 WriteLog(ex.Message.ToString, True, False)
             End Try
@@ -362,6 +371,8 @@ Partial Module AppUtilities
                 WriteLog(ErrorPrefix + exOleDB.TargetSite.Name + StringDecoder.qj(-98506715) + exOleDB.Message, True, False)
             Catch ex As Exception
                 WriteLog(ErrorPrefix + ex.TargetSite.Name + StringDecoder.qj(-98506715) + ex.Message, True, False)
+            Finally
+                oConnection.Dispose()
             End Try
 
             ' Reached only after an exception was logged. It gives the same fallback as an
