@@ -284,9 +284,9 @@ Partial Module AppUtilities
         Dim result As Drawing.Font
         Dim exactSize As Single
         Dim fontError As Exception
-        ' The cache compares only the control text, so another control with the same text gets the
-        ' cached font whatever its size.
-        If control.Text = CachedFontKey Then
+        ' The cache compares the control text and size, so only a control with the same text and
+        ' size gets the cached font.
+        If control.Text & "|" & control.Width & "|" & control.Height = CachedFontKey Then
             If CachedFont IsNot Nothing Then
                 result = CachedFont
 
@@ -342,7 +342,7 @@ Partial Module AppUtilities
         End Try
         ' After a failure the base font is cached and returned.
         CachedFont = workFont
-        CachedFontKey = control.text
+        CachedFontKey = control.Text & "|" & control.Width & "|" & control.Height
         result = workFont
         Return result
     End Function
@@ -443,16 +443,18 @@ Partial Module AppUtilities
                 End If
             Else
                 ' True means no writer is open yet. The next call opens the file in append mode
-                ' and writes a rule line and the whole LogBuffer in place of this message. It then
+                ' and writes a rule line and the whole LogBuffer followed by this message. It then
                 ' logs the file name through WriteLog as an internal highlighted entry.
                 If LogHeaderWritten = True Then
                     LogHeaderWritten = False
                     LogWriter = New IO.StreamWriter(LogFilePath, True)
                     LogWriter.WriteLine(": " & StrDup(60, "_") & ": ")
                     LogWriter.Write(LogBuffer)
+                    LogWriter.Write(message)
 
                     WriteLog("Rozpoczecie pliku logowania: " & LogFilePath, True, True)
                 Else
+                    If LogWriter.BaseStream Is Nothing Then LogWriter = New IO.StreamWriter(LogFilePath, True)
                     LogWriter.Write(message)
                 End If
                 LogWriter.Flush()
