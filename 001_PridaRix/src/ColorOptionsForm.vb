@@ -40,6 +40,12 @@ Public NotInheritable Class ColorOptionsForm
             ' user cancels.
             AppUtilities.CurrentTextColor = sColor
             If sender.Name = "btnToTextColor" Then
+                If cdChatColor.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    'Draw on form object so user can see the color itself
+                    Dim sBackColor As Color = cdChatColor.Color
+                    AppUtilities.CurrentBackgroundColor = sBackColor
+                Else : GoTo EndRoutine
+                End If
             Else
                 If cdChatColor.ShowDialog = Windows.Forms.DialogResult.OK Then
                     'Draw on form object so user can see the color itself
