@@ -73,6 +73,7 @@ Partial Public NotInheritable Class ContactsExportForm
         Dim resetOutput As Boolean = True
         AppUtilities.WriteLog(StringDecoder.qj(-98545470), True, False)
         AppUtilities.WriteLog(StringDecoder.qj(-98504956), False, False)
+        Dim listener As System.Net.HttpListener = Nothing
         Try
             Dim contactName As String = String.Empty
             Dim phoneType As String = String.Empty
@@ -86,7 +87,7 @@ Partial Public NotInheritable Class ContactsExportForm
             Dim codeChallenge As String = ToBase64Url(ComputeSha256(codeVerifier))
             Dim redirectUri As String = String.Format(StringDecoder.qj(-98545517), System.Net.IPAddress.Loopback, GetFreeLoopbackPort())
             AppendLog(StringDecoder.qj(-98545527) & redirectUri)
-            Dim listener As New System.Net.HttpListener()
+            listener = New System.Net.HttpListener()
             listener.Prefixes.Add(redirectUri)
             AppendLog(StringDecoder.qj(-98545498))
             listener.Start()
@@ -175,11 +176,11 @@ Partial Public NotInheritable Class ContactsExportForm
                             ' throws here. Every download or decode failure ends in the Catch with
                             ' contactImage Nothing, and the contact is still imported without a
                             ' picture.
-                            Dim photoStream As System.IO.Stream = GetStreamFromURL(firstPhoto.Url)
+                            Using photoStream As System.IO.Stream = GetStreamFromURL(firstPhoto.Url)
                             If firstPhoto Is Nothing Then
                                 contactImage = Nothing
                             Else
-                                Dim original As New Bitmap(photoStream)
+                                Using original As New Bitmap(photoStream)
                                 Dim height As Integer = original.Height
                                 Dim width As Integer = original.Width
                                 ' Scales the longer side to 300 px and keeps the aspect ratio. For
@@ -197,7 +198,9 @@ Partial Public NotInheritable Class ContactsExportForm
                                 height = CInt(3 * scale * height)
                                 width = CInt(3 * scale * width)
                                 contactImage = original.GetThumbnailImage(width, height, Nothing, IntPtr.Zero)
+                                End Using
                             End If
+                            End Using
                         Catch ex As Exception
                             contactImage = Nothing
                         End Try
@@ -241,6 +244,8 @@ Partial Public NotInheritable Class ContactsExportForm
             WorkingText = "Error occured."
             messageStyle = MsgBoxStyle.Critical
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " : " & ex.Message, True, False)
+        Finally
+            If listener IsNot Nothing Then listener.Close()
         End Try
         AppUtilities.WriteLog(StringDecoder.qj(-98504956), False, False)
         AppUtilities.WriteLog(WorkingText, True, False)
@@ -259,7 +264,7 @@ Partial Public NotInheritable Class ContactsExportForm
         Me.Enabled = True
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
-        If WorkingText = "Finished import." Then
+        If WorkingText = "Completed." Then
             Me.Close()
         End If
     End Sub
@@ -560,9 +565,9 @@ Partial Public NotInheritable Class ContactsExportForm
                 ' The starting token marks the first page, whose list is used as is. Later pages
                 ' are concatenated into a new list.
                 If pageToken = StringDecoder.qj(-98555135) Then
-                    contacts = c.Connections
+                    contacts = If(c.Connections, New List(Of Person)())
                 Else
-                    contacts = New List(Of Person)(contacts.Concat(c.Connections))
+                    contacts = New List(Of Person)(contacts.Concat(If(c.Connections, New List(Of Person)())))
                 End If
                 pageToken = c.NextPageToken
                 peopleRequest.PageToken = c.NextPageToken
