@@ -78,7 +78,8 @@ Friend Module DatabaseAccess
     ''' Inserts one row. Errors are only logged, so callers cannot tell whether the row was written.
     ''' </summary>
     Friend Sub ExecuteUpdate(ByVal value As String)
-        Dim Conn As OleDbConnection
+        Dim Conn As OleDbConnection = Nothing
+        Dim Cmd As OleDbCommand = Nothing
         Dim connect As String
         Dim Sql As String
 
@@ -88,7 +89,7 @@ Friend Module DatabaseAccess
             Conn = New OleDbConnection(connect)
             Conn.Open()
 
-            Dim Cmd As New OleDbCommand(Sql, Conn)
+            Cmd = New OleDbCommand(Sql, Conn)
             Cmd.Parameters.Add("@Changes", OleDbType.BSTR).Value = value
 
             Cmd.ExecuteNonQuery()
@@ -101,6 +102,9 @@ Friend Module DatabaseAccess
         Catch Ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & Ex.TargetSite.Name & " --- " & Ex.Message,
                                 True, False)
+        Finally
+            If Cmd IsNot Nothing Then Cmd.Dispose()
+            If Conn IsNot Nothing Then Conn.Dispose()
         End Try
     End Sub
 
@@ -112,9 +116,9 @@ Friend Module DatabaseAccess
             Exit Sub
         End If
         Dim z As String
-        Dim conn As OleDbConnection
+        Dim conn As OleDbConnection = Nothing
         Dim sql As String
-        Dim cmd As OleDbCommand
+        Dim cmd As OleDbCommand = Nothing
         Try
             ' Seeds from the system timer so each run produces a different sequence.
             Randomize()
@@ -139,6 +143,9 @@ Friend Module DatabaseAccess
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " --- " & ex.Message,
                                 True, False)
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Sub
 
