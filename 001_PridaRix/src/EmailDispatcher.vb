@@ -70,6 +70,11 @@ Friend Module EmailDispatcher
       Do While EmailDatabase.FetchCount() > 0
         intCurrentIndex = EmailDatabase.LoadEmailXml()
         thtoMailMessage = EmailDatabase.LoadEmail(intCurrentIndex)
+        If thtoMailMessage Is Nothing Then
+          If intCurrentIndex = String.Empty Then Return
+          EmailDatabase.DeleteEmail(intCurrentIndex)
+          Continue Do
+        End If
         thtoMailMessage.Body = thtoMailMessage.Body & ""
         If emailMan.SendEmail(thtoMailMessage) Then
           AppUtilities.WriteLog("" & thtoMailMessage.Subject, True, False)
@@ -90,6 +95,7 @@ Friend Module EmailDispatcher
         Application.DoEvents()
       Loop
       ' Reached only when the queue is empty. LoopTop is reached only by the GoTo.
+      e.Result = True
       Exit Do
 LoopTop:
     Loop
@@ -99,6 +105,9 @@ LoopTop:
   '   DESC:  Logs when the bg task completes.
   Private Sub bwNetworkChecker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwNetworkChecker.RunWorkerCompleted
     AppUtilities.WriteLog("", True, False)
+    If e.Error Is Nothing AndAlso CBool(e.Result) AndAlso EmailDatabase.FetchCount() > 0 Then
+      StartWorker()
+    End If
   End Sub
 
   '   NAME:  IsNetworkAvailable
