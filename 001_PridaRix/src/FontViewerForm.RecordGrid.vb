@@ -198,7 +198,7 @@ Partial NotInheritable Class FontViewerForm
 		Catch ex As Exception
 			If (ex.TargetSite.Name <> StringDecoder.Decode(-98538112)) Then AppUtilities.WriteLog(AppUtilities.ErrorPrefix + ex.TargetSite.Name + StringDecoder.Decode(-98506715) + ex.Message, True, False)
 		End Try
-		RecordSet.Dispose()
+		If (Not RecordSet Is Nothing) Then RecordSet.Dispose()
 		If (PendingRowIndex) > 0 Then ScrollToRow(PendingRowIndex)
 		Application.DoEvents()
 	End Sub
@@ -210,6 +210,7 @@ Partial NotInheritable Class FontViewerForm
 			End If
 			ProcessPendingRequests()
 		Catch exc As Exception
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix + exc.TargetSite.Name + StringDecoder.Decode(-98506715) + exc.Message, True, False)
 		End Try
 	End Sub
 	Private Sub ProcessPendingRequests()
@@ -261,6 +262,9 @@ Partial NotInheritable Class FontViewerForm
 			End If
 			Application.DoEvents()
 		Catch exc As Exception
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix + exc.TargetSite.Name + StringDecoder.Decode(-98506715) + exc.Message, True, False)
+			AppUtilities.SelectionPending = False
+			AppUtilities.CloseAfterAction = False
 		End Try
 	End Sub
 	Private Sub HandleAddClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -291,7 +295,7 @@ Partial NotInheritable Class FontViewerForm
 											 AppUtilities.EditNote, False, AppUtilities.EditTag, AppUtilities.EditFolder, AppUtilities.EditFileName, AppUtilities.EditDetails)
 				End If
 				IsEditing = False
-				NeedsRebind = False
+				NeedsRebind = True
 				If (AppUtilities.RefreshAfterEdit) Then RefreshGrid()
 				SelectPageByName(AppUtilities.EditKey)
 			End If
@@ -371,7 +375,7 @@ Partial NotInheritable Class FontViewerForm
 		Dim at As String = String.Empty
 		Try
 			ln = DataGrid1.CurrentRowIndex
-			If ln > 0 Then
+			If ln > -1 Then
 				Dim sp As String = CStr(DataGrid1.Item(ln, KeyColumnIndex))
 				at = sp
 			End If
