@@ -103,6 +103,7 @@ Partial Public NotInheritable Class FontViewerForm
       Try
         If DateChecker.DeleteRecord(CStr(dtgrdView(intRow, KeyColumnIndex))) = 3 Then
           AppUtilities.WriteLog("Error deleting Call Details.", True, False)
+          Return RowStatus.Failed
         End If
       Catch ex As Exception
         AppUtilities.WriteLog("Error deleting Call Details. " & ex.Message, True, False)
