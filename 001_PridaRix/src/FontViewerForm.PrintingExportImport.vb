@@ -46,6 +46,7 @@ Partial Public NotInheritable Class FontViewerForm
 
             Application.DoEvents()
         Catch ex As Exception
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
     End Sub
 
@@ -59,6 +60,7 @@ Partial Public NotInheritable Class FontViewerForm
             End If
             Me.BringToFront()
         Catch ex As Exception
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
     End Sub
 
@@ -259,14 +261,18 @@ Partial Public NotInheritable Class FontViewerForm
 
             ' Set for the import and restored afterwards to the value it had before.
             AppUtilities.IsUpdating = True
-            AppUtilities.ProcessConfigFile(fileName, overwrite)
-
-            If Not initialState Then
-                CallByName(AppUtilities.AutomationFactory.Instance, StringDecoder.Decode(-98535050), CallType.Method)
-            End If
+            Try
+                AppUtilities.ProcessConfigFile(fileName, overwrite)
+            Catch ex As Exception
+                AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
+            Finally
+                If Not initialState Then
+                    CallByName(AppUtilities.AutomationFactory.Instance, StringDecoder.Decode(-98535050), CallType.Method)
+                End If
+                AppUtilities.IsUpdating = wasUpdating
+            End Try
 
             Me.BringToFront()
-            AppUtilities.IsUpdating = wasUpdating
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
