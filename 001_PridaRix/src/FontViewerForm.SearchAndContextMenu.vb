@@ -7,24 +7,26 @@ Partial Public NotInheritable Class FontViewerForm
     Dim _copyText As String
 
     Private Sub CommitCurrentCell()
+        ' The previous busy flag is kept so a caller that was already busy stays busy, instead
+        ' of the flag being forced to False afterwards.
+        Dim wasBusy As Boolean = AppUtilities.IsBusy
         Try
-            ' The previous busy flag is kept so a caller that was already busy stays busy, instead
-            ' of the flag being forced to False afterwards.
-            Dim wasBusy As Boolean = AppUtilities.IsBusy
             AppUtilities.IsBusy = True
             AppUtilities.StatusText2 = "ACCOUNTSEARCH"
 
             ConfigGuard.EmailInquiry(Me.DataGrid1(Me.DataGrid1.CurrentRowIndex, KeyColumnIndex), Me.DataGrid1(Me.DataGrid1.CurrentRowIndex, TitleColumnIndex))
 
-            AppUtilities.IsBusy = wasBusy
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " " & ex.Message, True, False)
+        Finally
+            AppUtilities.IsBusy = wasBusy
         End Try
     End Sub
     Private Sub OpenDetailsDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
         AppUtilities.CurrentScreen = "USERPREFERENCES"
         AppUtilities.AutomationFactory.ActiveDialog = New ColorOptionsForm()
         AppUtilities.AutomationFactory.ActiveDialog.ShowDialog()
+        AppUtilities.AutomationFactory.ActiveDialog.Dispose()
         AppUtilities.AutomationFactory.ActiveDialog = Nothing
 
     End Sub
@@ -71,7 +73,7 @@ Partial Public NotInheritable Class FontViewerForm
     End Sub
 
     Private Sub OnEditorMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If _isEditing Then
+        If Not _isEditing Then
             Me.SearchText1.SelectionLength = 0
             Me.SearchText1.SelectionStart = 0
             Me.SearchText1.ScrollToCaret()
@@ -80,7 +82,7 @@ Partial Public NotInheritable Class FontViewerForm
     End Sub
 
     Private Sub OnEditorKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If _isEditing Then
+        If Not _isEditing Then
             If e.KeyCode.Equals(Keys.Delete) Or e.KeyCode.Equals(Keys.Back) Then
 
                 e.Handled = True
