@@ -30,17 +30,24 @@ Partial Public NotInheritable Class FontViewerForm
     Private Sub ChooseFontItem_Click(sender As Object, e As EventArgs) Handles _chooseFontItem.Click
         _baseFont = New Font(_previewBox.Font.Name, _previewBox.Font.Size)
         ' The dialog opens at the remembered size, not the preview box's size.
-        _fontDialog.Font = New Font(_baseFont.FontFamily, _currentFontSize)
+        Dim dialogFont As New Font(_baseFont.FontFamily, _currentFontSize)
+        _fontDialog.Font = dialogFont
         ' Any result but Cancel is accepted. On Cancel, _baseFont still holds the font rebuilt
         ' from the preview, but the ticks and display stay unchanged.
         If _fontDialog.ShowDialog() <> DialogResult.Cancel Then
+            _baseFont.Dispose()
             _baseFont = _fontDialog.Font
+            If dialogFont IsNot _baseFont Then
+                dialogFont.Dispose()
+            End If
             ' Kept so the next dialog opens at this size.
             _currentFontSize = _fontDialog.Font.Size
             _defaultFontItem.Checked = False
             _chooseFontItem.Checked = True
             ApplyFont()
             Me.Refresh()
+        Else
+            dialogFont.Dispose()
         End If
     End Sub
 
