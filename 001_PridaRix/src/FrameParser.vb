@@ -19,7 +19,8 @@ Public Module FrameParser
         r._serial = String.Empty                           ' v6.1.0
         r._checksum = String.Empty                         ' v6.0.1
         r._model = String.Empty
-        r._checksum = String.Empty
+        r._payload = String.Empty
+        r._extra = String.Empty
         r._flag = 0
         r._mode = 0
         r._label = String.Empty
@@ -182,7 +183,7 @@ Public Module FrameParser
             Dim sCode2 As String = Mid(sIn, 1, 2)
             ' 04 - Complete block
             ' 80 - Joint Block
-            If Asc(sCode) = 4 Or Asc(sCode) = 128 Or sCode2 = "FE" Or sCode2 = "EF" Then
+            If Asc(sCode) = 4 Or Asc(sCode) = 128 Or sCode2 = "FE" Or sCode2 = "EF" Or Asc(sCode) = 239 Or Asc(sCode) = 254 Then
                 Return True
             End If
 
@@ -204,7 +205,7 @@ Public Module FrameParser
             ' Example: characters summing to 300 give 300 Mod 256 = 44, so the checksum is 256 -
             ' 44 = 212.
             lRet = lRet Mod 256
-            Return CInt(2 ^ 8 - lRet)
+            Return CInt((2 ^ 8 - lRet) Mod 256)
 
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " - " & ex.Message, True, False)
@@ -380,7 +381,7 @@ Public Module FrameParser
                     Exit Sub
                 End If
 
-                sTemp = Chr(255) & Right(sIn, lLenOfBlock - 1)
+                sTemp = Chr(4) & Right(sIn, lLenOfBlock - 1)
                 DecodeSM2Test(sTemp, lpos)
 
                 If lpos = 0 Then
@@ -454,7 +455,7 @@ Public Module FrameParser
                         iPos = Len(sIn)
                     Else
                         If li0 = 1 Then iPos2 = iPos + 1
-                        iPos = iPos + li
+                        iPos = iPos + li + 2
                     End If
 
                 End While
@@ -462,7 +463,7 @@ Public Module FrameParser
 
             If (iPos2 > 0) Then
                 If Asc(Mid(sIn, iPos2, 1)) <> 8 Then
-                    sTemp = Left(sIn, iPos2 - 1) & Chr(1) & Right(sIn, lLenOfBlock - iPos2)
+                    sTemp = Left(sIn, iPos2 - 1) & Chr(8) & Right(sIn, lLenOfBlock - iPos2)
                     DecodeSM2Test(sTemp, lpos)
                     If lpos = 0 Then
                         sIn = sTemp
