@@ -135,6 +135,7 @@ Public Class FrmDialOut
 
         Catch ex As Exception
             modCommonFunctions.DebugHandler(ex.TargetSite.Name & SharedData.gFail & ex.Message)
+            btnDial.Enabled = True
         End Try
 
     End Sub
@@ -161,6 +162,7 @@ Public Class FrmDialOut
 
         Catch ex As Exception
             modCommonFunctions.DebugHandler(ex.TargetSite.Name & SharedData.gFail & ex.Message)
+            btnDial.Enabled = True
         End Try
 
     End Sub
