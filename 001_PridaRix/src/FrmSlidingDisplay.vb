@@ -38,7 +38,7 @@ Partial Public Class FrmSlidingDisplay
         End Set
     End Property
     ' Define Windows API functions
-    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As Long) As Long
+    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As IntPtr) As IntPtr
     Private Const HWND_TOPMOST As Integer = -1
     Private Const HWND_NOTOPMOST As Integer = -2
     Private Const SWP_NOMOVE As Integer = &H2
@@ -48,7 +48,7 @@ Partial Public Class FrmSlidingDisplay
     ''' coordinates are ignored.
     ''' </summary>
     Private Const TOPMOST_FLAGS As Integer = SWP_NOMOVE Or SWP_NOSIZE
-    Private Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
+    Private Declare Function SetWindowPos Lib "user32" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
     Private SliderStatus As String  ' used to determine if the slider is opened or closed
     ''' <summary>
     ''' This starts True so that the countdown closes the window only on the first tick that reaches
@@ -195,7 +195,7 @@ Partial Public Class FrmSlidingDisplay
                 Me.TopMost = True
                 ' user32 is there on Windows only; elsewhere TopMost above does the same.
                 If Environment.OSVersion.Platform = PlatformID.Win32NT Then
-                lngNotifyHWND = FindWindow("frmSlidingDisplay", 0)
+                lngNotifyHWND = Me.Handle.ToInt64()
                 MakeTopMost(lngNotifyHWND)
                 End If
                 Me.BringToFront()
@@ -378,7 +378,7 @@ Partial Public Class FrmSlidingDisplay
         Dim intCount As Short
         Try
             ' From positions 1, 4 and 7 the panel moves right; from the others it moves left.
-            If gReportSliderFrom = 1 Or gReportSliderFrom = 4 Or gReportSliderFrom = 7 Then
+            If gReportSliderFrom_UsedToOpen = 1 Or gReportSliderFrom_UsedToOpen = 4 Or gReportSliderFrom_UsedToOpen = 7 Then
                 FirstStep = 1
             Else
                 FirstStep = -1
@@ -412,7 +412,7 @@ Partial Public Class FrmSlidingDisplay
         Dim intCount As Short
         Try
             ' From positions 1, 2 and 3 the panel moves down; from the others it moves up.
-            If gReportSliderFrom = 1 Or gReportSliderFrom = 2 Or gReportSliderFrom = 3 Then
+            If gReportSliderFrom_UsedToOpen = 1 Or gReportSliderFrom_UsedToOpen = 2 Or gReportSliderFrom_UsedToOpen = 3 Then
                 FirstStep = 1
             Else
                 FirstStep = -1
