@@ -94,10 +94,10 @@ Partial NotInheritable Class MainForm2
                 ToggleAnswer() 'toggle answer
                 Return
             Case StringDecoder.Decode(-98457999)
-                ' Same steps as enable, but manual dialing is also turned on.
+                ' Same steps as enable, but manual dialing is also toggled.
                 AppUtilities.CallHandlingDisabled = False
                 AppUtilities.BlockingDisabled = False
-                AppUtilities.ManualDialEnabled = True
+                AppUtilities.ManualDialEnabled = Not AppUtilities.ManualDialEnabled
                 AppUtilities.RunThirdCommand()
                 AppUtilities.AlertPending = False
                 AppUtilities.AnswerPending = False
