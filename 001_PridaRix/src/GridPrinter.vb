@@ -67,7 +67,7 @@ Public NotInheritable Class GridPrinter
             ' Every cell is drawn at the same m_y. The row advances by its tallest cell after the
             ' loop.
             rowSz = Me.drawString(_s(i), fnt, i, colWidths, False, False)
-            rowSz.Width += sz.Width
+            sz.Width += rowSz.Width
             If (rowSz.Height > sz.Height) Then
                 sz.Height = rowSz.Height
             End If
@@ -133,11 +133,11 @@ Public NotInheritable Class GridPrinter
         Dim lastRowAtNextPage As Int32
 
         ' Before the last page, the page ends one row before the next page's first row. On the
-        ' last page it runs to the table's final row.
+        ' last page it runs to the view's final row.
         If currentPage < lastRow Then
             lastRowAtNextPage = Me.FindPageBreakRow(dgr, colHeaderFont, rowFont, tableIndex, currentPage + 1) - 1
         Else
-            lastRowAtNextPage = dt.Rows.Count - 1
+            lastRowAtNextPage = dv.Count - 1
         End If
 
         ' The array is reused for every row. Visible columns are overwritten on each row, and
@@ -190,6 +190,7 @@ Public NotInheritable Class GridPrinter
         Dim tableStyle As System.Windows.Forms.DataGridTableStyle
         Dim s() As String
         Dim firstTime As Boolean
+        Dim rowOnPage As Boolean
         Dim rowSize As System.Drawing.SizeF
         Dim dgc As System.Windows.Forms.DataGridColumnStyle
         Dim columnWidthsPercentage() As Single
@@ -207,20 +208,21 @@ Public NotInheritable Class GridPrinter
 
         Dim currentPage As Int32 = 1
         Dim table As System.Data.DataTable
+        Dim view As System.Data.DataView
 
         If TypeOf dgr.DataSource Is System.Data.DataTable Then
-            Dim view As System.Data.DataView = CType(dgr.DataSource.DefaultView, System.Data.DataView)
+            view = CType(dgr.DataSource.DefaultView, System.Data.DataView)
             table = CType(dgr.DataSource, System.Data.DataTable)
         Else
-            Dim view As System.Data.DataView = CType(dgr.DataSource, System.Data.DataView)
+            view = CType(dgr.DataSource, System.Data.DataView)
             table = view.Table
         End If
 
         firstTime = True
-        Do While rowIndex < table.Rows.Count
-            Dim dataRow As System.Data.DataRow
+        Do While rowIndex < view.Count
+            Dim dataRow As System.Data.DataRowView
 
-            dataRow = table.Rows(rowIndex)
+            dataRow = view.Item(rowIndex)
 
             ' Header height is counted once at the start of every simulated page.
             If firstTime Then
@@ -234,14 +236,16 @@ Public NotInheritable Class GridPrinter
             End If
             ReDim s(0 To rowCount - 1)
 
-            ' The raw cell values are measured here, not the Yes/No or date text that
-            ' PrintGridPage prints.
+            ' The cell text is measured as PrintGridPage prints it, and hidden columns stay
+            ' empty.
             For i As Int32 = 0 To rowCount - 1
                 dgc = tableStyle.GridColumnStyles(i)
-                If IsDBNull(dataRow.Item(dgc.MappingName)) Then
-                    s(i) = String.Empty
-                Else
-                    s(i) = dataRow.Item(dgc.MappingName)
+                If dgc.Width > 0 Then
+                    If IsDBNull(dataRow.Item(dgc.MappingName)) Then
+                        s(i) = String.Empty
+                    Else
+                        s(i) = Me.formatCellText(dgc.HeaderText, dataRow.Item(dgc.MappingName))
+                    End If
                 End If
 
             Next
@@ -249,10 +253,11 @@ Public NotInheritable Class GridPrinter
 
             rowSize = Me.drawStringNoAdvance(s, rowFont, columnWidthsPercentage)
 
-            ' A row that does not fit is not consumed. It is retried at the top of the next page,
-            ' after that page's header height has been added.
-            If y + rowSize.Height > Me.m_graphics.VisibleClipBounds.Height Then
+            ' A row that does not fit below other rows is not consumed. It is retried at the top of
+            ' the next page, after that page's header height has been added.
+            If rowOnPage AndAlso y + rowSize.Height > Me.m_graphics.VisibleClipBounds.Bottom Then
                 firstTime = True
+                rowOnPage = False
                 y = m_graphics.VisibleClipBounds.Top + m_topMargin
                 currentPage += 1
                 If currentPage = page Then
@@ -262,6 +267,7 @@ Public NotInheritable Class GridPrinter
             Else
                 y += rowSize.Height
                 rowIndex += 1
+                rowOnPage = True
             End If
         Loop
         ' Returned when the requested page lies beyond the last page.
@@ -275,6 +281,7 @@ Public NotInheritable Class GridPrinter
         Dim ts As System.Windows.Forms.DataGridTableStyle
         Dim _s() As String
         Dim firstTime As Boolean
+        Dim rowOnPage As Boolean
         Dim sz As System.Drawing.SizeF
         Dim page As Int32 'current page
         Dim dgc As System.Windows.Forms.DataGridColumnStyle
@@ -288,19 +295,20 @@ Public NotInheritable Class GridPrinter
         page = 1
 
         Dim table As System.Data.DataTable
+        Dim view As DataView
 
         If TypeOf dgr.DataSource Is System.Data.DataTable Then
-            Dim view As DataView = CType(dgr.DataSource.DefaultView, DataView)
+            view = CType(dgr.DataSource.DefaultView, DataView)
             table = CType(dgr.DataSource, System.Data.DataTable)
         Else
-            Dim view As DataView = CType(dgr.DataSource, DataView)
+            view = CType(dgr.DataSource, DataView)
             table = view.Table
         End If
         firstTime = True
-        Do While (i < table.Rows.Count)
-            Dim dataRow As System.Data.DataRow
+        Do While (i < view.Count)
+            Dim dataRow As System.Data.DataRowView
 
-            dataRow = table.Rows(i)
+            dataRow = view.Item(i)
 
 
             If firstTime Then
@@ -316,10 +324,12 @@ Public NotInheritable Class GridPrinter
 
             For j As Int32 = 0 To cols - 1
                 dgc = ts.GridColumnStyles(j)
-                If IsDBNull(dataRow.Item(dgc.MappingName)) Then
-                    _s(j) = String.Empty
-                Else
-                    _s(j) = dataRow.Item(dgc.MappingName)
+                If dgc.Width > 0 Then
+                    If IsDBNull(dataRow.Item(dgc.MappingName)) Then
+                        _s(j) = String.Empty
+                    Else
+                        _s(j) = Me.formatCellText(dgc.HeaderText, dataRow.Item(dgc.MappingName))
+                    End If
                 End If
 
             Next
@@ -327,13 +337,15 @@ Public NotInheritable Class GridPrinter
             sz = Me.drawStringNoAdvance(_s, rowFont, percentWidths)
 
             'the value of y does not exceed the printing bounds's Height, then print the row
-            If y + sz.Height > m_graphics.VisibleClipBounds.Height Then
+            If rowOnPage AndAlso y + sz.Height > m_graphics.VisibleClipBounds.Bottom Then
                 firstTime = True
+                rowOnPage = False
                 y = m_graphics.VisibleClipBounds.Top + m_topMargin
                 page += 1
             Else
                 y += sz.Height
                 i += 1
+                rowOnPage = True
             End If
         Loop
         ' An empty table still counts as one page.
@@ -357,6 +369,23 @@ Public NotInheritable Class GridPrinter
         Next i
 
         Return sz
+    End Function
+
+    Private Function formatCellText(ByVal headerText As String, ByVal value As Object) As String
+        ' Same text as the rows printed by PrintGridPage.
+        Select Case headerText
+            Case "Work Date"
+                Return Format(value, AppUtilities.DateFormat)
+            Case "Session Start"
+                Return LCase(Format(value, AppUtilities.DateFormat2))
+            Case "Rebound", "Pinned", "Client Matter", "Docketed", "Completed"
+                If value = "T" Then
+                    Return "Yes"
+                End If
+                Return "No"
+            Case Else
+                Return value
+        End Select
     End Function
 
     Private Function percentOfColumnsWidthInGrid(ByVal gr As DataGrid, ByVal tableIndex As Int32) As Single()
