@@ -70,8 +70,13 @@ Public NotInheritable Class HotKeyCollection
         ' The old binding is released first, so a replacement that uses the same keys does not
         ' collide with it.
         UnregisterBinding(ctl)
-        ctl = DirectCast(newValue, HotKeyBinding)
-        RegisterBinding(ctl)
+        Try
+            RegisterBinding(DirectCast(newValue, HotKeyBinding))
+        Catch
+            ' The replacement could not be registered, so the old binding is registered again.
+            RegisterBinding(ctl)
+            Throw
+        End Try
         MyBase.OnSet(index, oldValue, newValue)
     End Sub ' OnSet
 
