@@ -4,6 +4,7 @@ Partial Public NotInheritable Class ImageEditorForm
     Inherits System.Windows.Forms.Form
 
     Private IsLoading As Boolean
+    Private TrackBarsRestored As Boolean
 
     Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
@@ -83,6 +84,7 @@ Partial Public NotInheritable Class ImageEditorForm
                     GetBrightnessTrackBar().Value = CInt(PridaRix.modUserPreferences.GetPreference(StringDecoder.Decode(-98529626), GetBrightnessTrackBar().Value))
                     GetContrastTrackBar().Value = CInt(PridaRix.modUserPreferences.GetPreference(StringDecoder.Decode(-98529953), GetContrastTrackBar().Value))
                     GetSharpnessTrackBar().Value = CInt(PridaRix.modUserPreferences.GetPreference(StringDecoder.Decode(-98529974), GetSharpnessTrackBar().Value))
+                    TrackBarsRestored = True
                     ' Brightness and contrast are each pushed to two engine objects, and sharpness
                     ' to one. The trackbars must be restored first so the engine receives the
                     ' saved values.
@@ -168,9 +170,11 @@ Partial Public NotInheritable Class ImageEditorForm
             End If
             ' The third argument is True for all three values, and SavePreferences then writes
             ' them out together.
-            PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529626), GetBrightnessTrackBar().Value, True)
-            PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529953), GetContrastTrackBar().Value, True)
-            PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529974), GetSharpnessTrackBar().Value, True)
+            If TrackBarsRestored Then
+                PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529626), GetBrightnessTrackBar().Value, True)
+                PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529953), GetContrastTrackBar().Value, True)
+                PridaRix.modUserPreferences.SetPreference(StringDecoder.Decode(-98529974), GetSharpnessTrackBar().Value, True)
+            End If
             PridaRix.modUserPreferences.SavePreferences(String.Empty)
             GetResetButton().Text = StringDecoder.Decode(-98530809)
             GetToggleButton().Text = StringDecoder.Decode(-98530809)
