@@ -380,6 +380,7 @@ Partial Public NotInheritable Class ImageEditorForm
                 ' ShowDialog blocks until the stamp dialog closes, so the temporary file is
                 ' deleted only after the stamping is done.
                 AppUtilities.AutomationFactory.PageStampWindow.ShowDialog()
+                AppUtilities.AutomationFactory.PageStampWindow.Dispose()
                 AppUtilities.AutomationFactory.PageStampWindow = Nothing
 
                 ' Clean up temp fax file 
