@@ -76,6 +76,7 @@ Friend Module UdpModule
 		Private Shared broadcastPort As Integer
 		Private Shared broadcastThread As Threading.Thread
 		Private Shared broadcastClient As Net.Sockets.UdpClient
+		Private Shared broadcastListener As Net.Sockets.Socket
 		Private Shared sendClient As Net.Sockets.UdpClient = New Net.Sockets.UdpClient()
 		Private Shared sendLock As Object = New Object()
 		Private Shared broadcastSendClient As Net.Sockets.UdpClient = New Net.Sockets.UdpClient()
@@ -201,7 +202,14 @@ Friend Module UdpModule
 			Dim localEndPoint As Net.IPEndPoint = New Net.IPEndPoint(Net.IPAddress.Any, broadcastPort)
 			Dim listener As New Net.Sockets.Socket(localEndPoint.Address.AddressFamily, Net.Sockets.SocketType.Dgram, Net.Sockets.ProtocolType.Udp)
 			Dim message, sender As String, remoteEndPoint As Net.EndPoint = New Net.IPEndPoint(Net.IPAddress.Any, 0)
-			listener.Bind(localEndPoint)
+			Try
+				listener.Bind(localEndPoint)
+			Catch ex As Exception
+				AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
+				listener.Close()
+				Return
+			End Try
+			broadcastListener = listener
 			While True
 
 				Try
@@ -232,7 +240,7 @@ Friend Module UdpModule
 				Dim message As String = AppUtilities.StoredVersion.Trim() & "¬ejct"
 				SendBroadcast(host, port, message)
 				Threading.Thread.Sleep(100)
-				broadcastClient.Close()
+				If broadcastListener IsNot Nothing Then broadcastListener.Close()
 				broadcastThread.Abort()
 				Threading.Thread.Sleep(300)
 			Catch ex As Exception
