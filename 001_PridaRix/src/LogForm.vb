@@ -153,7 +153,7 @@ Public NotInheritable Class LogForm
     Try
       LogTextBox.Text = AppUtilities.LogBuffer.ToString
       LogTextBox.SelectionLength = 0
-      LogTextBox.SelectionStart = CInt(AppUtilities.AutomationFactory.MainForm.MainTabs.Text.Length)
+      LogTextBox.SelectionStart = LogTextBox.TextLength
       LogTextBox.ScrollToCaret()
       LogTextBox.Refresh()
       Application.DoEvents()
