@@ -25,7 +25,7 @@ Public NotInheritable Class LoginForm
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         Try
-            If AppUtilities.KeepOnlyChars(Me.txtName.Text, "0123456789").Length < 4 Then
+            If AppUtilities.KeepOnlyChars(Me.txtNumber.Text, "0123456789").Length < 4 Then
                 MsgBox("You must enter a valid phone number to proceed.", MsgBoxStyle.Information, "Error " & -2147467260)
                 Me.DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
