@@ -36,6 +36,7 @@ Partial Public NotInheritable Class MainForm
                 End If
             End If
         Catch ex As Exception
+            Me.Enabled = True
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " - " & ex.Message, True, False)
         End Try
     End Sub
@@ -75,6 +76,7 @@ Partial Public NotInheritable Class MainForm
             Next iCount
             GetContentGroup().Enabled = True
         Catch ex As Exception
+            GetContentGroup().Enabled = True
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " - " & ex.Message, True, False)
         End Try
         ' Returns False when nothing matches or when the search throws.
@@ -457,8 +459,8 @@ Partial Public NotInheritable Class MainForm
                             .InitialDirectory = AppUtilities.BackupNamePrefix
                             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                                 AppUtilities.BackupNamePrefix = AppUtilities.GetFolderPath(.FileName)
-                                If AppUtilities.WaitForFileAccess(sLogCopyPath, 500, 100) Then
-                                    File.Delete(sLogCopyPath)
+                                If AppUtilities.WaitForFileAccess(.FileName, 500, 100) Then
+                                    File.Delete(.FileName)
                                 End If
                                 Cursor.Current = Cursors.WaitCursor
                                 sLogCopyPath = .FileName
