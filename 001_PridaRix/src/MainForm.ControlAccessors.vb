@@ -357,6 +357,7 @@ Partial Public NotInheritable Class MainForm
                 imageWidth = CInt(3 * ratio * imageWidth)
 
                 Dim thumbnail As Image = picture.GetThumbnailImage(imageWidth, imageHeight, Nothing, IntPtr.Zero)
+                picture.Dispose()
                 GetPreviewPicture().SizeMode = PictureBoxSizeMode.CenterImage
                 GetPreviewPicture().BackColor = GetBackgroundControl().BackColor
                 GetPreviewPicture().Image = thumbnail
