@@ -367,8 +367,8 @@ Partial Public NotInheritable Class MainForm2
   ''' <summary>
   ''' Guards against re-entry: the DoEvents loop below can raise line events that call this method
   ''' again, and those nested calls do nothing while _initialized is True. The flag is a Static
-  ''' local, so it is kept per form instance. It is cleared only after Synchronize returns, so if
-  ''' DeleteLegacyFiles or Synchronize throws, every later call does nothing.
+  ''' local, so it is kept per form instance. It is cleared after the cleanup steps, whether or not
+  ''' DeleteLegacyFiles or Synchronize throws.
   ''' </summary>
   Public Sub RunOnceInitialization()
     Static _initialized As Boolean = False
@@ -418,9 +418,10 @@ Partial Public NotInheritable Class MainForm2
       Try
         AppUtilities.DeleteLegacyFiles()
         AppUtilities.ClientSession.Synchronize()
-        _initialized = False
       Catch ex As Exception
         AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98447194) & ex.Message, True, False)
+      Finally
+        _initialized = False
       End Try
     End If
   End Sub
