@@ -65,7 +65,7 @@ Partial Public NotInheritable Class MainForm2
                 AutoBackupTimer.Stop()
                 AppUtilities.AutoBackupMinuteCount = 0
             End If
-            AutoBackupTimer.Enabled = True
+            AutoBackupTimer.Enabled = (AppUtilities.AutoBackupMinutes > 0)
         Catch ex As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " method error: " & ex.Message, True, False)
         End Try
@@ -91,8 +91,12 @@ Partial Public NotInheritable Class MainForm2
                 End If
                 AppUtilities.AutoBackupRunning = True
                 AppUtilities.SaveRequested = True
-                ConfigGuard.RunAutoBackup()
-                AppUtilities.AutoBackupRunning = False
+                Try
+                    ConfigGuard.RunAutoBackup()
+                Finally
+                    AppUtilities.AutoBackupRunning = False
+                    AppUtilities.AutoBackupMinuteCount = 0
+                End Try
                 AppUtilities.ClientSession.NotifyBackupComplete()
                 ' Restarting from zero gives a full AutoBackupMinutes period before the next
                 ' backup.
@@ -116,6 +120,7 @@ Partial Public NotInheritable Class MainForm2
         Static _dailyChecksRunning As Boolean = False
         If _dailyChecksRunning = True Then Exit Sub
         _dailyChecksRunning = True
+        Dim tasksSkipped As Boolean = False
         Try
             AppUtilities.WriteLog("Update is now.", True, False)
             ' Runs once per calendar day and persists the date, so a restart on the same day does
@@ -128,7 +133,8 @@ Partial Public NotInheritable Class MainForm2
                 AppUtilities.BackupDue = True
             End If
             DailyChecksTimer.Interval = 3 * 60000
-            If CanRunTask("Update") = False Then
+            tasksSkipped = CanRunTask("Update")
+            If tasksSkipped = False Then
                 Try
                     If AppUtilities.ScheduledBackupEnabled = True Then
                         If AppUtilities.BackupDue = True Then
@@ -285,9 +291,10 @@ Partial Public NotInheritable Class MainForm2
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " method error: " & ex.Message, True, False)
         End Try
         AppUtilities.PendingTaskText = String.Empty
-        ' Schedules the next run five minutes after the coming midnight, so the date check at the
-        ' top sees the new day. At 22:00 that is 2 h + 5 min, or 7,500,000 ms, firing at 00:05.
-        DailyChecksTimer.Interval = GetMillisecondsUntilMidnight() + 5 * 60000
+        ' Unless the tasks were skipped, schedules the next run five minutes after the coming
+        ' midnight, so the date check at the top sees the new day. At 22:00 that is 2 h + 5 min,
+        ' or 7,500,000 ms, firing at 00:05.
+        If tasksSkipped = False Then DailyChecksTimer.Interval = GetMillisecondsUntilMidnight() + 5 * 60000
         AppUtilities.WriteLog("Interval timer will be " & Format(Now().AddMilliseconds(DailyChecksTimer.Interval), AppUtilities.DateFormat) & " (or " & Format(Now().AddMilliseconds(DailyChecksTimer.Interval), AppUtilities.DateFormat2), True, False)
         _dailyChecksRunning = False
     End Sub
@@ -419,7 +426,7 @@ Partial Public NotInheritable Class MainForm2
             End If
             If AppUtilities.PrimaryFlashScrollLock = True Then
                 keyOn = (GetKeyState(145) <> 0)
-                If ScrollLockOn = keyOn Then
+                If ScrollLockOn <> keyOn Then
                     PressKey(145)
                 End If
             End If
@@ -440,7 +447,7 @@ Partial Public NotInheritable Class MainForm2
             End If
             If AppUtilities.SecondaryFlashScrollLock = True Then
                 keyOn = (GetKeyState(145) <> 0)
-                If ScrollLockOn = keyOn Then
+                If ScrollLockOn <> keyOn Then
                     PressKey(145)
                 End If
             End If
