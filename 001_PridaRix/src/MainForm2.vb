@@ -300,6 +300,8 @@ Partial Public NotInheritable Class MainForm2
                                 MsgBox(StringDecoder.Decode(-98559290), MsgBoxStyle.Information, StringDecoder.Decode(-98559257))
                                 DialogResult = DialogResult.None
                             Catch ex As Exception
+                                AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
+                                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                             End Try
                         Case StringDecoder.Decode(-98517776)
                             ' The loop is left even though the database may still be inaccessible.
@@ -309,6 +311,8 @@ Partial Public NotInheritable Class MainForm2
                     End Select
                 Catch ex As Exception
                     Beep()
+                    AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
             Loop
 
@@ -329,6 +333,7 @@ Partial Public NotInheritable Class MainForm2
                 BackupFile(StringDecoder.Decode(-98559500))
                 BackupFile(StringDecoder.Decode(-98559514))
             Catch ex As Exception
+                AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
             End Try
 
             AppUtilities.AutomationFactory.LogWindow = New LogForm()
