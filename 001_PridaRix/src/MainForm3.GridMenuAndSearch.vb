@@ -8,8 +8,8 @@ Partial Public NotInheritable Class MainForm3
 #Region "Form Events"
 
     Private Sub OpenSelectedRow()
+        Dim previousBusy As Boolean = AppUtilities.IsBusy
         Try
-            Dim previousBusy As Boolean = AppUtilities.IsBusy
             AppUtilities.IsBusy = True
             AppUtilities.StatusText2 = StringDecoder.Decode(-98535125)
             ' Column 5 is the value used as the number filter and column 3 as the name filter;
@@ -20,6 +20,7 @@ Partial Public NotInheritable Class MainForm3
             AppUtilities.IsBusy = previousBusy
             Return
         Catch ex As Exception
+            AppUtilities.IsBusy = previousBusy
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
             Return
         End Try
@@ -29,6 +30,7 @@ Partial Public NotInheritable Class MainForm3
         AppUtilities.ColorDialogTitle = StringDecoder.Decode(-98555572)
         AppUtilities.AutomationFactory.ColorOptionsDialog = New ColorOptionsForm()
         AppUtilities.AutomationFactory.ColorOptionsDialog.ShowDialog()
+        AppUtilities.AutomationFactory.ColorOptionsDialog.Dispose()
         ' ShowDialog blocks until the dialog closes, so the shared reference is only set while the
         ' dialog is open.
         AppUtilities.AutomationFactory.ColorOptionsDialog = Nothing
@@ -89,7 +91,8 @@ Partial Public NotInheritable Class MainForm3
             RefreshMain()
             Return
         Catch ex As Exception
-            ' Any failure is dropped silently, and RefreshMain is skipped when one occurs.
+            ' Any failure is logged, and RefreshMain is skipped when one occurs.
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
             Return
         End Try
     End Sub
@@ -129,7 +132,7 @@ Partial Public NotInheritable Class MainForm3
             ShowPlaceholder()
             Return
         Catch ex As Exception
-
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
     End Sub
 
@@ -385,12 +388,12 @@ getout:
             End If
 
             ' The grid reloads only if a rename or an expiry reset was saved. An exception skips
-            ' the reload, and no message is shown.
+            ' the reload and is logged.
             If RecordSaved Then
                 LoadDataGridView()
             End If
         Catch ex As Exception
-
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
 
     End Sub
