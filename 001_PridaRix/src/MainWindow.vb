@@ -4,7 +4,6 @@ Public NotInheritable Class MainWindow
     ''' Each delegate is built once and reused for every BeginInvoke on this form.
     ''' </summary>
     Private applyActionModeInvoker As MethodInvoker = New MethodInvoker(AddressOf ApplyActionMode)
-    Private applyCommandInvoker As MethodInvoker = New MethodInvoker(AddressOf ApplyCommand)
     Private _command As String
     Private _commandValue As Boolean
     Private updateTrayTextInvoker As MethodInvoker = New MethodInvoker(AddressOf UpdateTrayText)
@@ -126,14 +125,15 @@ Public NotInheritable Class MainWindow
     End Sub
 
     ''' <summary>
-    ''' The command and value go into shared fields, and ApplyCommand reads them when it runs on the
-    ''' UI thread, not when it is queued. A second call before then replaces both, and both queued
-    ''' runs apply the later pair.
+    ''' The command and value are captured when queued and stored into the fields on the UI thread
+    ''' just before ApplyCommand runs, so each queued run applies its own pair.
     ''' </summary>
     Public Sub QueueCommand(ByVal command As String, ByVal value As Boolean)
-        _command = command
-        _commandValue = value
-        Me.BeginInvoke(applyCommandInvoker)
+        Me.BeginInvoke(New MethodInvoker(Sub()
+                                             _command = command
+                                             _commandValue = value
+                                             ApplyCommand()
+                                         End Sub))
     End Sub
 
     Private Sub ApplyCommand()
@@ -496,9 +496,10 @@ Public NotInheritable Class MainWindow
 
     Private Sub HelpUpdatesItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpUpdatesItem.Click
         Try
-            ' Any exception from the reload is discarded here without logging.
+            ' Any exception from the reload is logged here and not rethrown.
             ConfigModule.ConfigReader.Reload(True)
         Catch ex As Exception
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try
     End Sub
 
