@@ -43,7 +43,7 @@ Module ModSendEmail
                 ' These CDO fields are set only when the server requires sign-in; the value 1
                 ' selects basic authentication.
                 Mailmsg.Fields("http://schemas.microsoft.com/cdo/configuration/smtpauthenticate") = 1 '// basic authentication 
-                Mailmsg.Fields("http://schemas.microsoft.com/cdo/configuration/sendusername") = EmailFrom '//set your username here 
+                Mailmsg.Fields("http://schemas.microsoft.com/cdo/configuration/sendusername") = EmailUserID '//set your username here 
                 Mailmsg.Fields("http://schemas.microsoft.com/cdo/configuration/sendpassword") = EmailPassword '//set your password here 
             End If
 
