@@ -54,7 +54,8 @@ Public NotInheritable Class OptionsDialog2
                 AppUtilities.AutomationFactory.Instance.WaveOut.Volume = Int(32000 * (AppUtilities.gPlayTickVolume / 100))
                 AppUtilities.AutomationFactory.Instance.ClickTimer.Enabled = AppUtilities.gPlayClick
             End If
-        Catch
+        Catch ex As Exception
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
         End Try
         Me.Close()
     End Sub
