@@ -304,6 +304,7 @@ Public NotInheritable Class PageStampForm
         gnPageNo = PageSelect
         AutomationFactory.ScanRequestForm = New ScanRequest
         AutomationFactory.ScanRequestForm.ShowDialog()
+        AutomationFactory.ScanRequestForm.Dispose()
         AutomationFactory.ScanRequestForm = Nothing
     End Sub
 
@@ -325,6 +326,7 @@ Public NotInheritable Class PageStampForm
 
             FontViewerResult = String.Empty
             AutomationFactory.FontViewer.ShowDialog()
+            AutomationFactory.FontViewer.Dispose()
             ' The font viewer returns its choice through StatusText, which is cleared after
             ' reading so a later call starts empty.
             FileNameTextBox.Text = StatusText
@@ -359,6 +361,8 @@ Public NotInheritable Class PageStampForm
 
             If ScanCancelled Then
                 MsgBox("The scanner is not available.", MsgBoxStyle.OkOnly)
+                Me.Enabled = True
+                ApplyOverride(overrideState)
                 Exit Sub
             End If
 
@@ -410,6 +414,7 @@ Public NotInheritable Class PageStampForm
 
         Catch ex As Exception
             WriteLog(ErrorPrefix & ex.TargetSite.Name & " exception error: " & ex.Message, True, False)
+            Me.Enabled = True
         End Try
 
         ' Placed after the Try so the override read at the start is put back after a normal finish
