@@ -196,8 +196,11 @@ Public NotInheritable Class PreferencesForm
             If ConfigGuard.ItemCount = 0 Then
                 Dim bSavedQuiet As Boolean = QuietMode
                 QuietMode = True
-                ConfigGuard.LoadItems()
-                QuietMode = bSavedQuiet
+                Try
+                    ConfigGuard.LoadItems()
+                Finally
+                    QuietMode = bSavedQuiet
+                End Try
             End If
             FillItemList()
             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -233,8 +236,11 @@ Public NotInheritable Class PreferencesForm
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             Dim bSavedQuiet As Boolean = QuietMode
             QuietMode = True
-            ConfigGuard.LoadItems()
-            QuietMode = bSavedQuiet
+            Try
+                ConfigGuard.LoadItems()
+            Finally
+                QuietMode = bSavedQuiet
+            End Try
             FillItemList()
             System.Windows.Forms.Cursor.Current = Cursors.Default
             WriteLog("", True, False)
@@ -255,7 +261,7 @@ Public NotInheritable Class PreferencesForm
         Dim i As Short
         Dim iLast As Short
         Try
-            iLast = CShort(ItemList.Items.Count)
+            iLast = CShort(ItemList.Items.Count - 1)
             For i = 0 To iLast
                 ItemList.SetItemChecked(i, bChecked)
             Next
@@ -473,7 +479,7 @@ Public NotInheritable Class PreferencesForm
     ''' ViewRadioTwo's CheckedChanged fires when it is left as well as entered, so any move to or
     ''' from it refreshes ViewSelection.
     ''' </summary>
-    Private Sub ViewRadio_Changed(sender As Object, e As EventArgs) Handles ViewRadioOne.TextChanged, ViewRadioTwo.Click, ViewRadioTwo.CheckedChanged
+    Private Sub ViewRadio_Changed(sender As Object, e As EventArgs) Handles ViewRadioOne.CheckedChanged, ViewRadioTwo.Click, ViewRadioTwo.CheckedChanged
         If Not IsLoading Then
             ViewSelection = GetViewSelection()
         End If
