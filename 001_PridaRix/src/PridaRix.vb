@@ -156,7 +156,9 @@ Friend Module WindowLayout
             If Not AppUtilities.AutomationFactory.SearchDialogForm Is Nothing AndAlso Not AppUtilities.AutomationFactory.SearchDialogForm.IsDisposed Then
                 AppUtilities.AutomationFactory.SearchDialogForm.Location = Poss
             End If
-            CallByName(AppUtilities.AutomationFactory.hwg, StringDecoder.qj(-98386486), CallType.Let, Poss)
+            If Not AppUtilities.AutomationFactory.hwg Is Nothing Then
+                CallByName(AppUtilities.AutomationFactory.hwg, StringDecoder.qj(-98386486), CallType.Let, Poss)
+            End If
             If Not AppUtilities.AutomationFactory.hvw Is Nothing AndAlso Not AppUtilities.AutomationFactory.hvw.IsDisposed Then
                 AppUtilities.AutomationFactory.hvw.Location = Poss
             End If
@@ -329,10 +331,12 @@ Friend NotInheritable Class PasswordKeyDeriver
             End Try
         End If
 
-        ' Once the flag is set, every call builds a new ManagedDeriveBytes from the stored
-        ' password, salt and iteration count instead of reusing the previous one.
+        ' Once the flag is set, a ManagedDeriveBytes is built from the stored password, salt and
+        ' iteration count if this instance does not hold one yet, and is reused after that.
         If value Is Nothing Then
-            wrapped = New ManagedDeriveBytes(_password, _salt, _iterations)
+            If Not TypeOf wrapped Is ManagedDeriveBytes Then
+                wrapped = New ManagedDeriveBytes(_password, _salt, _iterations)
+            End If
             value = wrapped.GetBytes(byteCount)
         End If
 
