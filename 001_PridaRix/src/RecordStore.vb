@@ -280,52 +280,54 @@ Friend Module RecordStore
 				Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
 				Dim sql As String = "INSERT INTO IBM (Id, al_l, cs_p, cs_s, co_p, cs_b, cs_bt, co_e, co_s, cs_s_d, co_r, cs_r) VALUES (@id, @al_l, @cs_p, @cs_s, @co_p, @cs_b, @cs_bt, @co_e, @co_s, @cs_s_d, @co_r, @cs_r)"
 
-				Dim connection As New OleDb.OleDbConnection(connectionString)
-				connection.Open()
-				Dim command As New OleDb.OleDbCommand(sql, connection)
-				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-				command.Parameters.Add("@al_l", OleDb.OleDbType.BSTR).Value = category
-				command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
-				command.Parameters.Add("@cs_s", OleDb.OleDbType.BSTR).Value = formattedPhone
-				command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
-				command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = flagged
-				command.Parameters.Add("@cs_bt", OleDb.OleDbType.BSTR).Value = flagText
-				command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = doNotCall
-				command.Parameters.Add("@co_s", OleDb.OleDbType.BSTR).Value = notes
-				command.Parameters.Add("@cs_s_d", OleDb.OleDbType.BSTR).Value = details
-				command.Parameters.Add("@co_r", OleDb.OleDbType.BSTR).Value = reminder
-				command.Parameters.Add("@cs_r", OleDb.OleDbType.BSTR).Value = source
-				command.ExecuteNonQuery()
-				connection.Close()
-				command.Dispose()
+				Using connection As New OleDb.OleDbConnection(connectionString)
+					connection.Open()
+					Dim command As New OleDb.OleDbCommand(sql, connection)
+					command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+					command.Parameters.Add("@al_l", OleDb.OleDbType.BSTR).Value = category
+					command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
+					command.Parameters.Add("@cs_s", OleDb.OleDbType.BSTR).Value = formattedPhone
+					command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
+					command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = flagged
+					command.Parameters.Add("@cs_bt", OleDb.OleDbType.BSTR).Value = flagText
+					command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = doNotCall
+					command.Parameters.Add("@co_s", OleDb.OleDbType.BSTR).Value = notes
+					command.Parameters.Add("@cs_s_d", OleDb.OleDbType.BSTR).Value = details
+					command.Parameters.Add("@co_r", OleDb.OleDbType.BSTR).Value = reminder
+					command.Parameters.Add("@cs_r", OleDb.OleDbType.BSTR).Value = source
+					command.ExecuteNonQuery()
+					connection.Close()
+					command.Dispose()
+				End Using
 			Else
 				Dim memoryStream As New IO.MemoryStream
 				picture.Save(memoryStream, Drawing.Imaging.ImageFormat.Png)
-				Dim imageBytes As Byte() = memoryStream.GetBuffer()
+				Dim imageBytes As Byte() = memoryStream.ToArray()
 				memoryStream.Close()
 
 				Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
 				Dim sql As String = "INSERT INTO IBM (Id, al_l, cs_p, cs_s, co_p, fot, cs_b, cs_bt, co_e, co_s, cs_s_d, co_r, cs_r) VALUES (@id, @al_l, @cs_p, @cs_s, @co_p, @fot, @cs_b, @cs_bt, @co_e, @co_s, @cs_s_d, @co_r, @cs_r)"
 
-				Dim connection As New OleDb.OleDbConnection(connectionString)
-				connection.Open()
-				Dim command As New OleDb.OleDbCommand(sql, connection)
-				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-				command.Parameters.Add("@al_l", OleDb.OleDbType.BSTR).Value = category
-				command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
-				command.Parameters.Add("@cs_s", OleDb.OleDbType.BSTR).Value = formattedPhone
-				command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
-				command.Parameters.Add(New OleDb.OleDbParameter("@fot", OleDb.OleDbType.Binary)).Value = imageBytes
-				command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = flagged
-				command.Parameters.Add("@cs_bt", OleDb.OleDbType.BSTR).Value = flagText
-				command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = doNotCall
-				command.Parameters.Add("@co_s", OleDb.OleDbType.BSTR).Value = notes
-				command.Parameters.Add("@cs_s_d", OleDb.OleDbType.BSTR).Value = details
-				command.Parameters.Add("@co_r", OleDb.OleDbType.BSTR).Value = reminder
-				command.Parameters.Add("@cs_r", OleDb.OleDbType.BSTR).Value = source
-				command.ExecuteNonQuery()
-				connection.Close()
-				command.Dispose()
+				Using connection As New OleDb.OleDbConnection(connectionString)
+					connection.Open()
+					Dim command As New OleDb.OleDbCommand(sql, connection)
+					command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+					command.Parameters.Add("@al_l", OleDb.OleDbType.BSTR).Value = category
+					command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
+					command.Parameters.Add("@cs_s", OleDb.OleDbType.BSTR).Value = formattedPhone
+					command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
+					command.Parameters.Add(New OleDb.OleDbParameter("@fot", OleDb.OleDbType.Binary)).Value = imageBytes
+					command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = flagged
+					command.Parameters.Add("@cs_bt", OleDb.OleDbType.BSTR).Value = flagText
+					command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = doNotCall
+					command.Parameters.Add("@co_s", OleDb.OleDbType.BSTR).Value = notes
+					command.Parameters.Add("@cs_s_d", OleDb.OleDbType.BSTR).Value = details
+					command.Parameters.Add("@co_r", OleDb.OleDbType.BSTR).Value = reminder
+					command.Parameters.Add("@cs_r", OleDb.OleDbType.BSTR).Value = source
+					command.ExecuteNonQuery()
+					connection.Close()
+					command.Dispose()
+				End Using
 			End If
 
 			If logDetails = True Then
@@ -365,11 +367,12 @@ Friend Module RecordStore
 
 		Dim memoryStream As New IO.MemoryStream
 
+		Dim connection As OleDb.OleDbConnection = Nothing
+
 		Try
 			Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
 
 			Dim sql As String = Nothing
-			Dim connection As OleDb.OleDbConnection = Nothing
 			Dim command As OleDb.OleDbCommand = Nothing
 
 			' With no picture, fot is left out of the SET list, so the stored photo is kept
@@ -410,7 +413,7 @@ Friend Module RecordStore
 				command.Dispose()
 			Else
 				picture.Save(memoryStream, Drawing.Imaging.ImageFormat.Png)
-				Dim imageBytes As Byte() = memoryStream.GetBuffer()
+				Dim imageBytes As Byte() = memoryStream.ToArray()
 				memoryStream.Close()
 
 				sql = "UPDATE ibm SET " & _
@@ -459,6 +462,8 @@ Friend Module RecordStore
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
 		Catch ex As Exception
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & vbTab & ex.Message, True, False)
+		Finally
+			If connection Is Nothing = False Then connection.Close()
 		End Try
 
 	End Sub
@@ -478,19 +483,20 @@ Friend Module RecordStore
 			If picture Is Nothing Then
 			Else
 				picture.Save(memoryStream, Drawing.Imaging.ImageFormat.Png)
-				Dim imageBytes As Byte() = memoryStream.GetBuffer()
+				Dim imageBytes As Byte() = memoryStream.ToArray()
 				memoryStream.Close()
 
 				Dim sql As String = "UPDATE ibm SET fot = @fot WHERE Id = @id"
 
-				Dim connection As New OleDb.OleDbConnection(connectionString)
-				connection.Open()
-				Dim command As New OleDb.OleDbCommand(sql, connection)
-				command.Parameters.Add(New OleDb.OleDbParameter("@fot", OleDb.OleDbType.Binary)).Value = imageBytes
-				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-				command.ExecuteNonQuery()
-				connection.Close()
-				command.Dispose()
+				Using connection As New OleDb.OleDbConnection(connectionString)
+					connection.Open()
+					Dim command As New OleDb.OleDbCommand(sql, connection)
+					command.Parameters.Add(New OleDb.OleDbParameter("@fot", OleDb.OleDbType.Binary)).Value = imageBytes
+					command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+					command.ExecuteNonQuery()
+					connection.Close()
+					command.Dispose()
+				End Using
 			End If
 
 		Catch oleDbException As OleDb.OleDbException
@@ -512,14 +518,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET al_f = @al_f WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@al_f", OleDb.OleDbType.BSTR).Value = caption
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@al_f", OleDb.OleDbType.BSTR).Value = caption
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -541,14 +548,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET cs_p = @cs_p WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@cs_p", OleDb.OleDbType.BSTR).Value = description
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -570,14 +578,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET cs_n = @cs_n WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@cs_n", OleDb.OleDbType.BSTR).Value = note
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@cs_n", OleDb.OleDbType.BSTR).Value = note
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -599,14 +608,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET cs_b = @cs_b WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = enabled
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@cs_b", OleDb.OleDbType.Boolean).Value = enabled
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -627,14 +637,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET co_e = @co_e WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = visible
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@co_e", OleDb.OleDbType.Boolean).Value = visible
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -654,14 +665,15 @@ Friend Module RecordStore
 
 			Dim sql As String = "UPDATE ibm SET co_p = @co_p WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.Parameters.Add("@co_p", OleDb.OleDbType.BSTR).Value = title
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = id
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
@@ -689,18 +701,19 @@ Friend Module RecordStore
 			End If
 
 			Dim command As OleDb.OleDbCommand
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			command = New OleDb.OleDbCommand(sql, connection)
-			' @val is added only when the SQL contains it. OleDb matches parameters by position,
-			' so an extra one would shift @key.
-			If value.Length > 0 Then
-				command.Parameters.Add("@val", OleDb.OleDbType.BSTR).Value = value
-			End If
-			command.Parameters.Add("@key", OleDb.OleDbType.BSTR).Value = key
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				command = New OleDb.OleDbCommand(sql, connection)
+				' @val is added only when the SQL contains it. OleDb matches parameters by position,
+				' so an extra one would shift @key.
+				If value.Length > 0 Then
+					command.Parameters.Add("@val", OleDb.OleDbType.BSTR).Value = value
+				End If
+				command.Parameters.Add("@key", OleDb.OleDbType.BSTR).Value = key
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
 		Catch ex As Exception
@@ -723,15 +736,16 @@ Friend Module RecordStore
 			Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
 			Dim sql As String = "DELETE FROM ibm WHERE Id = @id"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			' Nothing becomes an empty string for the query only. DeleteKey below receives the
-			' original id.
-			command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = If(id, String.Empty)
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				' Nothing becomes an empty string for the query only. DeleteKey below receives the
+				' original id.
+				command.Parameters.Add("@id", OleDb.OleDbType.BSTR).Value = If(id, String.Empty)
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 
 			' This runs only after the DELETE succeeded. If it throws, the result is False even
 			' though the row is already gone.
@@ -871,12 +885,13 @@ Friend Module RecordStore
 			' [IBM_ab], and Nothing drops [IBM_].
 			Dim sql As String = "DROP TABLE [IBM_" & If(tableSuffix, String.Empty).Replace("]", String.Empty) & "]"
 
-			Dim connection As New OleDb.OleDbConnection(connectionString)
-			connection.Open()
-			Dim command As New OleDb.OleDbCommand(sql, connection)
-			command.ExecuteNonQuery()
-			connection.Close()
-			command.Dispose()
+			Using connection As New OleDb.OleDbConnection(connectionString)
+				connection.Open()
+				Dim command As New OleDb.OleDbCommand(sql, connection)
+				command.ExecuteNonQuery()
+				connection.Close()
+				command.Dispose()
+			End Using
 		Catch oleDbException As OleDb.OleDbException
 			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & oleDbException.TargetSite.Name & vbTab & oleDbException.Message, True, False)
 		Catch ex As Exception
@@ -923,7 +938,7 @@ Friend Module RecordStore
 
 				Try
 					' A bad row, such as a NULL in a column read with GetString, ends the loop
-					' silently. Rows already written stay in the file.
+					' and is logged. Rows already written stay in the file.
 					While reader.Read()
 						record.Name = reader.GetString(0)
 						record.Category = reader.GetString(1)
@@ -955,18 +970,20 @@ Friend Module RecordStore
 						End If
 						fileWriter.WriteLine(quote & record.Name & delimiter & record.Category & delimiter & record.Phone & delimiter & record.FormattedPhone & delimiter & record.Email & delimiter & record.Title & delimiter & record.Note & delimiter & record.Flagged.ToString() & delimiter & record.DoNotCall & delimiter & record.Reminder & delimiter & record.Details & quote)
 					End While
-				Catch
+				Catch ex As Exception
+					AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & vbTab & ex.Message, True, False)
 				End Try
-
-				' Close flushes the buffered rows to disk. It runs only when no exception escaped
-				' the inner loop's handler.
-				fileWriter.Close()
-			Catch
+			Catch ex As Exception
+				AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & vbTab & ex.Message, True, False)
 			Finally
 				If reader Is Nothing = False Then reader.Close()
 				If connection.State = ConnectionState.Open Then connection.Close()
+				' Close flushes the buffered rows to disk and releases the file, whether or not
+				' the export succeeded.
+				fileWriter.Close()
 			End Try
-		Catch
+		Catch ex As Exception
+			AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & vbTab & ex.Message, True, False)
 		End Try
 	End Sub
 
