@@ -74,7 +74,7 @@ Partial Class WelcomeDialog
         '
         'frmCalendarSetup
         '
-        Me.AcceptButton = Me.btnCancel
+        Me.AcceptButton = Me.btnYes
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.AutoSize = True

@@ -32,8 +32,7 @@ Public NotInheritable Class WelcomeDialog
     End Sub
 
     ''' <summary>
-    ''' This form's AcceptButton and CancelButton are both btnCancel, so Enter and Escape also land
-    ''' here and clear showCalendar.
+    ''' This form's CancelButton is btnCancel, so Escape also lands here and clears showCalendar.
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         AppUtilities.showCalendar = False
