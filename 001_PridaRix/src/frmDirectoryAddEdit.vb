@@ -91,7 +91,7 @@ Public Class frmDirectoryAddEdit
                 ' time.
                 gLastPlaceLookedForPicture = FindPath(File)
                 SetPreference("Picture.Directory", gLastPlaceLookedForPicture, True)
-                Dim bm As New Bitmap(File) 'get the file 
+                Using bm As New Bitmap(File) 'get the file 
                 Percent = bm.Height
                 If bm.Height > bm.Width Then
                     ' Scale so the longer side becomes 100 pixels to fit the 100x100 picture box.
@@ -104,6 +104,7 @@ Public Class frmDirectoryAddEdit
                 Percent = CInt(HeightRatio * Percent)
                 WidthRatio = CInt(HeightRatio * bm.Width)
                 NewImage = bm.GetThumbnailImage(CInt(WidthRatio), Percent, Nothing, IntPtr.Zero)
+                End Using
                 PictureBoxAE.SizeMode = PictureBoxSizeMode.CenterImage
                 PictureBoxAE.Image = NewImage
             End If
