@@ -235,6 +235,9 @@ Public Class frmHistory
         Dim currentRowIndex As Integer
         Dim prevRowIndex As Integer
         currentRowIndex = DataGrid1.CurrentRowIndex
+        If currentRowIndex < 0 OrElse ds.Tables("JoinedTables").Rows.Count = 0 Then
+            Exit Sub
+        End If
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -374,6 +377,8 @@ Public Class frmHistory
             pd.Print()
             Me.BringToFront()
         Catch ex As Exception
+            m_currentPage = 1
+            DebugHandler("MenuPrint_Click: " & SharedData.gFail & ex.Message)
             'exception was handled in  SampleJob_PrintPage due to an unsupported value
             'in the scale factor in the page setup function of the print dialogue
         End Try
