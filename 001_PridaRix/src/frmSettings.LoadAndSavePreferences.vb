@@ -421,7 +421,9 @@ Partial Public Class frmSettings
       gConfirmShutDown = cbShutDown.Checked
 
       'Database preference
-      gDatabasePathName = Strings.Left(tbDatabasePathAndFile.Text, Len(tbDatabasePathAndFile.Text) - Len(gDatabaseFileName))
+      If Len(tbDatabasePathAndFile.Text) >= Len(gDatabaseFileName) Then
+        gDatabasePathName = Strings.Left(tbDatabasePathAndFile.Text, Len(tbDatabasePathAndFile.Text) - Len(gDatabaseFileName))
+      End If
       gBackupBoth = cbBackupBoth.Checked
 
       'SaveChanges
