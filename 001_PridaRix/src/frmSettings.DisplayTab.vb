@@ -295,6 +295,7 @@ Partial Public Class frmSettings
 				Height = CInt(ScaleFactor * Height)
 				Width = CInt(ScaleFactor * Width)
 				PictureThumbnail = newimg.GetThumbnailImage(Width, Height, Nothing, Nothing)
+				newimg.Dispose()
 				'
 				'  set picture on screen to this size
 				'
