@@ -295,7 +295,8 @@ Partial Public Class frmSettings
 			DebugHandler("Auto Set: COM Port modem not found.")
 			DebugHandler("Auto Set: could not find a modem supporting CallerID.")
 			ReloadATCommandTable()
-			'  Logic in PickAListeningMethod handles shutting down both
+			'  Setting the radio buttons below does not raise Click, so the last probed port is released here
+			frmMaster.COMPort_Shutdown() ' free up the modem
 			lblWorking.Visible = False
 			rbTAPI.Checked = False
 			rbComPort.Checked = False
