@@ -146,13 +146,12 @@ Partial Public Class frmSettings
 
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     tbDatabasePathAndFile.Text = OpenFileDialog1.FileName
-                    ' Strip the known file name from the end of the chosen path to keep the
+                    ' Strip the chosen file name from the end of the chosen path to keep the
                     ' folder. For example, a 30-character path ending in a 10-character file name
-                    ' keeps the first 20 characters, trailing backslash included. The filter on
-                    ' the line above limits the choice to that exact file name, so the lengths
-                    ' match.
-                    gDatabasePathName = Microsoft.VisualBasic.Left(tbDatabasePathAndFile.Text, Microsoft.VisualBasic.Len(tbDatabasePathAndFile.Text) - Microsoft.VisualBasic.Len(gDatabaseFileName))
+                    ' keeps the first 20 characters, trailing backslash included.
+                    gDatabasePathName = Microsoft.VisualBasic.Left(tbDatabasePathAndFile.Text, Microsoft.VisualBasic.Len(tbDatabasePathAndFile.Text) - Microsoft.VisualBasic.Len(System.IO.Path.GetFileName(tbDatabasePathAndFile.Text)))
                     gDatabasePathAndFileName = gDatabasePathName & gDatabaseFileName
+                    tbDatabasePathAndFile.Text = gDatabasePathAndFileName
 
                     ' The watcher still points at the old folder until it is reset, so this must
                     ' follow the path change.
