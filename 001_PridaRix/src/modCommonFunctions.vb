@@ -24,6 +24,7 @@ Module modCommonFunctions
     End Try
   End Sub
 #Region "Upgrade Database to Version 2 Functions"
+  Private bUpgradeCompleted As Boolean
   ''' <summary>
   ''' Returns "Missing" when the file is absent, "v2" for the current layout, and "Unknown"
   ''' otherwise. A version 1 database is upgraded in place as a side effect before "v2" is returned.
@@ -68,7 +69,7 @@ Module modCommonFunctions
           'Actual first version Directory list matches version 1 list
           'Convert the database to version 2 format
           UpgradeDatabaseToVersion2()
-          Return "v2"
+          If bUpgradeCompleted = True Then Return "v2"
         Else
           Return "Unknown"
         End If
@@ -91,6 +92,7 @@ Module modCommonFunctions
   ''' </summary>
   Private Sub UpgradeDatabaseToVersion2()
     Try
+      bUpgradeCompleted = False
       DebugHandler("Converting database to version 2 format - starting")
       Dim PridaRixDatabase, EmptyDatabase, FallBackDatabase As String
       PridaRixDatabase = gDatabasePathAndFileName
@@ -124,6 +126,7 @@ Module modCommonFunctions
       System.IO.File.Delete(FallBackDatabase)
       'Log success of this update
       DebugHandler("Converting database to version 2 format - completed with success")
+      bUpgradeCompleted = True
     Catch excError As Exception
       DebugHandler(excError.TargetSite.name & gFail & excError.Message)
     End Try
@@ -152,17 +155,15 @@ Module modCommonFunctions
         ' CloseConnection makes closing the reader close the connection too.
         FallBackData = FallBackCommand.ExecuteReader(CommandBehavior.CloseConnection)
         Try
-          bReadNext = True
-          FallBackData.Read()
-          ' bReadNext is never cleared. The loop ends when a Get call throws after Read has passed
-          ' the last row. A NULL field also throws here and stops the copy at that row.
+          bReadNext = FallBackData.Read()
+          ' The loop ends when Read has passed the last row. A NULL field is copied as an empty value.
           Do While bReadNext = True
             With dirDirectoryData
-              .CallerIDNumber = CStr(FallBackData.GetString(0))
-              .CallerIDName = CStr(FallBackData.GetString(1))
-              .DirectoryNumber = CStr(FallBackData.GetString(2))
-              .DirectoryName = CStr(FallBackData.GetString(3))
-              .Block = CBool(FallBackData.GetBoolean(4))
+              .CallerIDNumber = FallBackData.Item(0).ToString()
+              .CallerIDName = FallBackData.Item(1).ToString()
+              .DirectoryNumber = FallBackData.Item(2).ToString()
+              .DirectoryName = FallBackData.Item(3).ToString()
+              .Block = (FallBackData.IsDBNull(4) = False) AndAlso FallBackData.GetBoolean(4)
             End With 'dirDirectoryData 
             'Add the entry to the new Directory
             AddEntrytoDirectory(dirDirectoryData.CallerIDNumber, _
@@ -172,10 +173,10 @@ Module modCommonFunctions
                                 dirDirectoryData.Block, _
                                 Nothing)
             iPhoneNumberCounter = iPhoneNumberCounter + 1
-            FallBackData.Read()
+            bReadNext = FallBackData.Read()
           Loop
         Catch excError As Exception
-          'Ran out of records
+          'A record could not be read
         End Try
       Catch excError As Exception
         'Problem opening database
@@ -218,24 +219,25 @@ Module modCommonFunctions
         FallBackConnection.Open()
         FallBackData = FallBackCommand.ExecuteReader(CommandBehavior.CloseConnection)
         Try
-          bReadNext = True
-          FallBackData.Read()
+          bReadNext = FallBackData.Read()
           Do While bReadNext = True
-            With HistoryData
-              .HistoryPhoneNumber = CStr(FallBackData.GetString(1))
-              .HistoryDate = CDate(FallBackData.GetDateTime(2))
-              .HistoryTime = CDate(FallBackData.GetDateTime(3))
-              .HistoryPhoneLine = CStr(FallBackData.GetString(4))
-            End With
-            AddEntryToHistory(HistoryData.HistoryPhoneNumber, _
-                              HistoryData.HistoryDate, _
-                              HistoryData.HistoryTime, _
-                              HistoryData.HistoryPhoneLine)
-            iPhoneNumberCounter = iPhoneNumberCounter + 1
-            FallBackData.Read()
+            If FallBackData.IsDBNull(2) = False AndAlso FallBackData.IsDBNull(3) = False Then
+              With HistoryData
+                .HistoryPhoneNumber = FallBackData.Item(1).ToString()
+                .HistoryDate = CDate(FallBackData.GetDateTime(2))
+                .HistoryTime = CDate(FallBackData.GetDateTime(3))
+                .HistoryPhoneLine = FallBackData.Item(4).ToString()
+              End With
+              AddEntryToHistory(HistoryData.HistoryPhoneNumber, _
+                                HistoryData.HistoryDate, _
+                                HistoryData.HistoryTime, _
+                                HistoryData.HistoryPhoneLine)
+              iPhoneNumberCounter = iPhoneNumberCounter + 1
+            End If
+            bReadNext = FallBackData.Read()
           Loop
         Catch excError As Exception
-          'Ran out of records
+          'A record could not be read
         End Try
       Catch excError As Exception
         'Problem opening database
@@ -269,6 +271,7 @@ Module modCommonFunctions
       spSpeechObject = Nothing
       Return True
     Catch excError As Exception
+      gSpeechInProgress = False
       DebugHandler(excError.TargetSite.name & gFail & excError.Message)
       Return False
     End Try
