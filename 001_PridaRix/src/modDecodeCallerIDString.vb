@@ -32,7 +32,7 @@ Public Module modDecodeCallerIDString
     '-- -----------------------------------------------------------------------------------
 
     Sub DecodeCallerIDString(ByVal InputStream As String, ByRef aCallerIDRecord As CallerIDRecord, Optional ByRef ReturnCode As Integer = 0, Optional ByRef RevisedHexString As String = "")
-        ' Every record field except CallLongDistanceIndicator and the ReturnCode is reset first,
+        ' Every record field and the ReturnCode are reset first,
         ' so a message that fails validation leaves those fields empty.
         Dim CodeItem As String
         Dim IDLength As Integer
@@ -43,6 +43,7 @@ Public Module modDecodeCallerIDString
         aCallerIDRecord.CallTime = ""
         aCallerIDRecord.CallerName = ""
         aCallerIDRecord.CallerNumber = ""
+        aCallerIDRecord.CallLongDistanceIndicator = ""
         aCallerIDRecord.CallType = False
         aCallerIDRecord.CallForwardType = False
         aCallerIDRecord.CallerOriginalNumber = ""
@@ -598,7 +599,7 @@ Public Module modDecodeCallerIDString
                             ' 8 below.
                             DatePointer = cnt + 1
                     End Select
-                    cnt = cnt + IDLength
+                    cnt = cnt + IDLength + 2
                 End If
 
             Loop
