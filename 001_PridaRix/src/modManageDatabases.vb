@@ -136,14 +136,14 @@ Module modManageHistory
                 mySelectedResults = myCommand.ExecuteReader(CommandBehavior.CloseConnection)
                 mySelectedResults.Read()
                 NewDate.HistoryPhoneNumber = mySelectedResults.GetString(1)
-                NewDate.HistoryDate = CDate(mySelectedResults.GetString(2))
-                NewDate.HistoryTime = CDate(mySelectedResults.GetString(3))
+                NewDate.HistoryDate = mySelectedResults.GetDateTime(2)
+                NewDate.HistoryTime = mySelectedResults.GetDateTime(3)
                 NewDate.HistoryPhoneLine = mySelectedResults.GetString(4)
 
             Catch ex As Exception
                 NewDate.HistoryPhoneNumber = ""
-                NewDate.HistoryDate = CDate("")
-                NewDate.HistoryDate = CDate("")
+                NewDate.HistoryDate = Nothing
+                NewDate.HistoryTime = Nothing
                 NewDate.HistoryPhoneLine = ""
                 DebugHandler(ex.TargetSite.Name & gFail & ex.Message)
             Finally
@@ -190,6 +190,10 @@ Module modManageHistory
         Catch e As OleDb.OleDbException
             DebugHandler((e.TargetSite.Name & gFail & e.Message))
             Return False
+        Finally
+            If myConnection.State = ConnectionState.Open Then
+                myConnection.Close()
+            End If
         End Try
     End Function
 
@@ -280,6 +284,10 @@ Module modManageHistory
         Catch e As OleDb.OleDbException
             DebugHandler((e.TargetSite.Name & gFail & e.Message))
             Return False
+        Finally
+            If myConnection.State = ConnectionState.Open Then
+                myConnection.Close()
+            End If
         End Try
     End Function
 
@@ -427,7 +435,7 @@ Module modManageDirectory
                 myAddEntryQuery = "INSERT INTO Directory (CallerIDPhoneNumber, CallerIDName, DirectoryName, DirectoryNumber, Block) Values(@CIDNumber, @CIDName, @DirName, @DirNumber, @Block)"
 
                 'Open the data base
-                Dim myConnection As New OleDbConnection(myDataBaseConnect)
+                Using myConnection As New OleDbConnection(myDataBaseConnect)
                 myConnection.Open()
 
                 'Connect to the database with an OledbCommand instance 
@@ -454,13 +462,14 @@ Module modManageDirectory
                 'See Also the description for the Dispose() 
                 'method.
                 myCommand.Dispose()
+                End Using
             Else 'Add a directory entry with a picture
 
                 Dim ms As New MemoryStream
                 Picture.Save(ms, ImageFormat.Png)
 
                 Dim myPictureData As Byte()
-                myPictureData = ms.GetBuffer
+                myPictureData = ms.ToArray
                 ms.Close()
 
                 'Microsoft.Jet.OLEDB.4.0 is a driver that handles MDB and MDD type data bases
@@ -470,7 +479,7 @@ Module modManageDirectory
                 myAddEntryQuery = "INSERT INTO Directory (CallerIDPhoneNumber, CallerIDName, DirectoryName, DirectoryNumber, Block, Picture) Values(@CIDNumber, @CIDName, @DirName, @DirNumber, @Block, @Picture)"
 
                 'Open the data base
-                Dim myConnection As New OleDbConnection(myDataBaseConnect)
+                Using myConnection As New OleDbConnection(myDataBaseConnect)
                 myConnection.Open()
 
                 'Connect to the database with an OledbCommand instance 
@@ -496,7 +505,7 @@ Module modManageDirectory
                 'See Also the description for the Dispose() 
                 'method.
                 myCommand.Dispose()
-
+                End Using
             End If
         Catch ex As OleDb.OleDbException
             DebugHandler((ex.TargetSite.Name & gFail & ex.Message))
@@ -528,7 +537,7 @@ Module modManageDirectory
                 myUpdateEntryQuery = "UPDATE Directory SET DirectoryName = @DirName , DirectoryNumber = @DirNumber , Block = @Block WHERE CallerIDPhoneNumber = @CIDNumber"
 
                 'Open the data base
-                Dim myConnection As New OleDbConnection(myDataBaseConnect)
+                Using myConnection As New OleDbConnection(myDataBaseConnect)
                 myConnection.Open()
 
                 'Connect to the database with an OledbCommand instance 
@@ -555,17 +564,18 @@ Module modManageDirectory
                 'See Also the description for the Dispose() 
                 'method.
                 myCommand.Dispose()
+                End Using
             Else
                 ' add the image to the data base and GDI+ save it as a PNG
                 newPicture.Save(ms, ImageFormat.Png)
-                myPictureData = ms.GetBuffer
+                myPictureData = ms.ToArray
                 ms.Close()
 
                 'Build the query string to update an entry in the directory table
                 myUpdateEntryQuery = "UPDATE Directory SET DirectoryName = @DirName , DirectoryNumber = @DirNumber , Block = @Block , Picture = @Picture WHERE CallerIDPhoneNumber = @CIDNumber"
 
                 'Open the data base
-                Dim myConnection As New OleDbConnection(myDataBaseConnect)
+                Using myConnection As New OleDbConnection(myDataBaseConnect)
                 myConnection.Open()
 
                 'Connect to the database with an OledbCommand instance 
@@ -591,6 +601,7 @@ Module modManageDirectory
                 'See Also the description for the Dispose() 
                 'method.
                 myCommand.Dispose()
+                End Using
             End If
         Catch ex As OleDb.OleDbException
             DebugHandler((ex.TargetSite.Name & gFail & ex.Message))
@@ -646,6 +657,10 @@ Module modManageDirectory
             DebugHandler((ex.TargetSite.Name & gFail & ex.Message))
         Catch e As Exception
             DebugHandler(e.TargetSite.Name & gFail & e.Message)
+        Finally
+            If myConnection IsNot Nothing AndAlso myConnection.State = ConnectionState.Open Then
+                myConnection.Close()
+            End If
         End Try
 
     End Function
