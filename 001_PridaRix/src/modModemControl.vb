@@ -65,6 +65,10 @@ Module ModModemControl
                 Return False
             End Try
         Catch ex As Exception
+            Try
+                m_CommPort.Close()
+            Catch
+            End Try
             Return False
         End Try
     End Function
@@ -121,6 +125,10 @@ Module ModModemControl
             m_CommPort.ClearInputBuffer()
             m_CommPort.Close()
         Catch ex As Exception
+            Try
+                m_CommPort.Close()
+            Catch
+            End Try
         End Try
 
         Return answerString
