@@ -54,7 +54,7 @@ Public NotInheritable Class modUserPreferences
 						Try
 							Return Convert.ChangeType(sTemp, aobj_Def.GetType())
 						Catch
-							Return String.Empty
+							Return aobj_Def
 						End Try
 					End If
 				ElseIf TypeOf aobj_Def Is ISerializable OrElse TypeOf aobj_Def Is ValueType OrElse IsArray(aobj_Def) OrElse aobj_Def Is Nothing Then
@@ -154,6 +154,7 @@ Public NotInheritable Class modUserPreferences
 
 			If PreferenceTable.ContainsKey(nID) Then
 				lreg_Entry = CType(PreferenceTable(nID), PreferenceEntry)
+				If ab_Persist Then lreg_Entry.IsPersisted = True
 
 				If lreg_Entry.GetValue() = sTemp Then
 					Return
@@ -281,8 +282,8 @@ Public NotInheritable Class modUserPreferences
 					End If
 				End While
 
-				'delete the preferences file if it exists
-				If AppUtilities.WaitForFileAccess(as_FilePath, 500, 100) Then
+				'delete the preferences file if it exists and there is nothing to write
+				If nIndex = 0 AndAlso AppUtilities.WaitForFileAccess(as_FilePath, 500, 100) Then
 					Try
 						System.IO.File.Delete(as_FilePath)
 					Catch ex As Exception
@@ -304,7 +305,7 @@ Public NotInheritable Class modUserPreferences
 						Directory.CreateDirectory(ldir_Info.Directory.FullName)
 					End If
 
-					lobj_File = System.IO.File.Create(as_FilePath)
+					lobj_File = System.IO.File.Create(as_FilePath & ".tmp")
 				Catch ex As Exception
 					Throw New Exception("Error while opening user preferences file:" & as_FilePath & " " & ex.Message, ex)
 				End Try
@@ -313,6 +314,10 @@ Public NotInheritable Class modUserPreferences
 				Try
 					bformatter.Serialize(lobj_File, ipData)
 				Catch ex As Exception
+					Try
+						lobj_File.Close()
+					Catch
+					End Try
 					Throw New Exception("Registry data serialization failure: " & ex.Message, ex)
 				End Try
 
@@ -320,6 +325,13 @@ Public NotInheritable Class modUserPreferences
 					lobj_File.Close()
 				Catch
 				End Try
+
+				' put the new file in place of the old one
+				If AppUtilities.WaitForFileAccess(as_FilePath, 500, 100) Then
+					System.IO.File.Replace(as_FilePath & ".tmp", as_FilePath, Nothing)
+				Else
+					System.IO.File.Move(as_FilePath & ".tmp", as_FilePath)
+				End If
 			Catch ex As Exception
 				AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & ": " & ex.Message, True, False)
 
