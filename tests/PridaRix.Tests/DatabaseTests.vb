@@ -93,12 +93,14 @@ Public Class DatabaseTests
         Assert.Equal("v2", modCommonFunctions.ConfirmDatabaseVersion())
         Scalar("DROP TABLE Directory")
         Scalar("CREATE TABLE Directory (CallerIDPhoneNumber TEXT PRIMARY KEY, CallerIDName TEXT, DirectoryNumber TEXT, DirectoryName TEXT, Block BIT NOT NULL DEFAULT 0)")
+        Scalar("INSERT INTO Directory VALUES ('5550000', 'ROE RICHARD', NULL, NULL, 0)")
         Scalar("INSERT INTO Directory VALUES ('5551234', 'DOE JANE', '(555) 1234', 'Jane Doe', 1)")
         AddEntryToHistory("5551234", #5/1/2024#, #10:15:00 AM#, "Line 1")
 
         Assert.Equal("v2", modCommonFunctions.ConfirmDatabaseVersion())
         Assert.Equal("Jane Doe", ReadDirectory("5551234").DirectoryName)
         Assert.True(ReadDirectory("5551234").Block)
+        Assert.Equal("ROE RICHARD", ReadDirectory("5550000").CallerIDName)
         Assert.Equal(1, CountHistory("5551234"))
         Assert.False(IO.File.Exists(folder & "~FallBack.mdb"))
 
