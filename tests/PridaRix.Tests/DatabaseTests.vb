@@ -125,6 +125,10 @@ Public Class DatabaseTests
         history.MenuDelete.PerformClick()
         Assert.Equal(1, CountHistory("5551234"))
         Assert.Equal(#5/1/2024#, history.DataGrid1(0, 1))
+        ' With the list empty and no row current, Delete does nothing.
+        history.MenuDelete.PerformClick()
+        history.MenuDelete.PerformClick()
+        Assert.Equal(0, CountHistory("5551234"))
         history.Close()
     End Sub
 
