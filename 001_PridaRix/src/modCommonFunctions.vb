@@ -224,8 +224,8 @@ Module modCommonFunctions
             If FallBackData.IsDBNull(2) = False AndAlso FallBackData.IsDBNull(3) = False Then
               With HistoryData
                 .HistoryPhoneNumber = FallBackData.Item(1).ToString()
-                .HistoryDate = CDate(FallBackData.GetDateTime(2))
-                .HistoryTime = CDate(FallBackData.GetDateTime(3))
+                .HistoryDate = FallBackData.GetDateTime(2)
+                .HistoryTime = FallBackData.GetDateTime(3)
                 .HistoryPhoneLine = FallBackData.Item(4).ToString()
               End With
               AddEntryToHistory(HistoryData.HistoryPhoneNumber, _

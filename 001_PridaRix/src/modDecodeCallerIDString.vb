@@ -291,7 +291,7 @@ Public Module modDecodeCallerIDString
         astring = Left(HexDataStream, Len(HexDataStream) - 1)
 
         '-- Now calculate the expected checksum
-        ExpectedChecksum = CalculateChecksum(CStr(astring))
+        ExpectedChecksum = CalculateChecksum(astring)
 
         '-- now compare what we received vs what we expect
         If CheckSum = ExpectedChecksum Then
@@ -457,19 +457,19 @@ Public Module modDecodeCallerIDString
             ' The first character is replaced, not inserted. This routine runs only after a 21,
             ' which needs at least 3 characters, so Length - 1 is positive.
             astring = Chr(128) & (Right(HexDataStream, Length - 1))
-            ValidateInputStream(CStr(astring), ValidationCode)
+            ValidateInputStream(astring, ValidationCode)
             If ValidationCode = 0 Then
                 '-- a successful validation is when the validationerror (returncode) is false and equals a value of 0
-                HexDataStream = CStr(astring)
+                HexDataStream = astring
                 Exit Sub   '-- it will exit the sub here if successful after replacing the first byte with \x80.
             End If
 
             '-- Check if the prefix is 0x04
             '-- replace the first byte with \x04
             astring = Chr(4) + Right(HexDataStream, Length - 1)
-            ValidateInputStream(CStr(astring), ValidationCode)
+            ValidateInputStream(astring, ValidationCode)
             If ValidationCode = 0 Then
-                HexDataStream = CStr(astring)
+                HexDataStream = astring
                 Exit Sub
             End If
         End If
@@ -501,9 +501,9 @@ Public Module modDecodeCallerIDString
                 ' Length + 3, which fits a missing checksum. A length byte of 18 fits a
                 ' 20-character message.
                 astring = CStr(HexDataStream) & Chr(Value)
-                ValidateInputStream(CStr(astring), ValidationCode)
+                ValidateInputStream(astring, ValidationCode)
                 If ValidationCode = 0 Then
-                    HexDataStream = CStr(astring)
+                    HexDataStream = astring
                     Exit Sub
                 End If
             Else
@@ -545,10 +545,10 @@ Public Module modDecodeCallerIDString
 
                     Value = CalculateChecksum(HexDataStream)
                     astring = HexDataStream & Chr(Value)
-                    ValidateInputStream(CStr(astring), ValidationCode)
+                    ValidateInputStream(astring, ValidationCode)
                     If ValidationCode = 0 Then
 
-                        HexDataStream = CStr(astring)
+                        HexDataStream = astring
                         Exit Sub
                     End If
                 End If
@@ -565,10 +565,10 @@ Public Module modDecodeCallerIDString
             astring = Left(HexDataStream, 1) & Chr(Length - 3) & Right(HexDataStream, Length - 2)
             ' The candidate keeps the prefix, puts Length - 3 in byte 2 and keeps the rest, so a
             ' 21-character message gets 18.
-            ValidateInputStream(CStr(astring), ValidationCode)
+            ValidateInputStream(astring, ValidationCode)
             If ValidationCode = 0 Then
                 '-- successful
-                HexDataStream = CStr(astring)
+                HexDataStream = astring
                 Exit Sub
             End If
         End If
@@ -614,12 +614,12 @@ Public Module modDecodeCallerIDString
 
                 ' Only the byte at DatePointer is replaced. The total length stays the same.
                 astring = Left(HexDataStream, DatePointer - 1) & Chr(8) & Right(HexDataStream, Length - DatePointer)
-                ValidateInputStream(CStr(astring), ValidationCode)
+                ValidateInputStream(astring, ValidationCode)
 
                 If ValidationCode = 0 Then
 
                     '-- successful
-                    HexDataStream = CStr(astring)
+                    HexDataStream = astring
                     Exit Sub
 
                 End If
