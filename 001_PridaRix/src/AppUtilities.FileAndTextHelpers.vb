@@ -362,11 +362,9 @@ Partial Module AppUtilities
     Friend Function ConfirmYesNo(message As String, title As String) As Boolean 'messagebox and determine result
         Try
             If MsgBox(message, vbQuestion Or vbYesNo, title) = vbYes Then
-                Dim confirmed As Boolean = True
-                Return confirmed
+                Return True
             End If
-            Dim declined As Boolean = False
-            Return declined
+            Return False
         Catch ex As Exception
             WriteLog(ErrorPrefix & ex.TargetSite.Name & StringDecoder.Decode(-98506715) & ex.Message, True, False)
         End Try

@@ -107,8 +107,7 @@ Partial Public NotInheritable Class ImageEditorForm
             Me.Enabled = False
 
 
-            Dim cc_dir As String = AppUtilities.GetDirectoryPart(CStr(PridaRix.modUserPreferences.GetPreference("Last Dir Opened", AppUtilities.BaseDirectory)))
-            Dim tifDir As String = cc_dir
+            Dim tifDir As String = AppUtilities.GetDirectoryPart(CStr(PridaRix.modUserPreferences.GetPreference("Last Dir Opened", AppUtilities.BaseDirectory)))
             Dim Message As String = StringDecoder.Decode(-98525498)
             Dim logMessage As String = String.Empty
 

@@ -321,8 +321,7 @@ Partial Public NotInheritable Class MainForm
         Try
             ' The current ImageFolder is passed as the default, so it is kept when no preference
             ' has been stored yet.
-            Dim savedFolder As String = CStr(PridaRix.modUserPreferences.GetPreference(StringDecoder.Decode(-98548023), AppUtilities.ImageFolder))
-            AppUtilities.ImageFolder = savedFolder
+            AppUtilities.ImageFolder = CStr(PridaRix.modUserPreferences.GetPreference(StringDecoder.Decode(-98548023), AppUtilities.ImageFolder))
             GetImageDialog().Title = StringDecoder.Decode(-98547999)
             GetImageDialog().Filter = StringDecoder.Decode(-98548085)
             GetImageDialog().InitialDirectory = AppUtilities.ImageFolder

@@ -57,23 +57,16 @@ Partial NotInheritable Class MainForm
 
     Private Sub Button602_Click(sender As Object, e As EventArgs) Handles Button602.Click
         Try
-            Dim savedFolder As String = CStr(PridaRix.modUserPreferences.GetPreference(StringDecoder.qj(-98548532), AppUtilities.hgm))
-            AppUtilities.hgm = savedFolder
+            AppUtilities.hgm = CStr(PridaRix.modUserPreferences.GetPreference(StringDecoder.qj(-98548532), AppUtilities.hgm))
             GetImageDialog.Title = StringDecoder.qj(-98548482)
             GetImageDialog.Filter = StringDecoder.qj(-98548584)
             GetImageDialog.InitialDirectory = AppUtilities.hgm
             GetImageDialog.Multiselect = False
             If GetImageDialog.ShowDialog() = DialogResult.OK Then
-                Dim selectedFile As String = GetImageDialog.FileName
                 ' The chosen path goes through AppUtilities.GetFolderPath and is stored under the same
                 ' preference key read above, so the next dialog opens from it.
-                AppUtilities.hgm = selectedFile
-                Dim folderPath As String = AppUtilities.GetFolderPath(AppUtilities.hgm)
-                AppUtilities.hgm = folderPath
-                Dim prefKey As String = StringDecoder.qj(-98548532)
-                Dim prefValue As String = AppUtilities.hgm
-                Dim saveNow As Boolean = True
-                PridaRix.modUserPreferences.SetPreference(prefKey, prefValue, saveNow)
+                AppUtilities.hgm = AppUtilities.GetFolderPath(GetImageDialog.FileName)
+                PridaRix.modUserPreferences.SetPreference(StringDecoder.qj(-98548532), AppUtilities.hgm, True)
                 ' The target is deleted first because File.Copy without overwrite throws if the
                 ' file already exists. That exception would skip the button updates below.
                 AppUtilities.DeleteFileSafely(AppUtilities.gps)

@@ -40,8 +40,7 @@ Partial Public NotInheritable Class MainForm2
 
         AppUtilities.SetupSettingsPaths()
         Try
-            Dim csSec As Integer = 1000
-            AutomationTimer.Interval = csSec
+            AutomationTimer.Interval = 1000
 
             ' AppFolder is the base for all of the per-user file names below, so it has to be set
             ' and created before them.
