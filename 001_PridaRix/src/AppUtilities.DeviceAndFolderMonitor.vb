@@ -58,8 +58,8 @@ Partial Module AppUtilities
             ' Each line is opened, its mode is set, and then it is opened again with True. Only
             ' the second Open's result is checked, because the first result is overwritten.
             result = AutomationFactory.Telephony.PrimaryLine.Open(ChannelIndex, False)
-            AutomationFactory.Telephony.PrimaryLineConfig.Privilege = CType(0, TxLinePrivilege)
-            AutomationFactory.Telephony.PrimaryLineMedia.MediaMode = CType(0, TxMediaMode)
+            AutomationFactory.Telephony.PrimaryLineConfig.Privilege = TxLinePrivilege.lpOwner
+            AutomationFactory.Telephony.PrimaryLineMedia.MediaMode = TxMediaMode.mmVoice
             result = AutomationFactory.Telephony.PrimaryLineReopen.Open(ChannelIndex, True)
             Select Case result
                 ' Only result 0 on the primary line sets HasDevice and IsDeviceActive and creates
@@ -74,8 +74,8 @@ Partial Module AppUtilities
                     result = AutomationFactory.Telephony.HistoryPanel.AddWindow(3, "History", 425, 0, 300, 300, False)
                     result = AutomationFactory.Telephony.NotesPanel.AddWindow(4, "Notes", 425, 0, 200, 200, False)
                     result = AutomationFactory.Telephony.PhotoPanel.AddWindow(5, "Photo", 425, 0, 500, 500, False)
-                    AutomationFactory.Telephony.DetectionSource.EnableDetection = CType(2, TxEnableDetection)
-                    AutomationFactory.Telephony.DetectionTarget.EnableDetection = CType(2, TxEnableDetection)
+                    AutomationFactory.Telephony.DetectionSource.EnableDetection = TxEnableDetection.edRecording
+                    AutomationFactory.Telephony.DetectionTarget.EnableDetection = TxEnableDetection.edRecording
                     ' Exit Try leaves the whole Try block, so after a ready primary line the voice
                     ' and data lines are not opened here. Flow goes straight to HasRegistered.
                     Exit Try
@@ -86,7 +86,7 @@ Partial Module AppUtilities
                     statusText = "Device error: " & AutomationFactory.Telephony.ErrorSource.ErrorText(result) & " - " & " " & statusText
             End Select
             result = AutomationFactory.Telephony.VoiceLine.Open(ChannelIndex, False)
-            AutomationFactory.Telephony.VoiceLineMedia.MediaMode = CType(2, TxMediaMode)
+            AutomationFactory.Telephony.VoiceLineMedia.MediaMode = TxMediaMode.mmFax
             result = AutomationFactory.Telephony.VoiceLineReopen.Open(ChannelIndex, True)
             If result = 0 Then
                 statusText &= ", voice ready"
@@ -94,7 +94,7 @@ Partial Module AppUtilities
                 statusText &= ", voice unavailable"
             End If
             result = AutomationFactory.Telephony.DataLine.Open(ChannelIndex, False)
-            AutomationFactory.Telephony.DataLineMedia.MediaMode = CType(1, TxMediaMode)
+            AutomationFactory.Telephony.DataLineMedia.MediaMode = TxMediaMode.mmData
             result = AutomationFactory.Telephony.DataLineReopen.Open(ChannelIndex, True)
             ' A data line failure ends setup before HasRegistered is set, and nothing further is
             ' configured.
@@ -110,7 +110,7 @@ Partial Module AppUtilities
             Exit Sub
         End Try
         HasRegistered = True
-        If Not (AutomationFactory.Telephony.LineStatus.CurrentPrivilege = CType(0, TxLinePrivilege)) Then
+        If Not (AutomationFactory.Telephony.LineStatus.CurrentPrivilege = TxLinePrivilege.lpOwner) Then
             statusText &= ", restricted privilege"
         End If
         ApplyDeviceName(deviceName)

@@ -413,42 +413,42 @@ Partial Public NotInheritable Class MainForm2
         If AppUtilities.PrimaryKeyAlert = True Then
             AppUtilities.PrimaryKeyAlert = False
             If AppUtilities.PrimaryFlashCapsLock = True Then
-                keyOn = (GetKeyState(20) <> 0)
+                keyOn = (GetKeyState(Keys.CapsLock) <> 0)
                 If CapsLockOn <> keyOn Then
-                    PressKey(20)
+                    PressKey(Keys.CapsLock)
                 End If
             End If
             If AppUtilities.PrimaryFlashNumLock = True Then
-                keyOn = (GetKeyState(144) <> 0)
+                keyOn = (GetKeyState(Keys.NumLock) <> 0)
                 If NumLockOn <> keyOn Then
-                    PressKey(144)
+                    PressKey(Keys.NumLock)
                 End If
             End If
             If AppUtilities.PrimaryFlashScrollLock = True Then
-                keyOn = (GetKeyState(145) <> 0)
+                keyOn = (GetKeyState(Keys.Scroll) <> 0)
                 If ScrollLockOn <> keyOn Then
-                    PressKey(145)
+                    PressKey(Keys.Scroll)
                 End If
             End If
         End If
         If AppUtilities.SecondaryKeyAlert = True Then
             AppUtilities.SecondaryKeyAlert = False
             If AppUtilities.SecondaryFlashCapsLock = True Then
-                keyOn = (GetKeyState(20) <> 0)
+                keyOn = (GetKeyState(Keys.CapsLock) <> 0)
                 If CapsLockOn <> keyOn Then
-                    PressKey(20)
+                    PressKey(Keys.CapsLock)
                 End If
             End If
             If AppUtilities.SecondaryFlashNumLock = True Then
-                keyOn = (GetKeyState(144) <> 0)
+                keyOn = (GetKeyState(Keys.NumLock) <> 0)
                 If NumLockOn <> keyOn Then
-                    PressKey(144)
+                    PressKey(Keys.NumLock)
                 End If
             End If
             If AppUtilities.SecondaryFlashScrollLock = True Then
-                keyOn = (GetKeyState(145) <> 0)
+                keyOn = (GetKeyState(Keys.Scroll) <> 0)
                 If ScrollLockOn <> keyOn Then
-                    PressKey(145)
+                    PressKey(Keys.Scroll)
                 End If
             End If
         End If
@@ -468,7 +468,7 @@ Partial Public NotInheritable Class MainForm2
         If _keyCheckBusy = True Then Exit Sub
         _keyCheckBusy = True
         Dim scrollOn As Boolean
-        scrollOn = (GetKeyState(145) <> 0)
+        scrollOn = (GetKeyState(Keys.Scroll) <> 0)
         If AppUtilities.PrimaryAlertBeep = True Or AppUtilities.SecondaryAlertBeep = True Then
             If AppUtilities.ScrollLockToggle <> scrollOn Then
                 RestoreKeyLocks()
@@ -477,7 +477,7 @@ Partial Public NotInheritable Class MainForm2
         End If
         If (AppUtilities.PrimaryKeyAlert = True And AppUtilities.PrimaryFlashCapsLock = True) Or (AppUtilities.SecondaryKeyAlert = True And AppUtilities.SecondaryFlashCapsLock = True) Then
             Dim capsOn As Boolean
-            capsOn = (GetKeyState(20) <> 0)
+            capsOn = (GetKeyState(Keys.CapsLock) <> 0)
             If AppUtilities.CapsLockToggle = capsOn Then
                 AppUtilities.CapsLockToggle = Not AppUtilities.CapsLockToggle
             Else
@@ -487,7 +487,7 @@ Partial Public NotInheritable Class MainForm2
         End If
         If (AppUtilities.PrimaryKeyAlert = True And AppUtilities.PrimaryFlashNumLock = True) Or (AppUtilities.SecondaryKeyAlert = True And AppUtilities.SecondaryFlashNumLock = True) Then
             Dim numOn As Boolean
-            numOn = (GetKeyState(144) <> 0)
+            numOn = (GetKeyState(Keys.NumLock) <> 0)
             If AppUtilities.NumLockToggle = numOn Then
                 AppUtilities.NumLockToggle = Not AppUtilities.NumLockToggle
             Else
@@ -514,13 +514,13 @@ Partial Public NotInheritable Class MainForm2
         Static _nextBeepTime As Date = Now()
         If AppUtilities.KeyAlertsEnabled = False Then Exit Sub
         If (AppUtilities.PrimaryKeyAlert AndAlso AppUtilities.PrimaryFlashCapsLock) OrElse (AppUtilities.SecondaryKeyAlert AndAlso AppUtilities.SecondaryFlashCapsLock) Then
-            PressKey(20)
+            PressKey(Keys.CapsLock)
         End If
         If (AppUtilities.PrimaryKeyAlert AndAlso AppUtilities.PrimaryFlashNumLock) OrElse (AppUtilities.SecondaryKeyAlert AndAlso AppUtilities.SecondaryFlashNumLock) Then
-            PressKey(144)
+            PressKey(Keys.NumLock)
         End If
         If (AppUtilities.PrimaryKeyAlert AndAlso AppUtilities.PrimaryFlashScrollLock) OrElse (AppUtilities.SecondaryKeyAlert AndAlso AppUtilities.SecondaryFlashScrollLock) Then
-            PressKey(145)
+            PressKey(Keys.Scroll)
         End If
         If (AppUtilities.PrimaryKeyAlert AndAlso AppUtilities.PrimaryAlertBeep) OrElse (AppUtilities.SecondaryKeyAlert AndAlso AppUtilities.SecondaryAlertBeep) Then
             If Now > _nextBeepTime Then
