@@ -39,20 +39,11 @@ Public NotInheritable Class ColorOptionsForm
             ' The button name is recorded before the dialog opens, so it stays set even if the
             ' user cancels.
             AppUtilities.CurrentTextColor = sColor
-            If sender.Name = "btnToTextColor" Then
-                If cdChatColor.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    'Draw on form object so user can see the color itself
-                    Dim sBackColor As Color = cdChatColor.Color
-                    AppUtilities.CurrentBackgroundColor = sBackColor
-                Else : GoTo EndRoutine
-                End If
-            Else
-                If cdChatColor.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    'Draw on form object so user can see the color itself
-                    Dim sBackColor As Color = cdChatColor.Color
-                    AppUtilities.CurrentBackgroundColor = sBackColor
-                Else : GoTo EndRoutine
-                End If
+            If cdChatColor.ShowDialog = Windows.Forms.DialogResult.OK Then
+                'Draw on form object so user can see the color itself
+                Dim sBackColor As Color = cdChatColor.Color
+                AppUtilities.CurrentBackgroundColor = sBackColor
+            Else : GoTo EndRoutine
             End If
             'Redraw the float object to its current state 
             PopulateTextColors()
