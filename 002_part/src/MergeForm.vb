@@ -85,10 +85,14 @@ Public NotInheritable Class MergeForm
                     ' DoEvents runs during the merge. Disabling PathsGroup blocks clicks on its
                     ' buttons meanwhile.
                     PathsGroup.Enabled = False
+                    ' A merge stopped by an earlier missing id must not stop this one as well.
+                    boolEnabled = True
                     PerformRelationUpdate()
                     PathsGroup.Enabled = True
                     StatusLabel.Visible = False
                     MergeProgress.Visible = False
+                    ' A missing id stopped the merge, so it is not shown as finished.
+                    If Not boolEnabled Then Exit Sub
                     MergeButton.Text = "Klaar"
                     MergeButton.BackColor = System.Drawing.Color.Green
                     MergeButton.ForeColor = System.Drawing.Color.White

@@ -80,6 +80,15 @@ Public Class MergeToolTests
         Assert.False(IO.File.Exists(mFolder & "merged.mdb"))
         Assert.Equal("&Cancel", form.MergeButton.Text)
         form.Dispose()
+
+        ' An image row whose Center row is missing stops the merge with its (empty) warning.
+        mShown.Clear()
+        Dim first As String = NewDatabase("first.mdb", Template & "('A1', '2024-01-05', '2024-01-05 09:00:00', 'Amsterdam', X'0A0B', 1); INSERT INTO RecordMerge1 VALUES (1), (7);")
+        Dim second As String = NewDatabase("second.mdb", Template & "('B1', '2024-04-20', '2024-04-20 08:15:00', 'Rotterdam', X'0E0F', 1); INSERT INTO RecordMerge1 VALUES (1);")
+        form = Merge(first, second, mFolder & "merged.mdb")
+        Assert.Equal({""}, mShown)
+        Assert.Equal("&Cancel", form.MergeButton.Text)
+        form.Dispose()
     End Sub
 
 End Class
