@@ -179,11 +179,11 @@ Public Class PrinterHelper
         Dim EndRow As Integer
 
         ' A non-final page ends one row before the next page's first row. The final page runs to
-        ' the last table row.
+        ' the last row of the view.
         If PageNumber < NumPages Then
             EndRow = GetRowIndexAtStartOfPage(Grid, HeaderFont, DataFont, TableStyleIndex, PageNumber + 1) - 1
         Else
-            EndRow = dt.Rows.Count - 1
+            EndRow = dv.Count - 1
         End If
 
         ' Print each visible row.
@@ -244,7 +244,7 @@ Public Class PrinterHelper
         Else
             Dim dv As DataView
             Dim dt As DataTable
-            Dim dr As DataRow
+            Dim dr As DataRowView
 
             Dim size As SizeF
 
@@ -273,7 +273,10 @@ Public Class PrinterHelper
             Dim FirstRowOnPage As Boolean = True
 
             Do
-                dr = dt.Rows(row)
+                dr = dv(row)
+                ' A row that starts a page after the first stays on it even when it does not fit,
+                ' so a row taller than a page cannot push the same row on from page to page.
+                Dim RowStartsLaterPage As Boolean = FirstRowOnPage AndAlso page > 1
 
                 If FirstRowOnPage Then
                     FirstRowOnPage = False
@@ -311,7 +314,7 @@ Public Class PrinterHelper
 
                 ' An overflowing row is not counted. It is measured again at the top of the next
                 ' page and becomes that page's first row.
-                If (yPos > bounds.Height) Then
+                If (yPos > bounds.Height) AndAlso Not RowStartsLaterPage Then
                     ' This row is too big to fit on the current page; start a
                     ' new page.
                     FirstRowOnPage = True
@@ -329,7 +332,7 @@ Public Class PrinterHelper
                     row += 1
                 End If
 
-            Loop While (row < dt.Rows.Count)
+            Loop While (row < dv.Count)
 
             Return -1
 
@@ -350,7 +353,7 @@ Public Class PrinterHelper
 
         Dim dv As DataView
         Dim dt As DataTable
-        Dim dr As DataRow
+        Dim dr As DataRowView
 
         Dim size As SizeF
         Dim i As Integer
@@ -373,9 +376,11 @@ Public Class PrinterHelper
 
         Dim FirstRowOnPage As Boolean = True
 
-        ' Print each data row, one at a time.
-        Do
-            dr = dt.Rows(row)
+        ' Print each data row, one at a time. With no rows, page 1 holds only the headers.
+        Do While (row < dv.Count)
+            dr = dv(row)
+            ' The same rule as in GetRowIndexAtStartOfPage: a row that starts a later page stays on it.
+            Dim RowStartsLaterPage As Boolean = FirstRowOnPage AndAlso Pages > 1
 
             If FirstRowOnPage Then
                 FirstRowOnPage = False
@@ -411,7 +416,7 @@ Public Class PrinterHelper
 
             ' A row that would end below the clip height moves to a new page, and the same row is
             ' measured again there.
-            If (yPos > m_g.ClipBounds.Height) Then
+            If (yPos > m_g.ClipBounds.Height) AndAlso Not RowStartsLaterPage Then
                 FirstRowOnPage = True
                 yPos = m_g.ClipBounds.Top + m_topMargin
                 Pages += 1
@@ -420,7 +425,7 @@ Public Class PrinterHelper
                 row += 1
             End If
 
-        Loop While (row < dt.Rows.Count)
+        Loop
 
         Return Pages
 

@@ -135,20 +135,32 @@ Public Class DatabaseTests
     <Fact>
     Public Sub HistoryPrintRunsOnToASecondPageWhenTheRowsDoNotFit()
         NewProgramFolder()
-        AddEntrytoDirectory("5551234", "DOE JANE", "(555) 1234", "Jane Doe")
-        For day As Integer = 1 To 80
-            AddEntryToHistory("5551234", #1/1/2024#.AddDays(day), #10:15:00 AM#, "Line 1")
-        Next
-        Dim history As New frmHistory
-        history.Show()
         Using page As New Bitmap(850, 1100), canvas As Graphics = Graphics.FromImage(page)
             Dim e As New Printing.PrintPageEventArgs(canvas, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
+            ' An empty history prints one page with the headers alone.
+            Dim empty As New frmHistory
+            empty.Show()
+            empty.SampleJob_PrintPage(Nothing, e)
+            Assert.False(e.HasMorePages)
+            empty.Close()
+
+            AddEntrytoDirectory("5551234", "DOE JANE", "(555) 1234", "Jane Doe")
+            For day As Integer = 1 To 80
+                AddEntryToHistory("5551234", #1/1/2024#.AddDays(day), #10:15:00 AM#, "Line 1")
+            Next
+            Dim history As New frmHistory
+            history.Show()
             history.SampleJob_PrintPage(Nothing, e)
             Assert.True(e.HasMorePages)
             history.SampleJob_PrintPage(Nothing, e)
             Assert.False(e.HasMorePages)
+
+            ' A filtered list prints its own rows, on one page.
+            CType(history.DataGrid1.DataSource, DataView).RowFilter = "HistoryDate < #1/11/2024#"
+            history.SampleJob_PrintPage(Nothing, e)
+            Assert.False(e.HasMorePages)
+            history.Close()
         End Using
-        history.Close()
     End Sub
 
     <Fact>
