@@ -1094,6 +1094,7 @@ Public Class frmMaster
             Dim strAllNewData As String = ""
             Try
                 Do Until m_CommPort.Read(1) = -1                                'Read data on the input stream while there is still some data there
+                    strAllNewData &= Chr(m_CommPort.InputStream(0))             'Keep the character that the test above read.
                     Do While m_CommPort.Read(1) <> -1                           'Check whether the input stream is still appending information.
                         strAllNewData &= Chr(m_CommPort.InputStream(0))         'Add each input stream character.
                     Loop                                                        'If so, wait a while then read it again.
