@@ -101,12 +101,12 @@ Public NotInheritable Class HotKeyCollection
     End Sub ' Add
 
     ''' <summary>
-    ''' Gets the item at an index in the collection as an integer.
+    ''' Gets the <see cref="HotKeyBinding"/> at an index in the collection.
     ''' </summary>
     ''' <param name="index">Index of the item to return</param>
-    Default Public ReadOnly Property Item(index As Integer) As Integer
+    Default Public ReadOnly Property Item(index As Integer) As HotKeyBinding
         Get
-            Return CInt(InnerList(index))
+            Return DirectCast(InnerList(index), HotKeyBinding)
         End Get
     End Property
 
