@@ -1,10 +1,13 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Keeps each email as XML bytes in the LookUpInfo table, keyed by the save date stored as text.
+''' Keeps each email as XML bytes in the LookUpInfo table, keyed by the save date and a unique
+''' suffix, stored as text.
 ''' </summary>
 Module EmailDatabase
     Private ConnectionStringBase As String = "Provider=Microsoft.ACE.OLEDB.12.0;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;Persist Security Info=False;Data Source="
+    ' SaveEmail (caller thread) and LoadEmail (sending worker) share one temp file.
+    Private ReadOnly TempFileLock As New Object
 
     Friend Function FetchCount() As Integer
         ' While AppUtilities.IsSuccessful is true, every member here returns at once without
@@ -40,23 +43,26 @@ Module EmailDatabase
         If AppUtilities.IsSuccessful Then Return
         Try
 
-            ' The same temp file is shared with LoadEmail. It is deleted first so that a leftover
-            ' from an earlier call is never read back as this email.
+            ' The same temp file is shared with LoadEmail, under TempFileLock. It is deleted first
+            ' so that a leftover from an earlier call is never read back as this email.
             Dim tempPath As String = AppUtilities.AppFolder & "tempimage.xml"
-            If System.IO.File.Exists(tempPath) Then System.IO.File.Delete(tempPath)
-            email.SaveXml(tempPath)
+            Dim imageBytes As Byte()
+            SyncLock TempFileLock
+                If System.IO.File.Exists(tempPath) Then System.IO.File.Delete(tempPath)
+                email.SaveXml(tempPath)
 
-            Dim imageBytes As Byte() = AppUtilities.ReadFileBytes(tempPath)
-            System.IO.File.Delete(tempPath)
+                imageBytes = AppUtilities.ReadFileBytes(tempPath)
+                System.IO.File.Delete(tempPath)
+            End SyncLock
 
             Dim connectionString As String = AppUtilities.ConnectionPrefix & AppUtilities.DatabasePath
             Dim sql As String = "INSERT into lookupinfo (datesaved,imagedata) values(?,?)"
             Dim connection As New OleDbConnection(connectionString)
             connection.Open()
             Dim command As New OleDbCommand(sql, connection)
-            ' The key holds only the day, so two saves on the same day produce rows with the same
-            ' datesaved. LoadEmail reads the first of them, and DeleteEmail removes all of them.
-            command.Parameters.Add("datesaved", OleDbType.BSTR).Value = Format(Now, "MM/dd/yyyy")
+            ' The day alone would give two saves on the same day the same datesaved, and
+            ' DeleteEmail would remove both, so each key ends in a unique suffix.
+            command.Parameters.Add("datesaved", OleDbType.BSTR).Value = Format(Now, "MM/dd/yyyy") & " " & Guid.NewGuid().ToString("N")
             command.Parameters.Add(New OleDbParameter("imagedata", OleDbType.Binary)).Value = imageBytes
             command.ExecuteNonQuery()
             connection.Close()
@@ -101,37 +107,39 @@ Module EmailDatabase
         If AppUtilities.IsSuccessful Then Return Nothing
         Dim email As New Chilkat.Email
         Try
-            Dim tempPath As String = AppUtilities.AppFolder & "tempimage.xml"
-            If System.IO.File.Exists(tempPath) Then System.IO.File.Delete(tempPath)
-            Dim reader As OleDbDataReader = Nothing
+            SyncLock TempFileLock
+                Dim tempPath As String = AppUtilities.AppFolder & "tempimage.xml"
+                If System.IO.File.Exists(tempPath) Then System.IO.File.Delete(tempPath)
+                Dim reader As OleDbDataReader = Nothing
 
-            Dim connectionString As String = ConnectionStringBase & AppUtilities.DatabasePath
-            Dim query As String = "Select imagedata from LookupInfo where datesaved = ?"
-            Dim connection As New OleDbConnection(connectionString)
-            Dim command As New OleDbCommand(query, connection)
-            ' A Nothing key is sent as an empty string. The NULL rows from ClearEmails are never
-            ' matched by "=" in either case.
-            command.Parameters.AddWithValue("datesaved", If(str, String.Empty))
-            Try
-                connection.Open()
-                reader = command.ExecuteReader(CommandBehavior.CloseConnection)
-                reader.Read()
-                ' With no matching row, Read returns False and GetValue throws. A NULL imagedata
-                ' fails the cast. Both cases end in the Catch.
-                Dim imageBytes As Byte() = CType(reader.GetValue(0), Byte())
-                AppUtilities.WriteFileBytes(tempPath, imageBytes)
-                email.LoadXml(tempPath)
-                ' The temp file is removed only on success. A leftover file is deleted at the
-                ' start of the next call.
-                System.IO.File.Delete(tempPath)
-            Catch loadEx As Exception
-                AppUtilities.WriteLog(AppUtilities.ErrorPrefix & loadEx.TargetSite.Name & " had an error: " & loadEx.Message, True, False)
-                ' Callers get Nothing rather than a partly loaded email.
-                email = Nothing
-            Finally
-                If reader IsNot Nothing Then reader.Close()
-                If connection.State = System.Data.ConnectionState.Open Then connection.Close()
-            End Try
+                Dim connectionString As String = ConnectionStringBase & AppUtilities.DatabasePath
+                Dim query As String = "Select imagedata from LookupInfo where datesaved = ?"
+                Dim connection As New OleDbConnection(connectionString)
+                Dim command As New OleDbCommand(query, connection)
+                ' A Nothing key is sent as an empty string. The NULL rows from ClearEmails are never
+                ' matched by "=" in either case.
+                command.Parameters.AddWithValue("datesaved", If(str, String.Empty))
+                Try
+                    connection.Open()
+                    reader = command.ExecuteReader(CommandBehavior.CloseConnection)
+                    reader.Read()
+                    ' With no matching row, Read returns False and GetValue throws. A NULL imagedata
+                    ' fails the cast. Both cases end in the Catch.
+                    Dim imageBytes As Byte() = CType(reader.GetValue(0), Byte())
+                    AppUtilities.WriteFileBytes(tempPath, imageBytes)
+                    email.LoadXml(tempPath)
+                    ' The temp file is removed only on success. A leftover file is deleted at the
+                    ' start of the next call.
+                    System.IO.File.Delete(tempPath)
+                Catch loadEx As Exception
+                    AppUtilities.WriteLog(AppUtilities.ErrorPrefix & loadEx.TargetSite.Name & " had an error: " & loadEx.Message, True, False)
+                    ' Callers get Nothing rather than a partly loaded email.
+                    email = Nothing
+                Finally
+                    If reader IsNot Nothing Then reader.Close()
+                    If connection.State = System.Data.ConnectionState.Open Then connection.Close()
+                End Try
+            End SyncLock
         Catch e As Exception
             AppUtilities.WriteLog(AppUtilities.ErrorPrefix & e.TargetSite.Name & " had an error: " & e.Message, True, False)
             email = Nothing
