@@ -84,6 +84,9 @@ Friend Module EmailDispatcher
           AppUtilities.WriteLog("" & thtoMailMessage.Subject, True, False)
           AppUtilities.WriteLog("" & emailMan.LastErrorText.Trim(), True, False)
           AppUtilities.System_File_Log_Append("", "" & thtoMailMessage.Body, 205)
+          ' Refused with the network up: the e-mail is logged above and dropped, so the e-mails
+          ' behind it are still sent.
+          EmailDatabase.DeleteEmail(intCurrentIndex)
         Else
           AppUtilities.WriteLog("Network connection lost after checking.", True, False)
           ' Jumps to the end of the outer Do, which loops back to wait for the network and creates
