@@ -93,9 +93,12 @@ Partial Public NotInheritable Class ContactsExportForm
             listener.Start()
             Process.Start(String.Format(StringDecoder.qj(-98543792), StringDecoder.qj(-98543654), Uri.EscapeDataString(redirectUri), "YOUR_GOOGLE_CLIENT_ID", clientId, codeChallenge, StringDecoder.qj(-98544060)))
 
-            ' Waits for exactly one browser redirect. The listener is stopped after answering it,
-            ' so later hits on the port are not served.
-            Dim context As Object = Await listener.GetContextAsync()
+            ' Waits for exactly one browser redirect, for at most five minutes, so an abandoned
+            ' sign-in ends in the Catch below and gives the form back. The listener is stopped
+            ' after answering it, so later hits on the port are not served.
+            Dim contextTask As Task(Of System.Net.HttpListenerContext) = listener.GetContextAsync()
+            If Await Task.WhenAny(contextTask, Task.Delay(TimeSpan.FromMinutes(5))) IsNot contextTask Then Throw New TimeoutException()
+            Dim context As Object = contextTask.Result
             Me.Activate()
             Dim response As Object = context.Response
             Dim responseString As String = String.Format(StringDecoder.qj(-98544014))
