@@ -85,8 +85,10 @@ Public NotInheritable Class MergeForm
                     ' DoEvents runs during the merge. Disabling PathsGroup blocks clicks on its
                     ' buttons meanwhile.
                     PathsGroup.Enabled = False
-                    ' A merge stopped by an earlier missing id must not stop this one as well.
+                    ' A merge stopped by an earlier missing id must not stop this one as well, nor
+                    ' leave its row count in the progress bar.
                     boolEnabled = True
+                    intCounter = 0
                     PerformRelationUpdate()
                     PathsGroup.Enabled = True
                     StatusLabel.Visible = False

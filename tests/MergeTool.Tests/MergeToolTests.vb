@@ -34,8 +34,8 @@ Public Class MergeToolTests
     End Function
 
     ''' <summary>Fills the boxes, clicks Merge and answers each message box, whose text it keeps.</summary>
-    Private Function Merge(ByVal primary As String, ByVal secondary As String, ByVal merged As String) As MergeForm
-        Dim form As New MergeForm()
+    Private Function Merge(ByVal primary As String, ByVal secondary As String, ByVal merged As String, Optional ByVal form As MergeForm = Nothing) As MergeForm
+        If form Is Nothing Then form = New MergeForm()
         form.Show()
         form.PrimaryTextBox2.Text = primary
         form.SecondaryTextBox.Text = secondary
@@ -88,6 +88,14 @@ Public Class MergeToolTests
         form = Merge(first, second, mFolder & "merged.mdb")
         Assert.Equal({""}, mShown)
         Assert.Equal("&Cancel", form.MergeButton.Text)
+
+        ' Without that row, the same form merges again.
+        mShown.Clear()
+        Run(first, "DELETE FROM RecordMerge1 WHERE CENTER_ID = 7")
+        IO.File.Delete(mFolder & "merged.mdb")
+        Merge(first, second, mFolder & "merged.mdb", form)
+        Assert.Empty(mShown)
+        Assert.Equal("Klaar", form.MergeButton.Text)
         form.Dispose()
     End Sub
 
