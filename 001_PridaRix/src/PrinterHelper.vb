@@ -131,7 +131,6 @@ Public Class PrinterHelper
     Public Sub DrawGridToPrinter(ByVal Grid As DataGrid, ByVal HeaderFont As Font, ByVal DataFont As Font, ByVal TableStyleIndex As Integer, ByVal PageNumber As Integer)
         ' Draws the current page of the current DataGrid
         Dim dv As DataView
-        Dim dt As DataTable
         Dim dr As DataRowView
 
         ' Page 1 may start below the top margin, e.g. after a title. Its start is recorded here,
@@ -154,10 +153,8 @@ Public Class PrinterHelper
         ' are read through its DefaultView.
         If TypeOf Grid.DataSource Is DataTable Then
             dv = Grid.DataSource.DefaultView
-            dt = Grid.DataSource
         Else
             dv = CType(Grid.DataSource, DataView)
-            dt = dv.Table
         End If
 
         Dim style As DataGridTableStyle = Grid.TableStyles(TableStyleIndex)
@@ -243,7 +240,6 @@ Public Class PrinterHelper
             Return 0
         Else
             Dim dv As DataView
-            Dim dt As DataTable
             Dim dr As DataRowView
 
             Dim size As SizeF
@@ -264,10 +260,8 @@ Public Class PrinterHelper
 
             If TypeOf Grid.DataSource Is DataTable Then
                 dv = Grid.DataSource.DefaultView
-                dt = Grid.DataSource
             Else
                 dv = CType(Grid.DataSource, DataView)
-                dt = dv.Table
             End If
 
             Dim FirstRowOnPage As Boolean = True
@@ -352,7 +346,6 @@ Public Class PrinterHelper
         Dim yPos As Single = m_yPos
 
         Dim dv As DataView
-        Dim dt As DataTable
         Dim dr As DataRowView
 
         Dim size As SizeF
@@ -368,10 +361,8 @@ Public Class PrinterHelper
 
         If TypeOf Grid.DataSource Is DataTable Then
             dv = Grid.DataSource.DefaultView
-            dt = Grid.DataSource
         Else
             dv = CType(Grid.DataSource, DataView)
-            dt = dv.Table
         End If
 
         Dim FirstRowOnPage As Boolean = True
