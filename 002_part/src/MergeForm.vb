@@ -85,15 +85,16 @@ Public NotInheritable Class MergeForm
                     ' DoEvents runs during the merge. Disabling PathsGroup blocks clicks on its
                     ' buttons meanwhile.
                     PathsGroup.Enabled = False
-                    ' A merge stopped by an earlier missing id must not stop this one as well, nor
-                    ' leave its row count in the progress bar.
+                    ' A merge stopped earlier by a missing id or an unreadable row must not stop this
+                    ' one, nor leave its row count in the progress bar.
                     boolEnabled = True
                     intCounter = 0
                     PerformRelationUpdate()
                     PathsGroup.Enabled = True
                     StatusLabel.Visible = False
                     MergeProgress.Visible = False
-                    ' A missing id stopped the merge, so it is not shown as finished.
+                    ' A missing id or an unreadable row stopped the merge, so it is not shown as
+                    ' finished.
                     If Not boolEnabled Then Exit Sub
                     MergeButton.Text = "Klaar"
                     MergeButton.BackColor = System.Drawing.Color.Green
@@ -223,8 +224,8 @@ Public NotInheritable Class MergeForm
         ReDim intDestRelation(1, 2000000)
         ReDim oriRec(2000000)
 
-        ' boolEnabled turns False when the form closes or FindRelation misses an id. Each later
-        ' step is then skipped.
+        ' boolEnabled turns False when the form closes, FindRelation misses an id or a Center row
+        ' can't be read. Each later step is then skipped.
         If boolEnabled Then PrepareOldTemp(strTemp)
         If boolEnabled Then HandleTable(strDestination, strOriginal, strTemp, "Descr")
         If boolEnabled Then HandleTable(strDestination, strOriginal, strTemp, "SubDescr")
@@ -508,9 +509,12 @@ Public NotInheritable Class MergeForm
                     intOri += 1
                 Loop
                 ' A read error inside the loop goes to the inner Catch, which stops reading at
-                ' that row and leaves intCount unchanged.
+                ' that row, counts the rows read and stops the merge with its message.
                 intCount = intOri
             Catch exInner As Exception
+                intCount = intOri
+                FileHelper.ShowError(FileHelper.ErrorPrefix & exInner.TargetSite.Name & " " & exInner.Message)
+                boolEnabled = False
             End Try
         Catch ex As Exception
             FileHelper.ShowError(FileHelper.ErrorPrefix & ex.TargetSite.Name & " " & ex.Message)

@@ -97,6 +97,14 @@ Public Class MergeToolTests
         Assert.Empty(mShown)
         Assert.Equal("Klaar", form.MergeButton.Text)
         form.Dispose()
+
+        ' A Center row without a name can't be read, and the merge stops with that error alone.
+        mShown.Clear()
+        Dim unnamed As String = NewDatabase("unnamed.mdb", Template & "('B1', '2024-04-20', '2024-04-20 08:15:00', 'Rotterdam', X'0E0F', 1), ('B2', '2024-05-01', '2024-05-01 11:00:00', NULL, NULL, 1);")
+        form = Merge(first, unnamed, mFolder & "unnamed merged.mdb")
+        Assert.StartsWith(FileHelper.ErrorPrefix, mShown.Single())
+        Assert.Equal("&Cancel", form.MergeButton.Text)
+        form.Dispose()
     End Sub
 
 End Class
