@@ -68,7 +68,8 @@ Module EmailDatabase
             connection.Close()
             command.Dispose()
             imageBytes = Nothing
-        Catch
+        Catch ex As Exception
+            AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & " had an error: " & ex.Message, True, False)
         End Try
     End Sub
 
