@@ -117,8 +117,7 @@ Module EmailDatabase
                 Dim query As String = "Select imagedata from LookupInfo where datesaved = ?"
                 Dim connection As New OleDbConnection(connectionString)
                 Dim command As New OleDbCommand(query, connection)
-                ' A Nothing key is sent as an empty string. The NULL rows from ClearEmails are never
-                ' matched by "=" in either case.
+                ' A Nothing key is sent as an empty string.
                 command.Parameters.AddWithValue("datesaved", If(str, String.Empty))
                 Try
                     connection.Open()
@@ -168,12 +167,12 @@ Module EmailDatabase
     End Sub
 
     ''' <summary>
-    ''' This inserts one row whose two columns are NULL and removes nothing.
+    ''' Removes every queued email.
     ''' </summary>
     Friend Sub ClearEmails()
         If AppUtilities.IsSuccessful Then Return
         Dim connectionString As String = ConnectionStringBase & AppUtilities.DatabasePath
-        Dim sql As String = "Insert into LookupInfo (datesaved, imagedata) values ( NULL , NULL)"
+        Dim sql As String = "Delete from LookupInfo"
         Dim connection As New OleDbConnection(connectionString)
         Try
             connection.Open()
