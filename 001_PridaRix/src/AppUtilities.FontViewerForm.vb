@@ -19,11 +19,12 @@ Partial Module AppUtilities
     End Function
 
     ' A file written by RecordStore.ExportToFile read back: a header line, then one record a line,
-    ' each field in single quotes, in ExportToFile's column order. An existing record is kept unless
-    ' overwrite is set.
+    ' each field in single quotes with a quote inside it doubled, in ExportToFile's column order. A
+    ' lone quote inside a field, as files written before the doubling hold, is kept as it stands.
+    ' An existing record is kept unless overwrite is set.
     Friend Sub ProcessConfigFile(ByVal fileName As String, ByVal overwrite As Boolean)
         For Each line As String In IO.File.ReadAllLines(fileName).Skip(1)
-            Dim f() As String = line.Trim().Trim("'"c).Split({"','"}, StringSplitOptions.None)
+            Dim f() As String = Text.RegularExpressions.Regex.Matches(line.Trim(), "\G'((?:[^']|''|'(?!,'|$))*)'(?:,|$)").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value.Replace("''", "'")).ToArray()
             If f.Length < 11 Then Continue For
             If overwrite OrElse RecordStore.FetchRecord(f(4)).Code.Length = 0 Then
                 RecordStore.SaveRecord(f(0), f(1), f(3), f(2), f(4), Nothing, CBool(f(7)), String.Empty, CBool(f(8)), f(6), f(10), f(9), f(5), False)

@@ -909,8 +909,8 @@ Friend Module RecordStore
 
 		Try
 			Dim quote As String = "'"
-			' Each field is wrapped in single quotes and separated by ",". For example, the fields
-			' a and b are written as 'a','b'.
+			' Each field is wrapped in single quotes and separated by ",", and a single quote inside
+			' a field is doubled. For example, the fields a and O'Brien are written as 'a','O''Brien'.
 			Dim delimiter As String = quote & "," & quote
 			Dim fileStream As IO.FileStream
 			Dim fileWriter As IO.StreamWriter
@@ -968,7 +968,7 @@ Friend Module RecordStore
 						Else
 							record.Details = reader.GetString(10)
 						End If
-						fileWriter.WriteLine(quote & record.Name & delimiter & record.Category & delimiter & record.Phone & delimiter & record.FormattedPhone & delimiter & record.Email & delimiter & record.Title & delimiter & record.Note & delimiter & record.Flagged.ToString() & delimiter & record.DoNotCall & delimiter & record.Reminder & delimiter & record.Details & quote)
+						fileWriter.WriteLine(quote & String.Join(delimiter, Array.ConvertAll(New String() {record.Name, record.Category, record.Phone, record.FormattedPhone, record.Email, record.Title, record.Note, record.Flagged.ToString(), record.DoNotCall, record.Reminder, record.Details}, Function(field) field.Replace(quote, quote & quote))) & quote)
 					End While
 				Catch ex As Exception
 					AppUtilities.WriteLog(AppUtilities.ErrorPrefix & ex.TargetSite.Name & vbTab & ex.Message, True, False)
